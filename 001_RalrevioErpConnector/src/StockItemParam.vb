@@ -1,0 +1,13 @@
+''' <summary>
+''' Value is kept as text and is never parsed into a number here.
+''' </summary>
+<Serializable()>
+Public Class StockItemParam
+    Implements IStockItemParam
+
+    Public Property Name As String Implements IStockItemParam.Name
+
+    Public Property Value As String Implements IStockItemParam.Value
+
+    Public Property MeasureUnit As String Implements IStockItemParam.MeasureUnit
+End Class

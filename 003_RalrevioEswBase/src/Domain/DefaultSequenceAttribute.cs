@@ -1,0 +1,47 @@
+using System;
+
+namespace Ralrevio.Esw.Base.Domain
+{
+    /// <summary>
+    /// Default sequence.
+    /// </summary>
+    [AttributeUsage(AttributeTargets.Field | AttributeTargets.Property, AllowMultiple = false)]
+    public sealed class DefaultSequenceAttribute : Attribute
+    {
+        /// <summary>
+        /// Pattern prefix.
+        /// </summary>
+        public string PatternPrefix { get; }
+        /// <summary>
+        /// Sequence code.
+        /// </summary>
+        public string Code { get; }
+
+        /// <summary>
+        /// Sequence name.
+        /// </summary>
+        public string Name { get; }
+
+        /// <summary>
+        /// Pattern suffix.
+        /// </summary>
+        public string PatternSuffix { get; }
+
+        /// <summary>
+        /// Default sequence.
+        /// </summary>
+        /// <param name="code">Sequence code.</param>
+        /// <param name="patternPrefix">Pattern prefix.</param>
+        /// <param name="name">Sequence name.</param>
+        /// <param name="patternSuffix">Pattern suffix.</param>
+        public DefaultSequenceAttribute(string code, string patternPrefix, string name,  string patternSuffix)
+        {
+            // The constructor takes code first, but its arguments are stored in a different order.
+            // Check the argument order at each use.
+            PatternPrefix = patternPrefix;
+            Code = code;
+            Name = name;
+            PatternSuffix = patternSuffix;
+        }
+    }
+}

@@ -1,0 +1,18 @@
+using System;
+
+namespace Ralrevio.Payrolls.Modules.Persons
+{
+    public class EmploymentDto
+    {
+        public Guid ExternalId { get; set; } = Guid.Empty;
+
+        /// <summary>
+        /// Starts as null despite being non-nullable, so it must be set before use.
+        /// </summary>
+        public EmploymentTypeCode EmploymentType { get; set; } = null!;
+
+        public DateOnly? StartDate { get; set; }
+
+        public DateOnly? EndDate { get; set; }
+    }
+}
