@@ -1,0 +1,12 @@
+namespace Ralrevio.Utils;
+
+public static class EnumerableExtensions
+{
+    public static void ForEach<T>(this IEnumerable<T> source, Action<T> action)
+    {
+        foreach (T item in source)
+        {
+            action(item);
+        }
+    }
+}
