@@ -7,9 +7,9 @@ namespace Ralrevio.Payrolls.Modules.Persons
         public Guid ExternalId { get; set; } = Guid.Empty;
 
         /// <summary>
-        /// Starts as null despite being non-nullable, so it must be set before use.
+        /// Starts as NotSet, so it must be set before use.
         /// </summary>
-        public EmploymentTypeCode EmploymentType { get; set; } = null!;
+        public EmploymentTypeCode EmploymentType { get; set; }
 
         public DateOnly? StartDate { get; set; }
 
