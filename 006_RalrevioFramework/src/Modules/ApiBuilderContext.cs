@@ -1,6 +1,5 @@
 using System.Collections.Concurrent;
 using System.Diagnostics.CodeAnalysis;
-using Ralrevio.Framework.Api;
 using Ralrevio.Framework.Multitenant;
 using Ralrevio.Framework.OData;
 using Ralrevio.Framework.OutputCaching;
@@ -13,7 +12,7 @@ using Microsoft.AspNetCore.Routing;
 using Microsoft.Extensions.Options;
 using Microsoft.OpenApi;
 using OneOf;
-using SystemTextJsonPatch;
+using Microsoft.AspNetCore.JsonPatch.SystemTextJson;
 
 namespace Ralrevio.Framework.Modules;
 

@@ -199,7 +199,7 @@ public static class DefaultRegistratorBehaviorExtensions
     /// Returns true when at least one built-in event registration was added.
     /// </summary>
     internal static bool AddHandlerForBuiltInEvents(
-        IServiceCollection services,
+        this IServiceCollection services,
         Type handlerType,
         ServiceLifetime lifetime = ServiceLifetime.Singleton)
     {

@@ -15,7 +15,7 @@ public static class EndpointRouteBuilderExtensions
     {
         // Returns app as the route builder, so every director's endpoints go on the application
         // itself.
-        var endpoints = Check.NotNull(app, nameof(app));
+        IEndpointRouteBuilder endpoints = Check.NotNull(app, nameof(app));
         // Every registered IApiBuilderDirector is resolved here, and each adds its own endpoints;
         // none registered means nothing is mapped.
         var directors = endpoints.ServiceProvider.GetServices<IApiBuilderDirector>();

@@ -1,6 +1,6 @@
 using FluentValidation;
 using Ralrevio.Framework.Multitenant;
-using SystemTextJsonPatch;
+using Microsoft.AspNetCore.JsonPatch.SystemTextJson;
 
 namespace Ralrevio.Framework.Modules;
 

@@ -18,3 +18,10 @@ public interface IEntity<TKey> : IEntity
     /// </summary>
     TenantId TenantId { get; set; }
 }
+
+/// <summary>
+/// Non-generic base of <see cref="IEntity{TKey}"/>.
+/// </summary>
+public interface IEntity
+{
+}

@@ -1,6 +1,6 @@
 using Ralrevio.Framework.Multitenant;
 using System.Threading;
-using SystemJsonPatch = SystemTextJsonPatch;
+using SystemJsonPatch = Microsoft.AspNetCore.JsonPatch.SystemTextJson;
 
 namespace Ralrevio.Framework.Modules;
 

@@ -1,6 +1,6 @@
 using Ralrevio.Framework.Multitenant;
 using OneOf;
-using SystemJsonPatch = SystemTextJsonPatch;
+using SystemJsonPatch = Microsoft.AspNetCore.JsonPatch.SystemTextJson;
 using System.Threading;
 using System.Threading.Tasks;
 using OneOf.Types;

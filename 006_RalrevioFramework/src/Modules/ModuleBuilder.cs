@@ -60,21 +60,20 @@ where TUpdateInputDto : class
       // Registered as a singleton each time a module is built, so several modules add several
       // directors under the same service type.
       services.AddSingleton<IApiBuilderDirector, ApiBuilderDirector<TEntity, TEntityDto, TCreateInputDto, TUpdateInputDto, TKey>>();
-      // The context is built lazily on first resolution from the named options of this module; the
-      // factory captures moduleName, not the builder.
-      services.AddSingleton(a => ApiBuilderContextFactory(moduleName, a));
+      // The context is built lazily on first resolution from the named options of this module and
+      // this builder's ApiBuilderOptions, so filters added later by With* calls reach it.
+      services.AddSingleton(a => ApiBuilderContextFactory(moduleName, _apiBuilderOptions, a));
 
     services.AddSingleton(_apiBuilderOptions);
   }
 
-  private static ApiBuilderContext<TEntity, TEntityDto, TCreateInputDto, TUpdateInputDto, TKey> ApiBuilderContextFactory(string moduleName, IServiceProvider services)
+  private static ApiBuilderContext<TEntity, TEntityDto, TCreateInputDto, TUpdateInputDto, TKey> ApiBuilderContextFactory(string moduleName, ApiBuilderOptions apiBuilderOptions, IServiceProvider services)
   {
     // A scope is needed because IOptionsSnapshot is scoped and cannot be resolved from the root
     // provider when scope validation is on. The options are read once, so later configuration
     // reloads do not reach the singleton context.
     using var scope = services.CreateScope();
     var moduleOptions = scope.ServiceProvider.GetRequiredService<IOptionsSnapshot<ModuleOptions>>().Get(moduleName);
-    var apiBuilderOptions = scope.ServiceProvider.GetRequiredService<IOptionsSnapshot<ApiBuilderOptions>>().Get(moduleName);
 
     return new ApiBuilderContext<TEntity, TEntityDto, TCreateInputDto, TUpdateInputDto, TKey>(moduleOptions, apiBuilderOptions);
   }
@@ -93,7 +92,7 @@ where TUpdateInputDto : class
     return this;
   }
 
-  public ModuleBuilder<TEntity, TEntityDto, TCreateInputDto, TUpdateInputDto, TKey> WithBasePath([StringSyntax(StringSyntaxAttribute.Route)] string basePath)
+  public ModuleBuilder<TEntity, TEntityDto, TCreateInputDto, TUpdateInputDto, TKey> WithBasePath([StringSyntax("Route")] string basePath)
   {
     // The check runs when the options are built, not when this method is called, so a blank path
     // fails on first options access.

@@ -1,5 +1,5 @@
 using Ralrevio.Framework.Multitenant;
-using SystemTextJsonPatch;
+using Microsoft.AspNetCore.JsonPatch.SystemTextJson;
 
 namespace Ralrevio.Framework.Modules;
 

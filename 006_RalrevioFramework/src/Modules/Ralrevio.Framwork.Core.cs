@@ -56,7 +56,7 @@ public sealed class ModuleOptions
     /// <summary>
     /// Base URL for the module actions.
     /// </summary>
-    [StringSyntax(StringSyntaxAttribute.Route)]
+    [StringSyntax("Route")]
     public string BasePath
     {
         // The default route puts the tenant segment first and then the lowercased web form of the

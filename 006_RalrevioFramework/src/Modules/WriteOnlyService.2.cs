@@ -275,7 +275,7 @@ namespace Ralrevio.Framework.Modules
             return await Repository.DeleteItemAsync(context.TenantId, context.EntityId, context.CancellationToken);
         }
 
-        public async Task<OneOf<Success, NotFound, Error<UpdateItemValidationResult>>> PatchItemAsync(TenantId tenantId, TKey id, SystemTextJsonPatch.JsonPatchDocument<TEntity> jsonPatch, CancellationToken cancellationToken = default)
+        public async Task<OneOf<Success, NotFound, Error<UpdateItemValidationResult>>> PatchItemAsync(TenantId tenantId, TKey id, Microsoft.AspNetCore.JsonPatch.SystemTextJson.JsonPatchDocument<TEntity> jsonPatch, CancellationToken cancellationToken = default)
         {
             TEntity entity = await ReadOnlyRepository.GetItemAsync(tenantId, id, cancellationToken);
             if (entity == null)

@@ -1,3 +1,5 @@
+using Microsoft.AspNetCore.OutputCaching;
+
 namespace Ralrevio.Framework.OutputCaching;
 
 /// <summary>

@@ -1,4 +1,5 @@
 using System.Runtime.CompilerServices;
+using Microsoft.AspNetCore.OutputCaching;
 using Ralrevio.Framework.Identity;
 
 namespace Ralrevio.Framework.OutputCaching;

@@ -19,6 +19,6 @@ public sealed class GlobalSettingsValueProvider : SettingsValueProvider
     public override string Name => "G";
 
     /// <inheritdoc/>
-    public override Task<T?> GetOrDefault<T>(string settingName)
+    public override Task<T?> GetOrDefault<T>(string settingName) where T : default
         => SettingsStore.GetSetting<T?>(settingName, Name, null);
 }

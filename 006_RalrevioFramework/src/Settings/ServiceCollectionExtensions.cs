@@ -1,3 +1,5 @@
+using Ralrevio.Framework.Core;
+
 namespace Ralrevio.Framework.Settings;
 
 /// <summary>

@@ -34,8 +34,8 @@ public sealed class TenantSettingsValueProvider : SettingsValueProvider
     public override string Name => ProviderName;
 
     /// <inheritdoc/>
-    public override Task<T?> GetOrDefault<T>(string settingName)
+    public override Task<T?> GetOrDefault<T>(string settingName) where T : default
         => _currentTenant.IsEmpty
             ? Task.FromResult(default(T))
-            : SettingsStore.GetSetting<T>(settingName, Name, _currentTenant.TenantId);
+            : SettingsStore.GetSetting<T>(settingName, Name, _currentTenant.TenantId.ToString());
 }

@@ -35,7 +35,7 @@ public sealed class TenantUserSettingsValueProvider : SettingsValueProvider
     public override string Name => ProviderName;
 
     /// <inheritdoc/>
-    public override Task<T?> GetOrDefault<T>(string settingName)
+    public override Task<T?> GetOrDefault<T>(string settingName) where T : default
         => _currentUser.Id == UserId.Empty || _currentTenant.IsEmpty
             ? Task.FromResult(default(T))
             : SettingsStore.GetSetting<T>(settingName, Name, GetProviderKey(_currentTenant.TenantId, _currentUser.Id));

@@ -31,8 +31,8 @@ public sealed class UserSettingsValueProvider : SettingsValueProvider
     public override string Name => ProviderName;
 
     /// <inheritdoc/>
-    public override Task<T?> GetOrDefault<T>(string settingName)
+    public override Task<T?> GetOrDefault<T>(string settingName) where T : default
         => _currentUser.Id == UserId.Empty
             ? Task.FromResult(default(T))
-            : SettingsStore.GetSetting<T>(settingName, Name, _currentUser.Id);
+            : SettingsStore.GetSetting<T>(settingName, Name, _currentUser.Id.ToString());
 }

@@ -1,4 +1,3 @@
-using Ralrevio.AspNetCore;
 using Ralrevio.Framework.OutputCaching;
 
 namespace Ralrevio.Framework.UiSettings;

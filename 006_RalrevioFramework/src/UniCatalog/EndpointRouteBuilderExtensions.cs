@@ -118,7 +118,7 @@ namespace Ralrevio.Framework.UniCatalog
             IQueryable<UniCatalogItem> items = await repositoryFactory.Invoke()
                 .GetItemsAsync(tenantId, catalogKey, cancellationToken);
 
-            return Results.Extensions.OData(items);
+            return Results.Extensions.OData<IUniCatalogItem>(items);
         }
 
         private static async Task<Results<NotFound, Ok<IUniCatalogItem>>> OnGetById(

@@ -1,0 +1,8 @@
+namespace Ralrevio.Framework.UniCatalog;
+
+/// <summary>
+/// Endpoint filter added to every UniCatalog endpoint.
+/// </summary>
+public interface IUniCatalogEndpointFilter : IEndpointFilter
+{
+}
