@@ -680,23 +680,5 @@ Partial Public Class D_DOCUMENT_ITEMS
 
 #End Region
 
-#Region "Account_Dal_Syn"
-
-  ''' <summary>
-  ''' Only a getter is defined. Unlike the neighbouring account columns, this class offers no
-  ''' property to write this column, and the parameter list is kept in the same shape as the
-  ''' read-write properties.
-  ''' </summary>
-  Public Overridable ReadOnly Property Account_Dal_Syn(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True,
-  Optional ByVal isFromUser As Boolean = False) As String
-
-    Get
-      Return GetFieldValue(Of String)(DataTableName, ColumnNames.ACCOUNT_DAL_SYN)
-    End Get
-
-  End Property
-
-#End Region
-
 
 End Class

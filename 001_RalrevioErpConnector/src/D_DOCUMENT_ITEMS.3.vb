@@ -483,22 +483,6 @@ Partial Class D_DOCUMENT_ITEMS
 			 Me.Ia_Tree_Code_6(Nothing, True, False) = value
 		End Set
 	End Property
-	''' <summary>
-	''' The approval flag is held as an Integer, not a Boolean. Any integer the store returns is
-	''' passed through as it is, with no mapping to true or false here.
-	''' </summary>
-	Public Overridable Property Pv_Accept(Optional ByVal param As Object = Nothing,
-		Optional raiseDataChange As Boolean = True, Optional isFromUser As Boolean = False) As Integer
-		Get
-			Return GetFieldValue(Of Integer)(DataTableName, ColumnNames.PV_ACCEPT(False))
-		End Get
-		Set
-			' As with every other setter, the caller's raiseDataChange and isFromUser decide
-			' whether this write notifies and whether it counts as made by the user.
-			SetFieldValue(Of Integer)(value, DataTableName, ColumnNames.PV_ACCEPT(False), param,
-				raiseDataChange, isFromUser)
-		End Set
-	End Property
 #End Region
 
 End Class

@@ -587,7 +587,7 @@ Partial Public Class D_DOCUMENT_ITEMS
   ''' and supplier properties that follow. Setting it changes nothing the ORM is told about from
   ''' this class.
   ''' </summary>
-  Public Property ParentId As Long
+  Public Property ParentId As Long Implements I_DOCUMENT_ITEMS.ParentId
     Get
       Return _ParentId
     End Get
@@ -601,7 +601,7 @@ Partial Public Class D_DOCUMENT_ITEMS
   ''' value that reaches the ORM store by another path is not seen here. An unset price reads as 0
   ''' because it has no separate "missing" state.
   ''' </summary>
-  Public Property Unit_Price_Base As Decimal
+  Public Property Unit_Price_Base As Decimal Implements I_DOCUMENT_ITEMS.Unit_Price_Base
     Get
       Return paUnit_Price_Base
     End Get
@@ -621,7 +621,7 @@ Partial Public Class D_DOCUMENT_ITEMS
   ''' The VAT-inclusive value is a separate field. Setting Unit_Price_Base does not update it, and
   ''' setting this one does not update the net value.
   ''' </summary>
-  Public Property Unit_Price_Base_Vat As Decimal
+  Public Property Unit_Price_Base_Vat As Decimal Implements I_DOCUMENT_ITEMS.Unit_Price_Base_Vat
     Get
       Return paUnit_Price_Base_Vat
     End Get
@@ -631,7 +631,7 @@ Partial Public Class D_DOCUMENT_ITEMS
     End Set
   End Property
 
-  Public Property Unit_Discount_Percent As Decimal
+  Public Property Unit_Discount_Percent As Decimal Implements I_DOCUMENT_ITEMS.Unit_Discount_Percent
     Get
       Return paUnit_Discount_Percent
     End Get
@@ -643,7 +643,7 @@ Partial Public Class D_DOCUMENT_ITEMS
     End Set
   End Property
 
-  Public Property Unit_Discount As Decimal
+  Public Property Unit_Discount As Decimal Implements I_DOCUMENT_ITEMS.Unit_Discount
     Get
       Return paUnit_Discount
     End Get
@@ -653,7 +653,7 @@ Partial Public Class D_DOCUMENT_ITEMS
     End Set
   End Property
 
-  Public Property Unit_Discount_Vat As Decimal
+  Public Property Unit_Discount_Vat As Decimal Implements I_DOCUMENT_ITEMS.Unit_Discount_Vat
     Get
       Return paUnit_Discount_Vat
     End Get
@@ -667,7 +667,7 @@ Partial Public Class D_DOCUMENT_ITEMS
   ''' Unit_Price is stored as given and is not computed here from Unit_Price_Base and the discount
   ''' fields.
   ''' </summary>
-  Public Property Unit_Price As Decimal
+  Public Property Unit_Price As Decimal Implements I_DOCUMENT_ITEMS.Unit_Price
     Get
       Return paUnit_Price
     End Get
@@ -677,7 +677,7 @@ Partial Public Class D_DOCUMENT_ITEMS
     End Set
   End Property
 
-  Public Property Unit_Price_Vat As Decimal
+  Public Property Unit_Price_Vat As Decimal Implements I_DOCUMENT_ITEMS.Unit_Price_Vat
     Get
       Return paUnit_Price_Vat
     End Get
@@ -691,7 +691,7 @@ Partial Public Class D_DOCUMENT_ITEMS
   ''' The brackets only escape the name in Visual Basic. The key passed to the ORM is the plain
   ''' "Sum".
   ''' </summary>
-  Public Property [Sum] As Decimal
+  Public Property [Sum] As Decimal Implements I_DOCUMENT_ITEMS.[Sum]
     Get
       Return paSum
     End Get
@@ -705,7 +705,7 @@ Partial Public Class D_DOCUMENT_ITEMS
   ''' Sum_Vat is stored as given and is not derived from Sum or from Vat_Rate_SysCode in this
   ''' class.
   ''' </summary>
-  Public Property Sum_Vat As Decimal
+  Public Property Sum_Vat As Decimal Implements I_DOCUMENT_ITEMS.Sum_Vat
     Get
       Return paSum_Vat
     End Get
@@ -715,7 +715,7 @@ Partial Public Class D_DOCUMENT_ITEMS
     End Set
   End Property
 
-  Public Property Price_Manager As Decimal
+  Public Property Price_Manager As Decimal Implements I_DOCUMENT_ITEMS.Price_Manager
     Get
       Return paPrice_Manager
     End Get
@@ -725,7 +725,7 @@ Partial Public Class D_DOCUMENT_ITEMS
     End Set
   End Property
 
-  Public Property Vat_Rate_SysCode As String
+  Public Property Vat_Rate_SysCode As String Implements I_DOCUMENT_ITEMS.Vat_Rate_SysCode
     Get
       Return paVat_Rate_SysCode
     End Get
@@ -739,7 +739,7 @@ Partial Public Class D_DOCUMENT_ITEMS
   ''' <summary>
   ''' Id_Item_Ancestor is a Long, so an unset value reads as 0 rather than as no ancestor.
   ''' </summary>
-  Public Property Id_Item_Ancestor As Long
+  Public Property Id_Item_Ancestor As Long Implements I_DOCUMENT_ITEMS.Id_Item_Ancestor
     Get
       Return paId_Item_Ancestor
     End Get
@@ -749,7 +749,7 @@ Partial Public Class D_DOCUMENT_ITEMS
     End Set
   End Property
 
-  Public Property Supplier_Code As String
+  Public Property Supplier_Code As String Implements I_DOCUMENT_ITEMS.Supplier_Code
     Get
       Return paSupplier_Code
     End Get
@@ -759,7 +759,7 @@ Partial Public Class D_DOCUMENT_ITEMS
     End Set
   End Property
 
-  Public Property Supplier_Stock_Item_Code As String
+  Public Property Supplier_Stock_Item_Code As String Implements I_DOCUMENT_ITEMS.Supplier_Stock_Item_Code
     Get
       Return paSupplier_Stock_Item_Code
     End Get
@@ -769,7 +769,7 @@ Partial Public Class D_DOCUMENT_ITEMS
     End Set
   End Property
 
-  Public Property Price_Catalog_Code As String
+  Public Property Price_Catalog_Code As String Implements I_DOCUMENT_ITEMS.Price_Catalog_Code
     Get
       Return paPrice_Catalog_Code
     End Get
@@ -779,7 +779,7 @@ Partial Public Class D_DOCUMENT_ITEMS
     End Set
   End Property
 
-  Public Property Supplier_Stock_Item_Name As String
+  Public Property Supplier_Stock_Item_Name As String Implements I_DOCUMENT_ITEMS.Supplier_Stock_Item_Name
     Get
       Return paSupplier_Stock_Item_Name
     End Get
@@ -789,7 +789,7 @@ Partial Public Class D_DOCUMENT_ITEMS
     End Set
   End Property
 
-  Public Property Supplier_Measure_Unit As String
+  Public Property Supplier_Measure_Unit As String Implements I_DOCUMENT_ITEMS.Supplier_Measure_Unit
     Get
       Return paSupplier_Measure_Unit
     End Get

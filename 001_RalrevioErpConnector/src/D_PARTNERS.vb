@@ -404,6 +404,26 @@ Partial Public Class D_PARTNERS
     End Property
 
     ''' <summary>
+    ''' The explicit Importing* choice wins; without one, an address is imported when any of its
+    ''' own fields is filled.
+    ''' </summary>
+    Public Function CanImportFirmAddress() As Boolean Implements I_PARTNERS.CanImportFirmAddress
+        Return If(ImportingFirmAddress, AnyFilled(PostCode, Street, StreetNo, City, State))
+    End Function
+
+    Public Function CanImportDeliveryAddress() As Boolean Implements I_PARTNERS.CanImportDeliveryAddress
+        Return If(ImportingDeliveryAddress, AnyFilled(DaPostCode, DaStreet, DaStreetNo, DaCity, DaState, DaName))
+    End Function
+
+    Public Function CanImportPostcardAddress() As Boolean Implements I_PARTNERS.CanImportPostcardAddress
+        Return If(ImportingPostcardAddress, AnyFilled(PaPostCode, PaStreet, PaStreetNo, PaCity, PaState, PaName))
+    End Function
+
+    Private Shared Function AnyFilled(ParamArray values As String()) As Boolean
+        Return values.Any(Function(v) Not String.IsNullOrWhiteSpace(v))
+    End Function
+
+    ''' <summary>
     ''' These single contact fields are separate from the Contacts list. Setting them does not add
     ''' or update a list entry.
     ''' </summary>

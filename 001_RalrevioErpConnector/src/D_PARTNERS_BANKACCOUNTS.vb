@@ -315,12 +315,11 @@ Implements I_PARTNERS_BANKACCOUNTS
     #Region " Instancne Properties"
 
     ''' <summary>
-    ''' Default property, so an indexed access on the record, rec(p), reads or writes Account_No.
     ''' The three parameters are optional and are passed unchanged to the field store. The
     ''' OrmRealDBName spelling and the ColumnNames entry must name the same column.
     ''' </summary>
     <OrmRealDBName("Account_No")>
-    Default Public Overridable Overloads Property Account_No(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String Implements I_PARTNERS_BANKACCOUNTS.Account_No
+    Public Overridable Overloads Property Account_No(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String
         Get
             ' Keyed by the shared DataTableName, not GetDataTableName, so the key is the same
             ' whatever name the instance reports.
@@ -332,9 +331,17 @@ Implements I_PARTNERS_BANKACCOUNTS
             SetFieldValue(value, DataTableName, ColumnNames.ACCOUNT_NO, param, raiseDataChange, isFromUser)
         End Set
     End Property
+    Private Property I_PARTNERS_BANKACCOUNTS_Account_No As String Implements I_PARTNERS_BANKACCOUNTS.Account_No
+        Get
+            Return Account_No()
+        End Get
+        Set(value As String)
+            Account_No() = value
+        End Set
+    End Property
 
     <OrmRealDBName("Name")>
-    Public Overridable Overloads Property Name(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String Implements I_PARTNERS_BANKACCOUNTS.Name
+    Public Overridable Overloads Property Name(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String
         Get
             Return GetFieldValue(Of String)(DataTableName, ColumnNames.NAME)
         End Get
@@ -342,12 +349,20 @@ Implements I_PARTNERS_BANKACCOUNTS
             SetFieldValue(value, DataTableName, ColumnNames.NAME, param, raiseDataChange, isFromUser)
         End Set
     End Property
+    Private Property I_PARTNERS_BANKACCOUNTS_Name As String Implements I_PARTNERS_BANKACCOUNTS.Name
+        Get
+            Return Name()
+        End Get
+        Set(value As String)
+            Name() = value
+        End Set
+    End Property
 
     ''' <summary>
     ''' Currency id column. CURR_CODE is a separate column.
     ''' </summary>
     <OrmRealDBName("Id_Curr")>
-    Public Overridable Overloads Property Id_Curr(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As Long Implements I_PARTNERS_BANKACCOUNTS.Id_Curr
+    Public Overridable Overloads Property Id_Curr(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As Long
         Get
             Return GetFieldValue(Of Long)(DataTableName, ColumnNames.ID_CURR)
         End Get
@@ -357,9 +372,17 @@ Implements I_PARTNERS_BANKACCOUNTS
             SetFieldValue(value, DataTableName, ColumnNames.ID_CURR, param, raiseDataChange, isFromUser)
         End Set
     End Property
+    Private Property I_PARTNERS_BANKACCOUNTS_Id_Curr As Long Implements I_PARTNERS_BANKACCOUNTS.Id_Curr
+        Get
+            Return Id_Curr()
+        End Get
+        Set(value As Long)
+            Id_Curr() = value
+        End Set
+    End Property
 
     <OrmRealDBName("Iban")>
-    Public Overridable Overloads Property Iban(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String Implements I_PARTNERS_BANKACCOUNTS.Iban
+    Public Overridable Overloads Property Iban(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String
         Get
             Return GetFieldValue(Of String)(DataTableName, ColumnNames.IBAN)
         End Get
@@ -367,12 +390,20 @@ Implements I_PARTNERS_BANKACCOUNTS
             SetFieldValue(value, DataTableName, ColumnNames.IBAN, param, raiseDataChange, isFromUser)
         End Set
     End Property
+    Private Property I_PARTNERS_BANKACCOUNTS_Iban As String Implements I_PARTNERS_BANKACCOUNTS.Iban
+        Get
+            Return Iban()
+        End Get
+        Set(value As String)
+            Iban() = value
+        End Set
+    End Property
 
     ''' <summary>
     ''' Payment symbols are strings, so leading zeros and non-numeric characters survive as given.
     ''' </summary>
     <OrmRealDBName("Variable_Symbol")>
-    Public Overridable Overloads Property Variable_Symbol(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String Implements I_PARTNERS_BANKACCOUNTS.Variable_Symbol
+    Public Overridable Overloads Property Variable_Symbol(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String
         Get
             Return GetFieldValue(Of String)(DataTableName, ColumnNames.VARIABLE_SYMBOL)
         End Get
@@ -380,9 +411,17 @@ Implements I_PARTNERS_BANKACCOUNTS
             SetFieldValue(value, DataTableName, ColumnNames.VARIABLE_SYMBOL, param, raiseDataChange, isFromUser)
         End Set
     End Property
+    Private Property I_PARTNERS_BANKACCOUNTS_Variable_Symbol As String Implements I_PARTNERS_BANKACCOUNTS.Variable_Symbol
+        Get
+            Return Variable_Symbol()
+        End Get
+        Set(value As String)
+            Variable_Symbol() = value
+        End Set
+    End Property
 
     <OrmRealDBName("Specific_Symbol")>
-    Public Overridable Overloads Property Specific_Symbol(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String Implements I_PARTNERS_BANKACCOUNTS.Specific_Symbol
+    Public Overridable Overloads Property Specific_Symbol(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String
         Get
             Return GetFieldValue(Of String)(DataTableName, ColumnNames.SPECIFIC_SYMBOL)
         End Get
@@ -390,12 +429,20 @@ Implements I_PARTNERS_BANKACCOUNTS
             SetFieldValue(value, DataTableName, ColumnNames.SPECIFIC_SYMBOL, param, raiseDataChange, isFromUser)
         End Set
     End Property
+    Private Property I_PARTNERS_BANKACCOUNTS_Specific_Symbol As String Implements I_PARTNERS_BANKACCOUNTS.Specific_Symbol
+        Get
+            Return Specific_Symbol()
+        End Get
+        Set(value As String)
+            Specific_Symbol() = value
+        End Set
+    End Property
 
     ''' <summary>
     ''' An Integer rather than a Boolean, so callers compare it as a number.
     ''' </summary>
     <OrmRealDBName("Is_Default")>
-    Public Overridable Overloads Property Is_Default(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As Integer Implements I_PARTNERS_BANKACCOUNTS.Is_Default
+    Public Overridable Overloads Property Is_Default(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As Integer
         Get
             Return GetFieldValue(Of Integer)(DataTableName, ColumnNames.IS_DEFAULT)
         End Get
@@ -403,12 +450,20 @@ Implements I_PARTNERS_BANKACCOUNTS
             SetFieldValue(value, DataTableName, ColumnNames.IS_DEFAULT, param, raiseDataChange, isFromUser)
         End Set
     End Property
+    Private Property I_PARTNERS_BANKACCOUNTS_Is_Default As Integer Implements I_PARTNERS_BANKACCOUNTS.Is_Default
+        Get
+            Return Is_Default()
+        End Get
+        Set(value As Integer)
+            Is_Default() = value
+        End Set
+    End Property
 
     ''' <summary>
     ''' Independent of Id_Curr. This setter leaves ID_CURR untouched.
     ''' </summary>
     <OrmRealDBName("Curr_Code")>
-    Public Overridable Overloads Property Curr_Code(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String Implements I_PARTNERS_BANKACCOUNTS.Curr_Code
+    Public Overridable Overloads Property Curr_Code(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String
         Get
             Return GetFieldValue(Of String)(DataTableName, ColumnNames.CURR_CODE)
         End Get
@@ -416,9 +471,17 @@ Implements I_PARTNERS_BANKACCOUNTS
             SetFieldValue(value, DataTableName, ColumnNames.CURR_CODE, param, raiseDataChange, isFromUser)
         End Set
     End Property
+    Private Property I_PARTNERS_BANKACCOUNTS_Curr_Code As String Implements I_PARTNERS_BANKACCOUNTS.Curr_Code
+        Get
+            Return Curr_Code()
+        End Get
+        Set(value As String)
+            Curr_Code() = value
+        End Set
+    End Property
 
     <OrmRealDBName("Const_Symbol")>
-    Public Overridable Overloads Property Const_Symbol(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String Implements I_PARTNERS_BANKACCOUNTS.Const_Symbol
+    Public Overridable Overloads Property Const_Symbol(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String
         Get
             Return GetFieldValue(Of String)(DataTableName, ColumnNames.CONST_SYMBOL)
         End Get
@@ -426,9 +489,17 @@ Implements I_PARTNERS_BANKACCOUNTS
             SetFieldValue(value, DataTableName, ColumnNames.CONST_SYMBOL, param, raiseDataChange, isFromUser)
         End Set
     End Property
+    Private Property I_PARTNERS_BANKACCOUNTS_Const_Symbol As String Implements I_PARTNERS_BANKACCOUNTS.Const_Symbol
+        Get
+            Return Const_Symbol()
+        End Get
+        Set(value As String)
+            Const_Symbol() = value
+        End Set
+    End Property
 
     <OrmRealDBName("Swift")>
-    Public Overridable Overloads Property Swift(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String Implements I_PARTNERS_BANKACCOUNTS.Swift
+    Public Overridable Overloads Property Swift(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String
         Get
             Return GetFieldValue(Of String)(DataTableName, ColumnNames.SWIFT)
         End Get
@@ -436,14 +507,30 @@ Implements I_PARTNERS_BANKACCOUNTS
             SetFieldValue(value, DataTableName, ColumnNames.SWIFT, param, raiseDataChange, isFromUser)
         End Set
     End Property
+    Private Property I_PARTNERS_BANKACCOUNTS_Swift As String Implements I_PARTNERS_BANKACCOUNTS.Swift
+        Get
+            Return Swift()
+        End Get
+        Set(value As String)
+            Swift() = value
+        End Set
+    End Property
 
     <OrmRealDBName("Bank_Code")>
-    Public Overridable Overloads Property Bank_Code(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String Implements I_PARTNERS_BANKACCOUNTS.Bank_Code
+    Public Overridable Overloads Property Bank_Code(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String
         Get
             Return GetFieldValue(Of String)(DataTableName, ColumnNames.BANK_CODE)
         End Get
         Set(ByVal value As String)
             SetFieldValue(value, DataTableName, ColumnNames.BANK_CODE, param, raiseDataChange, isFromUser)
+        End Set
+    End Property
+    Private Property I_PARTNERS_BANKACCOUNTS_Bank_Code As String Implements I_PARTNERS_BANKACCOUNTS.Bank_Code
+        Get
+            Return Bank_Code()
+        End Get
+        Set(value As String)
+            Bank_Code() = value
         End Set
     End Property
 

@@ -165,11 +165,10 @@ Implements I_PARTNERS_CONTACTS_DATA
 #Region " Instance Properties"
 
         ''' <summary>
-        ''' Default property, so an indexed access rec(p) reads or writes Id_Partners_Contacts. The
-        ''' parameters pass unchanged to the field store.
+        ''' The parameters pass unchanged to the field store.
         ''' </summary>
         <OrmRealDBName("Id_Partners_Contacts")>
-        Default Public Overridable Overloads Property Id_Partners_Contacts(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As Long Implements I_PARTNERS_CONTACTS_DATA.Id_Partners_Contacts
+        Public Overridable Overloads Property Id_Partners_Contacts(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As Long
             Get
                 Return GetFieldValue(Of Long)(DataTableName, ColumnNames.ID_PARTNERS_CONTACTS)
             End Get
@@ -177,9 +176,17 @@ Implements I_PARTNERS_CONTACTS_DATA
                 SetFieldValue(Of Long)(value, DataTableName, ColumnNames.ID_PARTNERS_CONTACTS, param, raiseDataChange, isFromUser)
             End Set
         End Property
+        Private Property I_PARTNERS_CONTACTS_DATA_Id_Partners_Contacts As Long Implements I_PARTNERS_CONTACTS_DATA.Id_Partners_Contacts
+            Get
+                Return Id_Partners_Contacts()
+            End Get
+            Set(value As Long)
+                Id_Partners_Contacts() = value
+            End Set
+        End Property
 
         <OrmRealDBName("Type")>
-        Public Overridable Overloads Property Type(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As Integer Implements I_PARTNERS_CONTACTS_DATA.Type
+        Public Overridable Overloads Property Type(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As Integer
             Get
                 ' A plain Integer with no range check here. Any value reaches the field store.
                 Return GetFieldValue(Of Integer)(DataTableName, ColumnNames.TYPE)
@@ -188,9 +195,17 @@ Implements I_PARTNERS_CONTACTS_DATA
                 SetFieldValue(value, DataTableName, ColumnNames.TYPE, param, raiseDataChange, isFromUser)
             End Set
         End Property
+        Private Property I_PARTNERS_CONTACTS_DATA_Type As Integer Implements I_PARTNERS_CONTACTS_DATA.Type
+            Get
+                Return Type()
+            End Get
+            Set(value As Integer)
+                Type() = value
+            End Set
+        End Property
 
         <OrmRealDBName("Data")>
-        Public Overridable Overloads Property Data(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String Implements I_PARTNERS_CONTACTS_DATA.Data
+        Public Overridable Overloads Property Data(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String
             Get
                 ' Free-text value of the contact. It is stored apart from Tel_Number, so one does
                 ' not update the other.
@@ -200,9 +215,17 @@ Implements I_PARTNERS_CONTACTS_DATA
                 SetFieldValue(Of String)(value, DataTableName, ColumnNames.DATA, param, raiseDataChange, isFromUser)
             End Set
         End Property
+        Private Property I_PARTNERS_CONTACTS_DATA_Data As String Implements I_PARTNERS_CONTACTS_DATA.Data
+            Get
+                Return Data()
+            End Get
+            Set(value As String)
+                Data() = value
+            End Set
+        End Property
 
         <OrmRealDBName("Tel_Number")>
-        Public Overridable Overloads Property Tel_Number(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String Implements I_PARTNERS_CONTACTS_DATA.Tel_Number
+        Public Overridable Overloads Property Tel_Number(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String
             Get
                 ' Holds only the TEL_NUMBER column. TEL_STATE, TEL_CITY and the dial-code ids are
                 ' separate columns reachable through ColumnNames.
@@ -210,6 +233,14 @@ Implements I_PARTNERS_CONTACTS_DATA
             End Get
             Set(ByVal value As String)
                 SetFieldValue(value, DataTableName, ColumnNames.TEL_NUMBER, param, raiseDataChange, isFromUser)
+            End Set
+        End Property
+        Private Property I_PARTNERS_CONTACTS_DATA_Tel_Number As String Implements I_PARTNERS_CONTACTS_DATA.Tel_Number
+            Get
+                Return Tel_Number()
+            End Get
+            Set(value As String)
+                Tel_Number() = value
             End Set
         End Property
 

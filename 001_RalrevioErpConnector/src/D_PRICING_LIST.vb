@@ -265,7 +265,7 @@ Public Class D_PRICING_LIST
     ''' </summary>
     <OrmRealDBName("Id_Stock_Items")> _
     Public Overloads Overridable Property Id_Stock_Items(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, _
-        Optional ByVal isFromUser As Boolean = False) As Long Implements I_PRICING_LIST.StockItem_IdRecord
+        Optional ByVal isFromUser As Boolean = False) As Long
         Get
             Return Me.GetFieldValue(Of Long)(DataTableName, ColumnNames.ID_STOCK_ITEMS)
         End Get
@@ -276,10 +276,18 @@ Public Class D_PRICING_LIST
             Me.SetFieldValue(Of Long)(Value, DataTableName, ColumnNames.ID_STOCK_ITEMS, param, raiseDataChange, isFromUser)
         End Set
     End Property
+    Private Property I_PRICING_LIST_StockItem_IdRecord As Long Implements I_PRICING_LIST.StockItem_IdRecord
+        Get
+            Return Id_Stock_Items()
+        End Get
+        Set(value As Long)
+            Id_Stock_Items() = value
+        End Set
+    End Property
 
     <OrmRealDBName("Price")> _
     Public Overloads Overridable Property Price(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, _
-        Optional ByVal isFromUser As Boolean = False) As Decimal Implements I_PRICING_LIST.Price
+        Optional ByVal isFromUser As Boolean = False) As Decimal
         Get
             Return Me.GetFieldValue(Of Decimal)(DataTableName, ColumnNames.PRICE)
         End Get
@@ -289,18 +297,34 @@ Public Class D_PRICING_LIST
             Me.SetFieldValue(Of Decimal)(Value, DataTableName, ColumnNames.PRICE, param, raiseDataChange, isFromUser)
         End Set
     End Property
+    Private Property I_PRICING_LIST_Price As Decimal Implements I_PRICING_LIST.Price
+        Get
+            Return Price()
+        End Get
+        Set(value As Decimal)
+            Price() = value
+        End Set
+    End Property
 
     ''' <summary>
     ''' Interface callers see this property as Partner_IdRecord.
     ''' </summary>
     <OrmRealDBName("Id_Partners")> _
     Public Overloads Overridable Property Id_Partners(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, _
-        Optional ByVal isFromUser As Boolean = False) As Long Implements I_PRICING_LIST.Partner_IdRecord
+        Optional ByVal isFromUser As Boolean = False) As Long
         Get
             Return Me.GetFieldValue(Of Long)(DataTableName, ColumnNames.ID_PARTNERS)
         End Get
         Set(ByVal Value As Long)
             Me.SetFieldValue(Of Long)(Value, DataTableName, ColumnNames.ID_PARTNERS, param, raiseDataChange, isFromUser)
+        End Set
+    End Property
+    Private Property I_PRICING_LIST_Partner_IdRecord As Long Implements I_PRICING_LIST.Partner_IdRecord
+        Get
+            Return Id_Partners()
+        End Get
+        Set(value As Long)
+            Id_Partners() = value
         End Set
     End Property
 

@@ -22,7 +22,7 @@ Public Class D_STOCK_ITEMS
     ''' keep both pointing at the same name.
     ''' </summary>
     <OrmRealDBName("Date_Changed")>
-    Public Overridable Property Date_Changed(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As Date Implements I_STOCK_ITEMS.Date_Changed
+    Public Overridable Property Date_Changed(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As Date
         Get
             ' param, raiseDataChange and isFromUser have no effect on a read.
             Return GetFieldValue(Of Date)(DataTableName, ColumnNames.DATE_CHANGED)
@@ -31,6 +31,14 @@ Public Class D_STOCK_ITEMS
             ' The argument order (value, table, column, param, raiseDataChange, isFromUser) is the
             ' same in every setter of this class except the Ia_Code ones.
             SetFieldValue(value, DataTableName, ColumnNames.DATE_CHANGED, param, raiseDataChange, isFromUser)
+        End Set
+    End Property
+    Private Property I_STOCK_ITEMS_Date_Changed As Date Implements I_STOCK_ITEMS.Date_Changed
+        Get
+            Return Date_Changed()
+        End Get
+        Set(value As Date)
+            Date_Changed() = value
         End Set
     End Property
 
@@ -72,7 +80,7 @@ Public Class D_STOCK_ITEMS
 
 
     <OrmRealDBName("Name")>
-    Public Overridable Property Name(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String Implements I_STOCK_ITEMS.Name
+    Public Overridable Property Name(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String
         Get
             Return GetFieldValue(Of String)(DataTableName, ColumnNames.NAME)
         End Get
@@ -80,14 +88,30 @@ Public Class D_STOCK_ITEMS
             SetFieldValue(value, DataTableName, ColumnNames.NAME, param, raiseDataChange, isFromUser)
         End Set
     End Property
+    Private Property I_STOCK_ITEMS_Name As String Implements I_STOCK_ITEMS.Name
+        Get
+            Return Name()
+        End Get
+        Set(value As String)
+            Name() = value
+        End Set
+    End Property
 
     <OrmRealDBName("Description")>
-    Public Overridable Property Description(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String Implements I_STOCK_ITEMS.Description
+    Public Overridable Property Description(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String
         Get
             Return GetFieldValue(Of String)(DataTableName, ColumnNames.DESCRIPTION)
         End Get
         Set(value As String)
             SetFieldValue(value, DataTableName, ColumnNames.DESCRIPTION, param, raiseDataChange, isFromUser)
+        End Set
+    End Property
+    Private Property I_STOCK_ITEMS_Description As String Implements I_STOCK_ITEMS.Description
+        Get
+            Return Description()
+        End Get
+        Set(value As String)
+            Description() = value
         End Set
     End Property
 
@@ -96,7 +120,7 @@ Public Class D_STOCK_ITEMS
     ''' the enum happens inside GetFieldValue, not here.
     ''' </summary>
     <OrmRealDBName("Type")>
-    Public Overridable Property Type(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As eStockItemsVariant Implements I_STOCK_ITEMS.Type
+    Public Overridable Property Type(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As eStockItemsVariant
         Get
             Return GetFieldValue(Of eStockItemsVariant)(DataTableName, ColumnNames.TYPE)
         End Get
@@ -104,9 +128,17 @@ Public Class D_STOCK_ITEMS
             SetFieldValue(value, DataTableName, ColumnNames.TYPE, param, raiseDataChange, isFromUser)
         End Set
     End Property
+    Private Property I_STOCK_ITEMS_Type As eStockItemsVariant Implements I_STOCK_ITEMS.Type
+        Get
+            Return Type()
+        End Get
+        Set(value As eStockItemsVariant)
+            Type() = value
+        End Set
+    End Property
 
     <OrmRealDBName("Ns_Code")>
-    Public Overridable Property Ns_Code(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String Implements I_STOCK_ITEMS.Ns_Code
+    Public Overridable Property Ns_Code(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String
         Get
             Return GetFieldValue(Of String)(DataTableName, ColumnNames.NS_CODE)
         End Get
@@ -114,14 +146,30 @@ Public Class D_STOCK_ITEMS
             SetFieldValue(value, DataTableName, ColumnNames.NS_CODE, param, raiseDataChange, isFromUser)
         End Set
     End Property
+    Private Property I_STOCK_ITEMS_Ns_Code As String Implements I_STOCK_ITEMS.Ns_Code
+        Get
+            Return Ns_Code()
+        End Get
+        Set(value As String)
+            Ns_Code() = value
+        End Set
+    End Property
 
     <OrmRealDBName("Ns_Number")>
-    Public Overridable Property Ns_Number(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String Implements I_STOCK_ITEMS.Ns_Number
+    Public Overridable Property Ns_Number(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String
         Get
             Return GetFieldValue(Of String)(DataTableName, ColumnNames.NS_NUMBER)
         End Get
         Set(value As String)
             SetFieldValue(value, DataTableName, ColumnNames.NS_NUMBER, param, raiseDataChange, isFromUser)
+        End Set
+    End Property
+    Private Property I_STOCK_ITEMS_Ns_Number As String Implements I_STOCK_ITEMS.Ns_Number
+        Get
+            Return Ns_Number()
+        End Get
+        Set(value As String)
+            Ns_Number() = value
         End Set
     End Property
 
@@ -130,12 +178,20 @@ Public Class D_STOCK_ITEMS
     ''' down is held only in memory. Neither one updates the other.
     ''' </summary>
     <OrmRealDBName("Use_Serial_Number")>
-    Public Overridable Property Use_Serial_Number(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As Boolean Implements I_STOCK_ITEMS.Use_Serial_Number
+    Public Overridable Property Use_Serial_Number(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As Boolean
         Get
             Return GetFieldValue(Of Boolean)(DataTableName, ColumnNames.USE_SERIAL_NUMBER)
         End Get
         Set(value As Boolean)
             SetFieldValue(value, DataTableName, ColumnNames.USE_SERIAL_NUMBER, param, raiseDataChange, isFromUser)
+        End Set
+    End Property
+    Private Property I_STOCK_ITEMS_Use_Serial_Number As Boolean Implements I_STOCK_ITEMS.Use_Serial_Number
+        Get
+            Return Use_Serial_Number()
+        End Get
+        Set(value As Boolean)
+            Use_Serial_Number() = value
         End Set
     End Property
 
@@ -144,12 +200,20 @@ Public Class D_STOCK_ITEMS
     ''' nothing to that list.
     ''' </summary>
     <OrmRealDBName("Id_Stock_Items_Group_Default")>
-    Public Overridable Property Id_Stock_Items_Group_Default(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As Long Implements I_STOCK_ITEMS.Id_Stock_Items_Group_Default
+    Public Overridable Property Id_Stock_Items_Group_Default(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As Long
         Get
             Return GetFieldValue(Of Long)(DataTableName, ColumnNames.ID_STOCK_ITEMS_GROUP_DEFAULT)
         End Get
         Set(value As Long)
             SetFieldValue(value, DataTableName, ColumnNames.ID_STOCK_ITEMS_GROUP_DEFAULT, param, raiseDataChange, isFromUser)
+        End Set
+    End Property
+    Private Property I_STOCK_ITEMS_Id_Stock_Items_Group_Default As Long Implements I_STOCK_ITEMS.Id_Stock_Items_Group_Default
+        Get
+            Return Id_Stock_Items_Group_Default()
+        End Get
+        Set(value As Long)
+            Id_Stock_Items_Group_Default() = value
         End Set
     End Property
 
@@ -159,12 +223,20 @@ Public Class D_STOCK_ITEMS
     ''' step.
     ''' </summary>
     <OrmRealDBName("Common_Mu_Amount")>
-    Public Overridable Property Common_Mu_Amount(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As Decimal Implements I_STOCK_ITEMS.Common_Mu_Amount
+    Public Overridable Property Common_Mu_Amount(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As Decimal
         Get
             Return GetFieldValue(Of Decimal)(DataTableName, ColumnNames.COMMON_MU_AMOUNT)
         End Get
         Set(value As Decimal)
             SetFieldValue(value, DataTableName, ColumnNames.COMMON_MU_AMOUNT, param, raiseDataChange, isFromUser)
+        End Set
+    End Property
+    Private Property I_STOCK_ITEMS_Common_Mu_Amount As Decimal Implements I_STOCK_ITEMS.Common_Mu_Amount
+        Get
+            Return Common_Mu_Amount()
+        End Get
+        Set(value As Decimal)
+            Common_Mu_Amount() = value
         End Set
     End Property
 
@@ -173,7 +245,7 @@ Public Class D_STOCK_ITEMS
     ''' Managerial_Price.
     ''' </summary>
     <OrmRealDBName("Managerial_Price_Type")>
-    Public Overridable Property Managerial_Price_Type(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As Integer Implements I_STOCK_ITEMS.Managerial_Price_Type
+    Public Overridable Property Managerial_Price_Type(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As Integer
         Get
             Return GetFieldValue(Of Integer)(DataTableName, ColumnNames.MANAGERIAL_PRICE_TYPE)
         End Get
@@ -181,17 +253,33 @@ Public Class D_STOCK_ITEMS
             SetFieldValue(value, DataTableName, ColumnNames.MANAGERIAL_PRICE_TYPE, param, raiseDataChange, isFromUser)
         End Set
     End Property
+    Private Property I_STOCK_ITEMS_Managerial_Price_Type As Integer Implements I_STOCK_ITEMS.Managerial_Price_Type
+        Get
+            Return Managerial_Price_Type()
+        End Get
+        Set(value As Integer)
+            Managerial_Price_Type() = value
+        End Set
+    End Property
 
     ''' <summary>
     ''' This price is stored as given. It is not recalculated when Managerial_Price_Type changes.
     ''' </summary>
     <OrmRealDBName("Managerial_Price")>
-    Public Overridable Property Managerial_Price(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As Decimal Implements I_STOCK_ITEMS.Managerial_Price
+    Public Overridable Property Managerial_Price(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As Decimal
         Get
             Return GetFieldValue(Of Decimal)(DataTableName, ColumnNames.MANAGERIAL_PRICE)
         End Get
         Set(value As Decimal)
             SetFieldValue(value, DataTableName, ColumnNames.MANAGERIAL_PRICE, param, raiseDataChange, isFromUser)
+        End Set
+    End Property
+    Private Property I_STOCK_ITEMS_Managerial_Price As Decimal Implements I_STOCK_ITEMS.Managerial_Price
+        Get
+            Return Managerial_Price()
+        End Get
+        Set(value As Decimal)
+            Managerial_Price() = value
         End Set
     End Property
 
@@ -200,12 +288,20 @@ Public Class D_STOCK_ITEMS
     ''' separate in-memory value, and setting one leaves the other unchanged.
     ''' </summary>
     <OrmRealDBName("Vat_Rate")>
-    Public Overridable Property Vat_Rate(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As eVATRatesSYSType Implements I_STOCK_ITEMS.Vat_Rate
+    Public Overridable Property Vat_Rate(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As eVATRatesSYSType
         Get
             Return GetFieldValue(Of eVATRatesSYSType)(DataTableName, ColumnNames.VAT_RATE)
         End Get
         Set(value As eVATRatesSYSType)
             SetFieldValue(value, DataTableName, ColumnNames.VAT_RATE, param, raiseDataChange, isFromUser)
+        End Set
+    End Property
+    Private Property I_STOCK_ITEMS_Vat_Rate As eVATRatesSYSType Implements I_STOCK_ITEMS.Vat_Rate
+        Get
+            Return Vat_Rate()
+        End Get
+        Set(value As eVATRatesSYSType)
+            Vat_Rate() = value
         End Set
     End Property
 
@@ -214,12 +310,20 @@ Public Class D_STOCK_ITEMS
     ''' class; each changes only when assigned.
     ''' </summary>
     <OrmRealDBName("Date_Add")>
-    Public Overridable Property Date_Add(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As Date Implements I_STOCK_ITEMS.Date_Add
+    Public Overridable Property Date_Add(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As Date
         Get
             Return GetFieldValue(Of Date)(DataTableName, ColumnNames.DATE_ADD)
         End Get
         Set(value As Date)
             SetFieldValue(value, DataTableName, ColumnNames.DATE_ADD, param, raiseDataChange, isFromUser)
+        End Set
+    End Property
+    Private Property I_STOCK_ITEMS_Date_Add As Date Implements I_STOCK_ITEMS.Date_Add
+        Get
+            Return Date_Add()
+        End Get
+        Set(value As Date)
+            Date_Add() = value
         End Set
     End Property
 
@@ -228,12 +332,20 @@ Public Class D_STOCK_ITEMS
     ''' StockItemMeasureUnits are neither read nor updated when it is set.
     ''' </summary>
     <OrmRealDBName("Measure_Units_Default_Name")>
-    Public Overridable Property Measure_Units_Default_Name(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String Implements I_STOCK_ITEMS.Measure_Units_Default_Name
+    Public Overridable Property Measure_Units_Default_Name(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String
         Get
             Return GetFieldValue(Of String)(DataTableName, ColumnNames.MEASURE_UNITS_DEFAULT_NAME)
         End Get
         Set(value As String)
             SetFieldValue(value, DataTableName, ColumnNames.MEASURE_UNITS_DEFAULT_NAME, param, raiseDataChange, isFromUser)
+        End Set
+    End Property
+    Private Property I_STOCK_ITEMS_Measure_Units_Default_Name As String Implements I_STOCK_ITEMS.Measure_Units_Default_Name
+        Get
+            Return Measure_Units_Default_Name()
+        End Get
+        Set(value As String)
+            Measure_Units_Default_Name() = value
         End Set
     End Property
 
@@ -242,7 +354,7 @@ Public Class D_STOCK_ITEMS
     ''' this class.
     ''' </summary>
     <OrmRealDBName("Info")>
-    Public Overridable Property Info(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String Implements I_STOCK_ITEMS.Info
+    Public Overridable Property Info(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String
         Get
             Return GetFieldValue(Of String)(DataTableName, ColumnNames.INFO)
         End Get
@@ -250,17 +362,33 @@ Public Class D_STOCK_ITEMS
             SetFieldValue(value, DataTableName, ColumnNames.INFO, param, raiseDataChange, isFromUser)
         End Set
     End Property
+    Private Property I_STOCK_ITEMS_Info As String Implements I_STOCK_ITEMS.Info
+        Get
+            Return Info()
+        End Get
+        Set(value As String)
+            Info() = value
+        End Set
+    End Property
 
     ''' <summary>
     ''' This maps to ID_DEFAULT_IMAGE. IMAGE_DEFAULT is a different column and is not touched here.
     ''' </summary>
     <OrmRealDBName("Id_Default_Image")>
-    Public Overridable Property Id_Default_Image(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As Long Implements I_STOCK_ITEMS.Id_Default_Image
+    Public Overridable Property Id_Default_Image(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As Long
         Get
             Return GetFieldValue(Of Long)(DataTableName, ColumnNames.ID_DEFAULT_IMAGE)
         End Get
         Set(value As Long)
             SetFieldValue(value, DataTableName, ColumnNames.ID_DEFAULT_IMAGE, param, raiseDataChange, isFromUser)
+        End Set
+    End Property
+    Private Property I_STOCK_ITEMS_Id_Default_Image As Long Implements I_STOCK_ITEMS.Id_Default_Image
+        Get
+            Return Id_Default_Image()
+        End Get
+        Set(value As Long)
+            Id_Default_Image() = value
         End Set
     End Property
 
@@ -269,7 +397,7 @@ Public Class D_STOCK_ITEMS
     ''' nor StockItemCodes is updated from them.
     ''' </summary>
     <OrmRealDBName("Product_Code")>
-    Public Overridable Property Product_Code(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String Implements I_STOCK_ITEMS.Product_Code
+    Public Overridable Property Product_Code(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String
         Get
             Return GetFieldValue(Of String)(DataTableName, ColumnNames.PRODUCT_CODE)
         End Get
@@ -277,12 +405,20 @@ Public Class D_STOCK_ITEMS
             SetFieldValue(value, DataTableName, ColumnNames.PRODUCT_CODE, param, raiseDataChange, isFromUser)
         End Set
     End Property
+    Private Property I_STOCK_ITEMS_Product_Code As String Implements I_STOCK_ITEMS.Product_Code
+        Get
+            Return Product_Code()
+        End Get
+        Set(value As String)
+            Product_Code() = value
+        End Set
+    End Property
 
     ''' <summary>
     ''' The code type is free text, and nothing here checks it against Product_Code.
     ''' </summary>
     <OrmRealDBName("Product_Code_Type")>
-    Public Overridable Property Product_Code_Type(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String Implements I_STOCK_ITEMS.Product_Code_Type
+    Public Overridable Property Product_Code_Type(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String
         Get
             Return GetFieldValue(Of String)(DataTableName, ColumnNames.PRODUCT_CODE_TYPE)
         End Get
@@ -290,17 +426,33 @@ Public Class D_STOCK_ITEMS
             SetFieldValue(value, DataTableName, ColumnNames.PRODUCT_CODE_TYPE, param, raiseDataChange, isFromUser)
         End Set
     End Property
+    Private Property I_STOCK_ITEMS_Product_Code_Type As String Implements I_STOCK_ITEMS.Product_Code_Type
+        Get
+            Return Product_Code_Type()
+        End Get
+        Set(value As String)
+            Product_Code_Type() = value
+        End Set
+    End Property
 
     ''' <summary>
     ''' Stored as Long, so a PLU with leading zeros loses them.
     ''' </summary>
     <OrmRealDBName("Plu")>
-    Public Overridable Property Plu(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As Long Implements I_STOCK_ITEMS.Plu
+    Public Overridable Property Plu(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As Long
         Get
             Return GetFieldValue(Of Long)(DataTableName, ColumnNames.PLU)
         End Get
         Set(value As Long)
             SetFieldValue(value, DataTableName, ColumnNames.PLU, param, raiseDataChange, isFromUser)
+        End Set
+    End Property
+    Private Property I_STOCK_ITEMS_Plu As Long Implements I_STOCK_ITEMS.Plu
+        Get
+            Return Plu()
+        End Get
+        Set(value As Long)
+            Plu() = value
         End Set
     End Property
 
@@ -310,7 +462,7 @@ Public Class D_STOCK_ITEMS
     ''' half leaves the other as it was.
     ''' </summary>
     <OrmRealDBName("Account_Stock_Syn")>
-    Public Overridable Property Account_Stock_Syn(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String Implements I_STOCK_ITEMS.Account_Stock_Syn
+    Public Overridable Property Account_Stock_Syn(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String
         Get
             Return GetFieldValue(Of String)(DataTableName, ColumnNames.ACCOUNT_STOCK_SYN)
         End Get
@@ -318,9 +470,17 @@ Public Class D_STOCK_ITEMS
             SetFieldValue(value, DataTableName, ColumnNames.ACCOUNT_STOCK_SYN, param, raiseDataChange, isFromUser)
         End Set
     End Property
+    Private Property I_STOCK_ITEMS_Account_Stock_Syn As String Implements I_STOCK_ITEMS.Account_Stock_Syn
+        Get
+            Return Account_Stock_Syn()
+        End Get
+        Set(value As String)
+            Account_Stock_Syn() = value
+        End Set
+    End Property
 
     <OrmRealDBName("Account_Stock_Anl")>
-    Public Overridable Property Account_Stock_Anl(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String Implements I_STOCK_ITEMS.Account_Stock_Anl
+    Public Overridable Property Account_Stock_Anl(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String
         Get
             Return GetFieldValue(Of String)(DataTableName, ColumnNames.ACCOUNT_STOCK_ANL)
         End Get
@@ -328,9 +488,17 @@ Public Class D_STOCK_ITEMS
             SetFieldValue(value, DataTableName, ColumnNames.ACCOUNT_STOCK_ANL, param, raiseDataChange, isFromUser)
         End Set
     End Property
+    Private Property I_STOCK_ITEMS_Account_Stock_Anl As String Implements I_STOCK_ITEMS.Account_Stock_Anl
+        Get
+            Return Account_Stock_Anl()
+        End Get
+        Set(value As String)
+            Account_Stock_Anl() = value
+        End Set
+    End Property
 
     <OrmRealDBName("Account_Issue_Syn")>
-    Public Overridable Property Account_Issue_Syn(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String Implements I_STOCK_ITEMS.Account_Issue_Syn
+    Public Overridable Property Account_Issue_Syn(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String
         Get
             Return GetFieldValue(Of String)(DataTableName, ColumnNames.ACCOUNT_ISSUE_SYN)
         End Get
@@ -338,14 +506,30 @@ Public Class D_STOCK_ITEMS
             SetFieldValue(value, DataTableName, ColumnNames.ACCOUNT_ISSUE_SYN, param, raiseDataChange, isFromUser)
         End Set
     End Property
+    Private Property I_STOCK_ITEMS_Account_Issue_Syn As String Implements I_STOCK_ITEMS.Account_Issue_Syn
+        Get
+            Return Account_Issue_Syn()
+        End Get
+        Set(value As String)
+            Account_Issue_Syn() = value
+        End Set
+    End Property
 
     <OrmRealDBName("Account_Issue_Anl")>
-    Public Overridable Property Account_Issue_Anl(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String Implements I_STOCK_ITEMS.Account_Issue_Anl
+    Public Overridable Property Account_Issue_Anl(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String
         Get
             Return GetFieldValue(Of String)(DataTableName, ColumnNames.ACCOUNT_ISSUE_ANL)
         End Get
         Set(value As String)
             SetFieldValue(value, DataTableName, ColumnNames.ACCOUNT_ISSUE_ANL, param, raiseDataChange, isFromUser)
+        End Set
+    End Property
+    Private Property I_STOCK_ITEMS_Account_Issue_Anl As String Implements I_STOCK_ITEMS.Account_Issue_Anl
+        Get
+            Return Account_Issue_Anl()
+        End Get
+        Set(value As String)
+            Account_Issue_Anl() = value
         End Set
     End Property
 
@@ -354,7 +538,7 @@ Public Class D_STOCK_ITEMS
     ''' must use this exact spelling.
     ''' </summary>
     <OrmRealDBName("Account_Recive_Syn")>
-    Public Overridable Property Account_Recive_Syn(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String Implements I_STOCK_ITEMS.Account_Recive_Syn
+    Public Overridable Property Account_Recive_Syn(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String
         Get
             Return GetFieldValue(Of String)(DataTableName, ColumnNames.ACCOUNT_RECIVE_SYN)
         End Get
@@ -362,9 +546,17 @@ Public Class D_STOCK_ITEMS
             SetFieldValue(value, DataTableName, ColumnNames.ACCOUNT_RECIVE_SYN, param, raiseDataChange, isFromUser)
         End Set
     End Property
+    Private Property I_STOCK_ITEMS_Account_Recive_Syn As String Implements I_STOCK_ITEMS.Account_Recive_Syn
+        Get
+            Return Account_Recive_Syn()
+        End Get
+        Set(value As String)
+            Account_Recive_Syn() = value
+        End Set
+    End Property
 
     <OrmRealDBName("Account_Recive_Anl")>
-    Public Overridable Property Account_Recive_Anl(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String Implements I_STOCK_ITEMS.Account_Recive_Anl
+    Public Overridable Property Account_Recive_Anl(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String
         Get
             Return GetFieldValue(Of String)(DataTableName, ColumnNames.ACCOUNT_RECIVE_ANL)
         End Get
@@ -372,9 +564,17 @@ Public Class D_STOCK_ITEMS
             SetFieldValue(value, DataTableName, ColumnNames.ACCOUNT_RECIVE_ANL, param, raiseDataChange, isFromUser)
         End Set
     End Property
+    Private Property I_STOCK_ITEMS_Account_Recive_Anl As String Implements I_STOCK_ITEMS.Account_Recive_Anl
+        Get
+            Return Account_Recive_Anl()
+        End Get
+        Set(value As String)
+            Account_Recive_Anl() = value
+        End Set
+    End Property
 
     <OrmRealDBName("Account_Profit_Syn")>
-    Public Overridable Property Account_Profit_Syn(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String Implements I_STOCK_ITEMS.Account_Profit_Syn
+    Public Overridable Property Account_Profit_Syn(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String
         Get
             Return GetFieldValue(Of String)(DataTableName, ColumnNames.ACCOUNT_PROFIT_SYN)
         End Get
@@ -382,14 +582,30 @@ Public Class D_STOCK_ITEMS
             SetFieldValue(value, DataTableName, ColumnNames.ACCOUNT_PROFIT_SYN, param, raiseDataChange, isFromUser)
         End Set
     End Property
+    Private Property I_STOCK_ITEMS_Account_Profit_Syn As String Implements I_STOCK_ITEMS.Account_Profit_Syn
+        Get
+            Return Account_Profit_Syn()
+        End Get
+        Set(value As String)
+            Account_Profit_Syn() = value
+        End Set
+    End Property
 
     <OrmRealDBName("Account_Profit_Anl")>
-    Public Overridable Property Account_Profit_Anl(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String Implements I_STOCK_ITEMS.Account_Profit_Anl
+    Public Overridable Property Account_Profit_Anl(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String
         Get
             Return GetFieldValue(Of String)(DataTableName, ColumnNames.ACCOUNT_PROFIT_ANL)
         End Get
         Set(value As String)
             SetFieldValue(value, DataTableName, ColumnNames.ACCOUNT_PROFIT_ANL, param, raiseDataChange, isFromUser)
+        End Set
+    End Property
+    Private Property I_STOCK_ITEMS_Account_Profit_Anl As String Implements I_STOCK_ITEMS.Account_Profit_Anl
+        Get
+            Return Account_Profit_Anl()
+        End Get
+        Set(value As String)
+            Account_Profit_Anl() = value
         End Set
     End Property
 
@@ -399,12 +615,20 @@ Public Class D_STOCK_ITEMS
     ''' stored.
     ''' </summary>
     <OrmRealDBName("Default_Price")>
-    Public Overridable Property Default_Price(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As Decimal Implements I_STOCK_ITEMS.Default_Price
+    Public Overridable Property Default_Price(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As Decimal
         Get
             Return GetFieldValue(Of Decimal)(DataTableName, ColumnNames.DEFAULT_PRICE)
         End Get
         Set(value As Decimal)
             SetFieldValue(value, DataTableName, ColumnNames.DEFAULT_PRICE, param, raiseDataChange, isFromUser)
+        End Set
+    End Property
+    Private Property I_STOCK_ITEMS_Default_Price As Decimal Implements I_STOCK_ITEMS.Default_Price
+        Get
+            Return Default_Price()
+        End Get
+        Set(value As Decimal)
+            Default_Price() = value
         End Set
     End Property
 
@@ -413,7 +637,7 @@ Public Class D_STOCK_ITEMS
     ''' columns. None is computed from another here.
     ''' </summary>
     <OrmRealDBName("Ist_Code")>
-    Public Overridable Property Ist_Code(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String Implements I_STOCK_ITEMS.Ist_Code
+    Public Overridable Property Ist_Code(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String
         Get
             Return GetFieldValue(Of String)(DataTableName, ColumnNames.IST_CODE)
         End Get
@@ -421,9 +645,17 @@ Public Class D_STOCK_ITEMS
             SetFieldValue(value, DataTableName, ColumnNames.IST_CODE, param, raiseDataChange, isFromUser)
         End Set
     End Property
+    Private Property I_STOCK_ITEMS_Ist_Code As String Implements I_STOCK_ITEMS.Ist_Code
+        Get
+            Return Ist_Code()
+        End Get
+        Set(value As String)
+            Ist_Code() = value
+        End Set
+    End Property
 
     <OrmRealDBName("Ist_Dmj")>
-    Public Overridable Property Ist_Dmj(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As Decimal Implements I_STOCK_ITEMS.Ist_Dmj
+    Public Overridable Property Ist_Dmj(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As Decimal
         Get
             Return GetFieldValue(Of Decimal)(DataTableName, ColumnNames.IST_DMJ)
         End Get
@@ -431,12 +663,20 @@ Public Class D_STOCK_ITEMS
             SetFieldValue(value, DataTableName, ColumnNames.IST_DMJ, param, raiseDataChange, isFromUser)
         End Set
     End Property
+    Private Property I_STOCK_ITEMS_Ist_Dmj As Decimal Implements I_STOCK_ITEMS.Ist_Dmj
+        Get
+            Return Ist_Dmj()
+        End Get
+        Set(value As Decimal)
+            Ist_Dmj() = value
+        End Set
+    End Property
 
     ''' <summary>
     ''' Ist_Weight and Weight are separate columns. Setting one leaves the other unchanged.
     ''' </summary>
     <OrmRealDBName("Ist_Weight")>
-    Public Overridable Property Ist_Weight(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As Decimal Implements I_STOCK_ITEMS.Ist_Weight
+    Public Overridable Property Ist_Weight(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As Decimal
         Get
             Return GetFieldValue(Of Decimal)(DataTableName, ColumnNames.IST_WEIGHT)
         End Get
@@ -444,14 +684,30 @@ Public Class D_STOCK_ITEMS
             SetFieldValue(value, DataTableName, ColumnNames.IST_WEIGHT, param, raiseDataChange, isFromUser)
         End Set
     End Property
+    Private Property I_STOCK_ITEMS_Ist_Weight As Decimal Implements I_STOCK_ITEMS.Ist_Weight
+        Get
+            Return Ist_Weight()
+        End Get
+        Set(value As Decimal)
+            Ist_Weight() = value
+        End Set
+    End Property
 
     <OrmRealDBName("Ist_Description")>
-    Public Overridable Property Ist_Description(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String Implements I_STOCK_ITEMS.Ist_Description
+    Public Overridable Property Ist_Description(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String
         Get
             Return GetFieldValue(Of String)(DataTableName, ColumnNames.IST_DESCRIPTION)
         End Get
         Set(value As String)
             SetFieldValue(value, DataTableName, ColumnNames.IST_DESCRIPTION, param, raiseDataChange, isFromUser)
+        End Set
+    End Property
+    Private Property I_STOCK_ITEMS_Ist_Description As String Implements I_STOCK_ITEMS.Ist_Description
+        Get
+            Return Ist_Description()
+        End Get
+        Set(value As String)
+            Ist_Description() = value
         End Set
     End Property
 
@@ -460,12 +716,20 @@ Public Class D_STOCK_ITEMS
     ''' with StockItemPartners.
     ''' </summary>
     <OrmRealDBName("Supplier_Codes")>
-    Public Overridable Property Supplier_Codes(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String Implements I_STOCK_ITEMS.Supplier_Codes
+    Public Overridable Property Supplier_Codes(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String
         Get
             Return GetFieldValue(Of String)(DataTableName, ColumnNames.SUPPLIER_CODES)
         End Get
         Set(value As String)
             SetFieldValue(value, DataTableName, ColumnNames.SUPPLIER_CODES, param, raiseDataChange, isFromUser)
+        End Set
+    End Property
+    Private Property I_STOCK_ITEMS_Supplier_Codes As String Implements I_STOCK_ITEMS.Supplier_Codes
+        Get
+            Return Supplier_Codes()
+        End Get
+        Set(value As String)
+            Supplier_Codes() = value
         End Set
     End Property
 
@@ -474,7 +738,7 @@ Public Class D_STOCK_ITEMS
     ''' computed from the rate and the weight here, so each must be set on its own.
     ''' </summary>
     <OrmRealDBName("Recycle_Rate_Per_Kg")>
-    Public Overridable Property Recycle_Rate_Per_Kg(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As Decimal Implements I_STOCK_ITEMS.Recycle_Rate_Per_Kg
+    Public Overridable Property Recycle_Rate_Per_Kg(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As Decimal
         Get
             Return GetFieldValue(Of Decimal)(DataTableName, ColumnNames.RECYCLE_RATE_PER_KG)
         End Get
@@ -482,9 +746,17 @@ Public Class D_STOCK_ITEMS
             SetFieldValue(value, DataTableName, ColumnNames.RECYCLE_RATE_PER_KG, param, raiseDataChange, isFromUser)
         End Set
     End Property
+    Private Property I_STOCK_ITEMS_Recycle_Rate_Per_Kg As Decimal Implements I_STOCK_ITEMS.Recycle_Rate_Per_Kg
+        Get
+            Return Recycle_Rate_Per_Kg()
+        End Get
+        Set(value As Decimal)
+            Recycle_Rate_Per_Kg() = value
+        End Set
+    End Property
 
     <OrmRealDBName("Recycle_Tax")>
-    Public Overridable Property Recycle_Tax(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As Decimal Implements I_STOCK_ITEMS.Recycle_Tax
+    Public Overridable Property Recycle_Tax(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As Decimal
         Get
             Return GetFieldValue(Of Decimal)(DataTableName, ColumnNames.RECYCLE_TAX)
         End Get
@@ -492,9 +764,17 @@ Public Class D_STOCK_ITEMS
             SetFieldValue(value, DataTableName, ColumnNames.RECYCLE_TAX, param, raiseDataChange, isFromUser)
         End Set
     End Property
+    Private Property I_STOCK_ITEMS_Recycle_Tax As Decimal Implements I_STOCK_ITEMS.Recycle_Tax
+        Get
+            Return Recycle_Tax()
+        End Get
+        Set(value As Decimal)
+            Recycle_Tax() = value
+        End Set
+    End Property
 
     <OrmRealDBName("Weight")>
-    Public Overridable Property Weight(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As Decimal Implements I_STOCK_ITEMS.Weight
+    Public Overridable Property Weight(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As Decimal
         Get
             Return GetFieldValue(Of Decimal)(DataTableName, ColumnNames.WEIGHT)
         End Get
@@ -502,17 +782,33 @@ Public Class D_STOCK_ITEMS
             SetFieldValue(value, DataTableName, ColumnNames.WEIGHT, param, raiseDataChange, isFromUser)
         End Set
     End Property
+    Private Property I_STOCK_ITEMS_Weight As Decimal Implements I_STOCK_ITEMS.Weight
+        Get
+            Return Weight()
+        End Get
+        Set(value As Decimal)
+            Weight() = value
+        End Set
+    End Property
 
     ''' <summary>
     ''' Stored as Integer. No range or enum check is applied here.
     ''' </summary>
     <OrmRealDBName("Transfer_Of_Tax_Liability")>
-    Public Overridable Property Transfer_Of_Tax_Liability(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As Integer Implements I_STOCK_ITEMS.Transfer_Of_Tax_Liability
+    Public Overridable Property Transfer_Of_Tax_Liability(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As Integer
         Get
             Return GetFieldValue(Of Integer)(DataTableName, ColumnNames.TRANSFER_OF_TAX_LIABILITY)
         End Get
         Set(value As Integer)
             SetFieldValue(value, DataTableName, ColumnNames.TRANSFER_OF_TAX_LIABILITY, param, raiseDataChange, isFromUser)
+        End Set
+    End Property
+    Private Property I_STOCK_ITEMS_Transfer_Of_Tax_Liability As Integer Implements I_STOCK_ITEMS.Transfer_Of_Tax_Liability
+        Get
+            Return Transfer_Of_Tax_Liability()
+        End Get
+        Set(value As Integer)
+            Transfer_Of_Tax_Liability() = value
         End Set
     End Property
 
@@ -521,12 +817,20 @@ Public Class D_STOCK_ITEMS
     ''' side requires updating the Implements clause.
     ''' </summary>
     <OrmRealDBName("Id_Partner_Device")>
-    Public Overridable Property Id_Partner_Device(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As Long Implements I_STOCK_ITEMS.Partner_IdRecord
+    Public Overridable Property Id_Partner_Device(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As Long
         Get
             Return GetFieldValue(Of Long)(DataTableName, ColumnNames.ID_PARTNER_DEVICE)
         End Get
         Set(value As Long)
             SetFieldValue(value, DataTableName, ColumnNames.ID_PARTNER_DEVICE, param, raiseDataChange, isFromUser)
+        End Set
+    End Property
+    Private Property I_STOCK_ITEMS_Partner_IdRecord As Long Implements I_STOCK_ITEMS.Partner_IdRecord
+        Get
+            Return Id_Partner_Device()
+        End Get
+        Set(value As Long)
+            Id_Partner_Device() = value
         End Set
     End Property
 
@@ -535,7 +839,7 @@ Public Class D_STOCK_ITEMS
     ''' None of them is validated against another here.
     ''' </summary>
     <OrmRealDBName("Serial_Number_Device")>
-    Public Overridable Property Serial_Number_Device(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String Implements I_STOCK_ITEMS.Serial_Number_Device
+    Public Overridable Property Serial_Number_Device(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String
         Get
             Return GetFieldValue(Of String)(DataTableName, ColumnNames.SERIAL_NUMBER_DEVICE)
         End Get
@@ -543,15 +847,31 @@ Public Class D_STOCK_ITEMS
             SetFieldValue(value, DataTableName, ColumnNames.SERIAL_NUMBER_DEVICE, param, raiseDataChange, isFromUser)
         End Set
     End Property
+    Private Property I_STOCK_ITEMS_Serial_Number_Device As String Implements I_STOCK_ITEMS.Serial_Number_Device
+        Get
+            Return Serial_Number_Device()
+        End Get
+        Set(value As String)
+            Serial_Number_Device() = value
+        End Set
+    End Property
 
 
     <OrmRealDBName("Location_Device")>
-    Public Overridable Property Location_Device(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String Implements I_STOCK_ITEMS.Location_Device
+    Public Overridable Property Location_Device(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String
         Get
             Return GetFieldValue(Of String)(DataTableName, ColumnNames.LOCATION_DEVICE)
         End Get
         Set(value As String)
             SetFieldValue(value, DataTableName, ColumnNames.LOCATION_DEVICE, param, raiseDataChange, isFromUser)
+        End Set
+    End Property
+    Private Property I_STOCK_ITEMS_Location_Device As String Implements I_STOCK_ITEMS.Location_Device
+        Get
+            Return Location_Device()
+        End Get
+        Set(value As String)
+            Location_Device() = value
         End Set
     End Property
 
@@ -560,7 +880,7 @@ Public Class D_STOCK_ITEMS
     ''' This stores the partner name as text. It is not looked up from Id_Partner_Device.
     ''' </summary>
     <OrmRealDBName("Partner_Name")>
-    Public Overridable Property Partner_Name(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String Implements I_STOCK_ITEMS.Partner_Name
+    Public Overridable Property Partner_Name(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String
         Get
             Return GetFieldValue(Of String)(DataTableName, ColumnNames.PARTNER_NAME)
         End Get
@@ -568,9 +888,17 @@ Public Class D_STOCK_ITEMS
             SetFieldValue(value, DataTableName, ColumnNames.PARTNER_NAME, param, raiseDataChange, isFromUser)
         End Set
     End Property
+    Private Property I_STOCK_ITEMS_Partner_Name As String Implements I_STOCK_ITEMS.Partner_Name
+        Get
+            Return Partner_Name()
+        End Get
+        Set(value As String)
+            Partner_Name() = value
+        End Set
+    End Property
 
     <OrmRealDBName("Common_Mu_Name")>
-    Public Overridable Property Common_Mu_Name(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String Implements I_STOCK_ITEMS.Common_Mu_Name
+    Public Overridable Property Common_Mu_Name(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String
         Get
             Return GetFieldValue(Of String)(DataTableName, ColumnNames.COMMON_MU_NAME)
         End Get
@@ -578,12 +906,20 @@ Public Class D_STOCK_ITEMS
             SetFieldValue(value, DataTableName, ColumnNames.COMMON_MU_NAME, param, raiseDataChange, isFromUser)
         End Set
     End Property
+    Private Property I_STOCK_ITEMS_Common_Mu_Name As String Implements I_STOCK_ITEMS.Common_Mu_Name
+        Get
+            Return Common_Mu_Name()
+        End Get
+        Set(value As String)
+            Common_Mu_Name() = value
+        End Set
+    End Property
 
     ''' <summary>
     ''' Like Default_Price, this is read and written as stored, with no recalculation from Vat_Rate.
     ''' </summary>
     <OrmRealDBName("Default_Price_Vat")>
-    Public Overridable Property Default_Price_Vat(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As Decimal Implements I_STOCK_ITEMS.Default_Price_Vat
+    Public Overridable Property Default_Price_Vat(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As Decimal
         Get
             Return GetFieldValue(Of Decimal)(DataTableName, ColumnNames.DEFAULT_PRICE_VAT)
         End Get
@@ -591,14 +927,30 @@ Public Class D_STOCK_ITEMS
             SetFieldValue(value, DataTableName, ColumnNames.DEFAULT_PRICE_VAT, param, raiseDataChange, isFromUser)
         End Set
     End Property
+    Private Property I_STOCK_ITEMS_Default_Price_Vat As Decimal Implements I_STOCK_ITEMS.Default_Price_Vat
+        Get
+            Return Default_Price_Vat()
+        End Get
+        Set(value As Decimal)
+            Default_Price_Vat() = value
+        End Set
+    End Property
 
     <OrmRealDBName("Partner_Ns_Number")>
-    Public Overridable Property Partner_Ns_Number(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String Implements I_STOCK_ITEMS.Partner_Ns_Number
+    Public Overridable Property Partner_Ns_Number(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String
         Get
             Return GetFieldValue(Of String)(DataTableName, ColumnNames.PARTNER_NS_NUMBER)
         End Get
         Set(value As String)
             SetFieldValue(value, DataTableName, ColumnNames.PARTNER_NS_NUMBER, param, raiseDataChange, isFromUser)
+        End Set
+    End Property
+    Private Property I_STOCK_ITEMS_Partner_Ns_Number As String Implements I_STOCK_ITEMS.Partner_Ns_Number
+        Get
+            Return Partner_Ns_Number()
+        End Get
+        Set(value As String)
+            Partner_Ns_Number() = value
         End Set
     End Property
 
@@ -609,7 +961,7 @@ Public Class D_STOCK_ITEMS
     ''' given rather than looked up.
     ''' </summary>
     <OrmRealDBName("Id_Iatree_1_Name")>
-    Public Overridable Property Id_Iatree_1_Name(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String Implements I_STOCK_ITEMS.Ia_Name_1
+    Public Overridable Property Id_Iatree_1_Name(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String
         Get
             Return GetFieldValue(Of String)(DataTableName, ColumnNames.ID_IATREE_1_NAME)
         End Get
@@ -617,9 +969,17 @@ Public Class D_STOCK_ITEMS
             SetFieldValue(value, DataTableName, ColumnNames.ID_IATREE_1_NAME, param, raiseDataChange, isFromUser)
         End Set
     End Property
+    Private Property I_STOCK_ITEMS_Ia_Name_1 As String Implements I_STOCK_ITEMS.Ia_Name_1
+        Get
+            Return Id_Iatree_1_Name()
+        End Get
+        Set(value As String)
+            Id_Iatree_1_Name() = value
+        End Set
+    End Property
 
     <OrmRealDBName("Id_Iatree_2_Name")>
-    Public Overridable Property Id_Iatree_2_Name(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String Implements I_STOCK_ITEMS.Ia_Name_2
+    Public Overridable Property Id_Iatree_2_Name(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String
         Get
             Return GetFieldValue(Of String)(DataTableName, ColumnNames.ID_IATREE_2_NAME)
         End Get
@@ -627,10 +987,18 @@ Public Class D_STOCK_ITEMS
             SetFieldValue(value, DataTableName, ColumnNames.ID_IATREE_2_NAME, param, raiseDataChange, isFromUser)
         End Set
     End Property
+    Private Property I_STOCK_ITEMS_Ia_Name_2 As String Implements I_STOCK_ITEMS.Ia_Name_2
+        Get
+            Return Id_Iatree_2_Name()
+        End Get
+        Set(value As String)
+            Id_Iatree_2_Name() = value
+        End Set
+    End Property
 
 
     <OrmRealDBName("Id_Iatree_3_Name")>
-    Public Overridable Property Id_Iatree_3_Name(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String Implements I_STOCK_ITEMS.Ia_Name_3
+    Public Overridable Property Id_Iatree_3_Name(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String
         Get
             Return GetFieldValue(Of String)(DataTableName, ColumnNames.ID_IATREE_3_NAME)
         End Get
@@ -638,10 +1006,18 @@ Public Class D_STOCK_ITEMS
             SetFieldValue(value, DataTableName, ColumnNames.ID_IATREE_3_NAME, param, raiseDataChange, isFromUser)
         End Set
     End Property
+    Private Property I_STOCK_ITEMS_Ia_Name_3 As String Implements I_STOCK_ITEMS.Ia_Name_3
+        Get
+            Return Id_Iatree_3_Name()
+        End Get
+        Set(value As String)
+            Id_Iatree_3_Name() = value
+        End Set
+    End Property
 
 
     <OrmRealDBName("Id_Iatree_4_Name")>
-    Public Overridable Property Id_Iatree_4_Name(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String Implements I_STOCK_ITEMS.Ia_Name_4
+    Public Overridable Property Id_Iatree_4_Name(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String
         Get
             Return GetFieldValue(Of String)(DataTableName, ColumnNames.ID_IATREE_4_NAME)
         End Get
@@ -649,9 +1025,17 @@ Public Class D_STOCK_ITEMS
             SetFieldValue(value, DataTableName, ColumnNames.ID_IATREE_4_NAME, param, raiseDataChange, isFromUser)
         End Set
     End Property
+    Private Property I_STOCK_ITEMS_Ia_Name_4 As String Implements I_STOCK_ITEMS.Ia_Name_4
+        Get
+            Return Id_Iatree_4_Name()
+        End Get
+        Set(value As String)
+            Id_Iatree_4_Name() = value
+        End Set
+    End Property
 
     <OrmRealDBName("Id_Iatree_5_Name")>
-    Public Overridable Property Id_Iatree_5_Name(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String Implements I_STOCK_ITEMS.Ia_Name_5
+    Public Overridable Property Id_Iatree_5_Name(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String
         Get
             Return GetFieldValue(Of String)(DataTableName, ColumnNames.ID_IATREE_5_NAME)
         End Get
@@ -659,14 +1043,30 @@ Public Class D_STOCK_ITEMS
             SetFieldValue(value, DataTableName, ColumnNames.ID_IATREE_5_NAME, param, raiseDataChange, isFromUser)
         End Set
     End Property
+    Private Property I_STOCK_ITEMS_Ia_Name_5 As String Implements I_STOCK_ITEMS.Ia_Name_5
+        Get
+            Return Id_Iatree_5_Name()
+        End Get
+        Set(value As String)
+            Id_Iatree_5_Name() = value
+        End Set
+    End Property
 
     <OrmRealDBName("Id_Iatree_6_Name")>
-    Public Overridable Property Id_Iatree_6_Name(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String Implements I_STOCK_ITEMS.Ia_Name_6
+    Public Overridable Property Id_Iatree_6_Name(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String
         Get
             Return GetFieldValue(Of String)(DataTableName, ColumnNames.ID_IATREE_6_NAME)
         End Get
         Set(value As String)
             SetFieldValue(value, DataTableName, ColumnNames.ID_IATREE_6_NAME, param, raiseDataChange, isFromUser)
+        End Set
+    End Property
+    Private Property I_STOCK_ITEMS_Ia_Name_6 As String Implements I_STOCK_ITEMS.Ia_Name_6
+        Get
+            Return Id_Iatree_6_Name()
+        End Get
+        Set(value As String)
+            Id_Iatree_6_Name() = value
         End Set
     End Property
 
@@ -675,7 +1075,7 @@ Public Class D_STOCK_ITEMS
     ''' here, and none of the three is derived from another.
     ''' </summary>
     <OrmRealDBName("Ist_Country_Code")>
-    Public Overridable Property Ist_Country_Code(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String Implements I_STOCK_ITEMS.Ist_Country_Code
+    Public Overridable Property Ist_Country_Code(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String
         Get
             Return GetFieldValue(Of String)(DataTableName, ColumnNames.IST_COUNTRY_CODE)
         End Get
@@ -683,12 +1083,20 @@ Public Class D_STOCK_ITEMS
             SetFieldValue(value, DataTableName, ColumnNames.IST_COUNTRY_CODE, param, raiseDataChange, isFromUser)
         End Set
     End Property
+    Private Property I_STOCK_ITEMS_Ist_Country_Code As String Implements I_STOCK_ITEMS.Ist_Country_Code
+        Get
+            Return Ist_Country_Code()
+        End Get
+        Set(value As String)
+            Ist_Country_Code() = value
+        End Set
+    End Property
 
     ''' <summary>
     ''' This is a String in DEFAULT_STOCK. It is neither ID_STOCKS_DEFAULT nor kept in step with it.
     ''' </summary>
     <OrmRealDBName("Default_Stock")>
-    Public Overridable Property Default_Stock(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String Implements I_STOCK_ITEMS.Default_Stock
+    Public Overridable Property Default_Stock(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String
         Get
             Return GetFieldValue(Of String)(DataTableName, ColumnNames.DEFAULT_STOCK)
         End Get
@@ -696,14 +1104,30 @@ Public Class D_STOCK_ITEMS
             SetFieldValue(value, DataTableName, ColumnNames.DEFAULT_STOCK, param, raiseDataChange, isFromUser)
         End Set
     End Property
+    Private Property I_STOCK_ITEMS_Default_Stock As String Implements I_STOCK_ITEMS.Default_Stock
+        Get
+            Return Default_Stock()
+        End Get
+        Set(value As String)
+            Default_Stock() = value
+        End Set
+    End Property
 
     <OrmRealDBName("Ist_Country_Name")>
-    Public Overridable Property Ist_Country_Name(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String Implements I_STOCK_ITEMS.Ist_Country_Name
+    Public Overridable Property Ist_Country_Name(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As String
         Get
             Return GetFieldValue(Of String)(DataTableName, ColumnNames.IST_COUNTRY_NAME)
         End Get
         Set(value As String)
             SetFieldValue(value, DataTableName, ColumnNames.IST_COUNTRY_NAME, param, raiseDataChange, isFromUser)
+        End Set
+    End Property
+    Private Property I_STOCK_ITEMS_Ist_Country_Name As String Implements I_STOCK_ITEMS.Ist_Country_Name
+        Get
+            Return Ist_Country_Name()
+        End Get
+        Set(value As String)
+            Ist_Country_Name() = value
         End Set
     End Property
 
@@ -712,7 +1136,7 @@ Public Class D_STOCK_ITEMS
     ''' computed from the other two in this class.
     ''' </summary>
     <OrmRealDBName("Alcohol_Excise_Tax")>
-    Public Overridable Property Alcohol_Excise_Tax(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As Decimal Implements I_STOCK_ITEMS.Alcohol_Excise_Tax
+    Public Overridable Property Alcohol_Excise_Tax(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As Decimal
         Get
             Return GetFieldValue(Of Decimal)(DataTableName, ColumnNames.ALCOHOL_EXCISE_TAX)
         End Get
@@ -720,9 +1144,17 @@ Public Class D_STOCK_ITEMS
             SetFieldValue(value, DataTableName, ColumnNames.ALCOHOL_EXCISE_TAX, param, raiseDataChange, isFromUser)
         End Set
     End Property
+    Private Property I_STOCK_ITEMS_Alcohol_Excise_Tax As Decimal Implements I_STOCK_ITEMS.Alcohol_Excise_Tax
+        Get
+            Return Alcohol_Excise_Tax()
+        End Get
+        Set(value As Decimal)
+            Alcohol_Excise_Tax() = value
+        End Set
+    End Property
 
     <OrmRealDBName("Alcohol_Volume")>
-    Public Overridable Property Alcohol_Volume(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As Decimal Implements I_STOCK_ITEMS.Alcohol_Volume
+    Public Overridable Property Alcohol_Volume(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As Decimal
         Get
             Return GetFieldValue(Of Decimal)(DataTableName, ColumnNames.ALCOHOL_VOLUME)
         End Get
@@ -730,14 +1162,30 @@ Public Class D_STOCK_ITEMS
             SetFieldValue(value, DataTableName, ColumnNames.ALCOHOL_VOLUME, param, raiseDataChange, isFromUser)
         End Set
     End Property
+    Private Property I_STOCK_ITEMS_Alcohol_Volume As Decimal Implements I_STOCK_ITEMS.Alcohol_Volume
+        Get
+            Return Alcohol_Volume()
+        End Get
+        Set(value As Decimal)
+            Alcohol_Volume() = value
+        End Set
+    End Property
 
     <OrmRealDBName("Alcohol_Percent")>
-    Public Overridable Property Alcohol_Percent(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As Decimal Implements I_STOCK_ITEMS.Alcohol_Percent
+    Public Overridable Property Alcohol_Percent(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, Optional ByVal isFromUser As Boolean = False) As Decimal
         Get
             Return GetFieldValue(Of Decimal)(DataTableName, ColumnNames.ALCOHOL_PERCENT)
         End Get
         Set(value As Decimal)
             SetFieldValue(value, DataTableName, ColumnNames.ALCOHOL_PERCENT, param, raiseDataChange, isFromUser)
+        End Set
+    End Property
+    Private Property I_STOCK_ITEMS_Alcohol_Percent As Decimal Implements I_STOCK_ITEMS.Alcohol_Percent
+        Get
+            Return Alcohol_Percent()
+        End Get
+        Set(value As Decimal)
+            Alcohol_Percent() = value
         End Set
     End Property
 

@@ -221,11 +221,11 @@ Public NotInheritable Class OnixConnector
     End Function
 
     ''' <summary>
-    ''' Error codes below et_FillDateODB_Fail unload the domain. et_OK and codes from
-    ''' et_FillDateODB_Fail upward keep it loaded.
+    ''' Error codes below OpenFirm_CantConnect (the Init_ codes and OnixResolveError) unload the
+    ''' domain. OK and the OpenFirm_ codes keep it loaded.
     ''' </summary>
     Private Sub ConnectDB_UnloadONIXAppDomain(result As ConnectionDBResult)
-        If result.Result <> eErrorType.et_OK AndAlso result.Result < eErrorType.et_FillDateODB_Fail _
+        If result.Result <> eConnectResult.OK AndAlso result.Result < eConnectResult.OpenFirm_CantConnect _
                             Then
             UnloadONIXAppDomain()
         End If

@@ -30,4 +30,6 @@ Public Class StockItemAndServiceAccessory
     Public Property Amount As Decimal Implements IStockItemAndServiceAccessory.Amount
 
     Public Property MeasureUnit As String Implements IStockItemAndServiceAccessory.MeasureUnit
+
+    Public Property StockItemId As Long Implements IStockItemAndServiceAccessory.StockItemId
 End Class

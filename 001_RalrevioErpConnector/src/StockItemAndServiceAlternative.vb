@@ -32,4 +32,6 @@ Public Class StockItemAndServiceAlternative
     Public Property MeasureUnit As String Implements IStockItemAndServiceAlternative.MeasureUnit
 
     Public Property FullExchange As Integer Implements IStockItemAndServiceAlternative.FullExchange
+
+    Public Property StockItemId As Long Implements IStockItemAndServiceAlternative.StockItemId
 End Class

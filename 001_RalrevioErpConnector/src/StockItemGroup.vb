@@ -24,4 +24,6 @@ Public Class StockItemGroup
     Public Property Name As String Implements IStockItemGroup.Name
 
     Public Property IdParent As Long Implements IStockItemGroup.IdParent
+
+    Public Property StockItemId As Long Implements IStockItemGroup.StockItemId
 End Class

@@ -10,4 +10,8 @@ Public Class StockItemParam
     Public Property Value As String Implements IStockItemParam.Value
 
     Public Property MeasureUnit As String Implements IStockItemParam.MeasureUnit
+
+    Public Property StockItemId As Long Implements IStockItemParam.StockItemId
+
+    Public Property Type As eParameterFormat Implements IStockItemParam.Type
 End Class

@@ -263,7 +263,7 @@ Public Class iD_SHARED_ENCLOSURES
     ''' </summary>
     <OrmRealDBName("Name")> _
     Public Overloads Overridable Property Name(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, _
-        Optional ByVal isFromUser As Boolean = False) As String Implements I_iD_SHARED_ENCLOSURES.Name
+        Optional ByVal isFromUser As Boolean = False) As String
         Get
             Return Me.GetFieldValue(Of String)(DataTableName, ColumnNames.NAME)
         End Get
@@ -273,10 +273,18 @@ Public Class iD_SHARED_ENCLOSURES
             Me.SetFieldValue(Of String)(Value, DataTableName, ColumnNames.NAME, param, raiseDataChange, isFromUser)
         End Set
     End Property
+    Private Property I_iD_SHARED_ENCLOSURES_Name As String Implements I_iD_SHARED_ENCLOSURES.Name
+        Get
+            Return Name()
+        End Get
+        Set(value As String)
+            Name() = value
+        End Set
+    End Property
 
     <OrmRealDBName("Description")> _
     Public Overloads Overridable Property Description(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, _
-        Optional ByVal isFromUser As Boolean = False) As String Implements I_iD_SHARED_ENCLOSURES.Description
+        Optional ByVal isFromUser As Boolean = False) As String
         Get
             Return Me.GetFieldValue(Of String)(DataTableName, ColumnNames.DESCRIPTION)
         End Get
@@ -286,6 +294,14 @@ Public Class iD_SHARED_ENCLOSURES
             Me.SetFieldValue(Of String)(Value, DataTableName, ColumnNames.DESCRIPTION, param, raiseDataChange, isFromUser)
         End Set
     End Property
+    Private Property I_iD_SHARED_ENCLOSURES_Description As String Implements I_iD_SHARED_ENCLOSURES.Description
+        Get
+            Return Description()
+        End Get
+        Set(value As String)
+            Description() = value
+        End Set
+    End Property
 
     ''' <summary>
     ''' The extension is stored as given. This property neither adds nor strips a leading dot,
@@ -293,12 +309,20 @@ Public Class iD_SHARED_ENCLOSURES
     ''' </summary>
     <OrmRealDBName("Extension")> _
     Public Overloads Overridable Property Extension(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, _
-        Optional ByVal isFromUser As Boolean = False) As String Implements I_iD_SHARED_ENCLOSURES.Extension
+        Optional ByVal isFromUser As Boolean = False) As String
         Get
             Return Me.GetFieldValue(Of String)(DataTableName, ColumnNames.EXTENSION)
         End Get
         Set(ByVal Value As String)
             Me.SetFieldValue(Of String)(Value, DataTableName, ColumnNames.EXTENSION, param, raiseDataChange, isFromUser)
+        End Set
+    End Property
+    Private Property I_iD_SHARED_ENCLOSURES_Extension As String Implements I_iD_SHARED_ENCLOSURES.Extension
+        Get
+            Return Extension()
+        End Get
+        Set(value As String)
+            Extension() = value
         End Set
     End Property
 
@@ -308,7 +332,7 @@ Public Class iD_SHARED_ENCLOSURES
     ''' </summary>
     <OrmRealDBName("Is_Default")> _
     Public Overloads Overridable Property Is_Default(Optional ByVal param As Object = Nothing, Optional ByVal raiseDataChange As Boolean = True, _
-        Optional ByVal isFromUser As Boolean = False) As Integer Implements I_iD_SHARED_ENCLOSURES.Is_Default
+        Optional ByVal isFromUser As Boolean = False) As Integer
         Get
             Return Me.GetFieldValue(Of Integer)(DataTableName, ColumnNames.IS_DEFAULT)
         End Get
@@ -317,6 +341,14 @@ Public Class iD_SHARED_ENCLOSURES
             ' isFromUser False. Pass False for raiseDataChange to write without raising a data
             ' change.
             Me.SetFieldValue(Of Integer)(Value, DataTableName, ColumnNames.IS_DEFAULT, param, raiseDataChange, isFromUser)
+        End Set
+    End Property
+    Private Property I_iD_SHARED_ENCLOSURES_Is_Default As Integer Implements I_iD_SHARED_ENCLOSURES.Is_Default
+        Get
+            Return Is_Default()
+        End Get
+        Set(value As Integer)
+            Is_Default() = value
         End Set
     End Property
 
