@@ -1,5 +1,5 @@
 using Ralrevio.Esw.DesktopInternal.Sdk.Models;
-using Ralrevio.Esw.DesktopInternal.Sdk.Models.BatchRenameFoldersPrevalidate;
+using static Ralrevio.Esw.DesktopInternal.Sdk.Models.BatchRenameFoldersPrevalidate;
 using Ralrevio.Esw.DesktopInternal.Sdk.Models.Companies;
 using Ralrevio.Esw.DesktopInternal.Sdk.Models.Export;
 using Ralrevio.Esw.DesktopInternal.Sdk.Models.ExportEntities;

@@ -2,7 +2,7 @@ using Azure.Storage.Blobs.Specialized;
 using Ralrevio.Esw.DesktopInternal.Sdk.Enums;
 using Ralrevio.Esw.DesktopInternal.Sdk.Interfaces;
 using Ralrevio.Esw.DesktopInternal.Sdk.Models;
-using Ralrevio.Esw.DesktopInternal.Sdk.Models.BatchRenameFoldersPrevalidate;
+using static Ralrevio.Esw.DesktopInternal.Sdk.Models.BatchRenameFoldersPrevalidate;
 using Ralrevio.Esw.DesktopInternal.Sdk.Models.Item;
 using Ralrevio.Esw.DesktopInternal.Sdk.Options;
 using Ralrevio.Utils;
@@ -152,7 +152,7 @@ namespace Ralrevio.Esw.DesktopInternal.Sdk.Services
             });
 
         /// <inheritdoc />
-        public async Task<(string documentName, Stream documentStream)> DownloadDocumentAsync(long companyId, Guid documentId) =>
+        public async Task<(string Filename, Stream DocumentStream)> DownloadDocumentAsync(long companyId, Guid documentId) =>
             await InvokeWithErrorHandling(async () =>
             {
                 // Document details are fetched first because the download location and credentials

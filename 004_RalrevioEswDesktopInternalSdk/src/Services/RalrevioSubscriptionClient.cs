@@ -1,3 +1,4 @@
+using Ralrevio.Esw.DesktopInternal.Sdk.Models;
 namespace Ralrevio.Esw.DesktopInternal.Sdk.Services;
 
 /// <summary>

@@ -1,3 +1,4 @@
+using Ralrevio.Esw.DesktopInternal.Sdk.Models;
 using System.Net.Http;
 using Version = Ralrevio.Esw.DesktopInternal.Sdk.Models.Version;
 

@@ -16,7 +16,7 @@ namespace Refit.Implementation
     [Preserve]
     [Obfuscation(Exclude=true)]
     [EditorBrowsable(EditorBrowsableState.Never)]
-    static class Generated
+    static class GeneratedRalrevio_Esw_DesktopInternal_Sdk
     {
         /// <summary>
         /// Generated implementation of IApiService. Every member packs its arguments and hands them
