@@ -1,5 +1,5 @@
-using Ralrevio.Identity.Client.Json;
 using System;
+using System.Collections.Generic;
 using System.ComponentModel;
 using System.Linq;
 using System.Net;
@@ -62,9 +62,21 @@ namespace Ralrevio.Identity.Client
                 return new ApiResult<TResult>(response.StatusCode, JsonHelper.Deserialize<TResult>(strData));
             }
 
-            // For other failures the body is read but discarded; only the status is kept and
-            // Errors stays null.
-            return new ApiResult<TResult>(response.StatusCode);
+            // For other failures a body holding a JSON list of errors fills Errors; any other body
+            // is discarded and Errors stays null.
+            return new ApiResult<TResult>(response.StatusCode, DeserializeErrors(strData));
+        }
+
+        private static List<ApiError> DeserializeErrors(string strData)
+        {
+            try
+            {
+                return JsonHelper.Deserialize<List<ApiError>>(strData);
+            }
+            catch (Newtonsoft.Json.JsonException)
+            {
+                return null;
+            }
         }
 
         private static Uri CreateGetUri(Uri baseUri, Object data)
