@@ -30,18 +30,18 @@ namespace Ralrevio.Esw.Base.Domain
         /// <summary>
         /// Default sequence.
         /// </summary>
-        /// <param name="code">Sequence code.</param>
-        /// <param name="patternPrefix">Pattern prefix.</param>
-        /// <param name="name">Sequence name.</param>
-        /// <param name="patternSuffix">Pattern suffix.</param>
-        public DefaultSequenceAttribute(string code, string patternPrefix, string name,  string patternSuffix)
+        /// <param name="ordinalNumber">Sequence code.</param>
+        /// <param name="prefix">Pattern prefix.</param>
+        /// <param name="description">Sequence name.</param>
+        /// <param name="format">Pattern suffix.</param>
+        public DefaultSequenceAttribute(string ordinalNumber, string prefix, string description,  string format)
         {
             // The constructor takes code first, but its arguments are stored in a different order.
             // Check the argument order at each use.
-            PatternPrefix = patternPrefix;
-            Code = code;
-            Name = name;
-            PatternSuffix = patternSuffix;
+            PatternPrefix = prefix;
+            Code = ordinalNumber;
+            Name = description;
+            PatternSuffix = format;
         }
     }
 }

@@ -1,5 +1,7 @@
+using Ralrevio.AspNetCore.Authorization;
 using Ralrevio.AspNetCore.Exceptions;
 using Ralrevio.Esw.Base.Properties;
+using Ralrevio.Utils;
 using System;
 using System.Linq;
 using System.Security.Claims;
@@ -23,6 +25,21 @@ namespace Ralrevio.Esw.Base.Services
         private readonly Lazy<string> _userEmail;
         private readonly Lazy<string> _userRoleType;
         private readonly Lazy<string> _connectionId;
+
+        /// <summary>
+        /// Creates the service over the current user's claims.
+        /// </summary>
+        /// <param name="principal">Claims of the active user.</param>
+        public ActiveUserInfoService(ClaimsPrincipal principal)
+        {
+            _principal = Check.NotNull(principal, nameof(principal));
+            _companyId = new Lazy<long>(GetCompanyId);
+            _lastLoggedCompanyId = new Lazy<long>(GetLastLoggedCompanyId);
+            _userId = new Lazy<long>(GetUserId);
+            _userEmail = new Lazy<string>(GetUserEmail);
+            _userRoleType = new Lazy<string>(GetUserRoleType);
+            _connectionId = new Lazy<string>(GetConnectionId);
+        }
 
         /// <inheritdoc/>
         public long CompanyId => _companyId.Value;
@@ -87,6 +104,28 @@ namespace Ralrevio.Esw.Base.Services
 
             throw new UnauthorizedAccessException(
                 string.Format(Resources.Error_UnauthorizedAccess, companyIdClaim));
+        }
+
+        /// <summary>
+        /// Like the company id, a missing or non-numeric user_id claim throws UnauthorizedAccessException.
+        /// </summary>
+        private long GetUserId()
+        {
+            string? userIdClaim = _principal.Claims
+                .FirstOrDefault(p => p.Type == "user_id")?.Value ?? string.Empty;
+
+            if (long.TryParse(userIdClaim, out long result))
+            {
+                return result;
+            }
+
+            throw new UnauthorizedAccessException(
+                string.Format(Resources.Error_UnauthorizedAccess, "user_id", userIdClaim));
+        }
+
+        private string GetUserEmail()
+        {
+            return _principal.GetUserEmail();
         }
 
         /// <summary>

@@ -1,5 +1,4 @@
 using Ralrevio.AspNetCore.Exceptions;
-using Ralrevio.Esw.Base.LicenseHandling;
 using Ralrevio.Esw.Base.Providers;
 using Ralrevio.Esw.Base.Services;
 using Ralrevio.Esw.Base.Services.License;

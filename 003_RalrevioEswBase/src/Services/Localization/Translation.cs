@@ -1,3 +1,4 @@
+using Ralrevio.Esw.Base.Providers;
 using Ralrevio.Utils;
 using System.Collections.Generic;
 using System.Globalization;

@@ -1,3 +1,4 @@
+using Ralrevio.Esw.Base.Providers;
 using System.Linq;
 using System.Reflection;
 using System.Resources;

@@ -1,5 +1,4 @@
 using Ralrevio.Esw.Base.Config;
-using Ralrevio.Esw.Base.MapProfiles;
 using Ralrevio.Utils;
 using Mapster;
 using Microsoft.Extensions.Configuration;

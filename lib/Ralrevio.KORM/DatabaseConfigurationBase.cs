@@ -1,0 +1,8 @@
+namespace Ralrevio.KORM;
+
+/// <summary>
+/// Base of an application's database configuration.
+/// </summary>
+public abstract class DatabaseConfigurationBase
+{
+}
