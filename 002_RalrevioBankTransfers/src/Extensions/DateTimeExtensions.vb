@@ -36,6 +36,7 @@ Public Module DateTimeExtensions
     ''' <param name="value">text so vstupnou hodnotou</param>
     ''' <returns>dátum</returns>
     ''' <remarks></remarks>
+    <Runtime.CompilerServices.Extension>
     Public Function ToDateTime(value As String) As DateTime
         ' Static, so the Slovak culture is built once and reused, with the day read before the
         ' month. Date.Parse throws on Nothing or unreadable text.

@@ -6,6 +6,7 @@ Public Module DecimalExtensions
     ''' Truncates toward zero, so -3.7 gives -3. Values outside the Long range throw
     ''' OverflowException.
     ''' </summary>
+    <Runtime.CompilerServices.Extension>
     Public Function GetIntegralPart(value As Decimal) As Long
         Return Math.Truncate(value)
     End Function
@@ -23,6 +24,7 @@ Public Module DecimalExtensions
     ''' Uses Slovak grouping and a decimal comma. The format rounds to decimalPlaces, and zero or
     ''' negative places give a whole number.
     ''' </summary>
+    <Runtime.CompilerServices.Extension>
     Public Function FormatCurrency(value As Decimal, decimalPlaces As Integer) As String
         Dim format As String
         If (decimalPlaces > 0) Then
@@ -91,6 +93,7 @@ Public Module DecimalExtensions
     ''' </summary>
     ''' <param name="value">Hodnota, ktorá je string.</param>
     ''' <returns>Decimal hodnota zo vstupnej hodnoty.</returns>
+    <Runtime.CompilerServices.Extension>
     Public Function ToDecimal(ByVal value As String) As Decimal
         Dim returnValue As Decimal = 0
 

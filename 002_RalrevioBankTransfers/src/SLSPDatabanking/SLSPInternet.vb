@@ -200,8 +200,8 @@ Namespace SLSPDatabanking
                 ' Password. Any other verification type sends both empty.
                 url = URL_LOGIN _
                     & "user_id=" & EncodeParameter(LogInInfo.ClientID) _
-                    & "&tap=" & If(LogInInfo.VerificationType = eVerificationType.EOK, "1", "2") _
-                    & "&autc=" & EncodeParameter(If(LogInInfo.VerificationType = eVerificationType.EOK, LogInInfo.VerificationValue, "")) _
+                    & "&tap=" & If(LogInInfo.VerificationType = eVerificationType.EOKCode, "1", "2") _
+                    & "&autc=" & EncodeParameter(If(LogInInfo.VerificationType = eVerificationType.EOKCode, LogInInfo.VerificationValue, "")) _
                     & "&ac=" _
                     & "&pwd=" & EncodeParameter(If(LogInInfo.VerificationType = eVerificationType.Password, LogInInfo.VerificationValue, "")) _
                     & "&lng2=sk"
@@ -449,8 +449,8 @@ Namespace SLSPDatabanking
                 url.Append("&no_s_how_much=show10")
                 ' Gives 1 when the Credit bit is set and 0 otherwise, so Credit and Debet together
                 ' send 1 for both. This holds only while each flag is a single bit.
-                url.AppendFormat("&no_c_kreditne={0}", (options.Movements And SLSP.eMovementsType.Credit) \ SLSP.eMovementsType.Credit)
-                url.AppendFormat("&no_c_debetne={0}", (options.Movements And SLSP.eMovementsType.Debet) \ SLSP.eMovementsType.Debet)
+                url.AppendFormat("&no_c_kreditne={0}", (options.Movements And eMovementsType.Credit) \ eMovementsType.Credit)
+                url.AppendFormat("&no_c_debetne={0}", (options.Movements And eMovementsType.Debet) \ eMovementsType.Debet)
                 url.Append("&no_c_poplatky=1")
                 url.Append("&no_s_amounts=amntnone")
                 ' dir is empty for the first request and "next" for each further page.
