@@ -25,7 +25,7 @@ public static class OutputCacheOptionsExtensions
             // the base policy.
             builder.AddPolicy<MultiTenantCachePolicy>();
             build(builder);
-        });
+        }, excludeDefaultPolicy: true); // MultiTenantCachePolicy replaces the default policy, which refuses authenticated requests.
 
         return options;
     }
@@ -48,7 +48,7 @@ public static class OutputCacheOptionsExtensions
             // Added last, so it runs after the tag and the caller's settings in the builder's
             // policy order.
             builder.AddPolicy<MultiTenantCachePolicy>();
-        });
+        }, excludeDefaultPolicy: true); // MultiTenantCachePolicy replaces the default policy, which refuses authenticated requests.
 
         return options;
     }
