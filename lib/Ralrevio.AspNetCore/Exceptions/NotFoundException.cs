@@ -1,7 +1,7 @@
 namespace Ralrevio.AspNetCore.Exceptions;
 
 /// <summary>
-/// The resource was not found. (answered with status <see cref="ApiExceptionFilterAttribute.GetStatusCode"/>).
+/// The resource was not found. An API controller answers it with 404 (see <see cref="ApiExceptionFilterAttribute"/>).
 /// </summary>
 public class NotFoundException : Exception
 {

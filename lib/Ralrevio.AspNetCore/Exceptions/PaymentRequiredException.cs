@@ -1,7 +1,7 @@
 namespace Ralrevio.AspNetCore.Exceptions;
 
 /// <summary>
-/// A valid licence is required. (answered with status <see cref="ApiExceptionFilterAttribute.GetStatusCode"/>).
+/// A valid licence is required. An API controller answers it with 402 (see <see cref="ApiExceptionFilterAttribute"/>).
 /// </summary>
 public class PaymentRequiredException : Exception
 {

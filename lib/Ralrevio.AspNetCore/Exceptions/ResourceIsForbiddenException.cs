@@ -1,7 +1,7 @@
 namespace Ralrevio.AspNetCore.Exceptions;
 
 /// <summary>
-/// Access to the resource is forbidden. (answered with status <see cref="ApiExceptionFilterAttribute.GetStatusCode"/>).
+/// Access to the resource is forbidden. An API controller answers it with 403 (see <see cref="ApiExceptionFilterAttribute"/>).
 /// </summary>
 public class ResourceIsForbiddenException : Exception
 {
