@@ -176,6 +176,7 @@ Friend Class SLSPDatabankingExporter
 
         Try
             paSLSPInternet.AuthentificationProvider = AuthentificationProvider
+            paSLSPInternet.Logger = Logger
 
             ' A missing progress bar is replaced by FakeProgressBar so every step can call it
             ' without checking for Nothing.
@@ -193,9 +194,9 @@ Friend Class SLSPDatabankingExporter
 
         Catch ex As SLSPDataBankingException
             closing = ex.ExType <> eException.InternetNotAvailable
-            ' Only SLSPDataBankingException is logged here, through the communicator's Logger
-            ' rather than this class's Logger property. Other exceptions propagate unlogged but
-            ' still trigger logout.
+            ' Only SLSPDataBankingException is logged here, through the communicator, which was
+            ' handed this class's Logger. Other exceptions propagate unlogged but still trigger
+            ' logout.
             paSLSPInternet.Logger.LogException(ex.ExType, ex, ex.Message)
             Throw
         Finally

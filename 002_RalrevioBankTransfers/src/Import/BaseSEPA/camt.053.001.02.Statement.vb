@@ -2,7 +2,8 @@ Imports System.Xml.Serialization
 
 Namespace Import.BaseSEPA
   ' The statement part of camt.053.001.02 for XmlSerializer: element names as in ISO 20022, only
-  ' the members that ImporterXML reads. Elements without a member here are skipped on reading.
+  ' the members that ImporterXML reads. Elements without a member here are skipped on reading,
+  ' and a repeated element that is absent gives an empty list.
 
   <XmlType([Namespace]:="urn:iso:std:iso:20022:tech:xsd:camt.053.001.02")>
   Public Class AccountStatement2
@@ -10,7 +11,7 @@ Namespace Import.BaseSEPA
     Public Property ElctrncSeqNb As Decimal
     Public Property Acct As CashAccount20
     <XmlElement("Ntry")>
-    Public Property Ntry As ReportEntry2()
+    Public Property Ntry As New List(Of ReportEntry2)
   End Class
 
   <XmlType([Namespace]:="urn:iso:std:iso:20022:tech:xsd:camt.053.001.02")>
@@ -58,7 +59,7 @@ Namespace Import.BaseSEPA
     Public Property ValDt As DateAndDateTimeChoice
     Public Property BkTxCd As BankTransactionCodeStructure4
     <XmlElement("NtryDtls")>
-    Public Property NtryDtls As EntryDetails1()
+    Public Property NtryDtls As New List(Of EntryDetails1)
     Public Property AddtlNtryInf As String
   End Class
 
@@ -89,7 +90,7 @@ Namespace Import.BaseSEPA
   <XmlType([Namespace]:="urn:iso:std:iso:20022:tech:xsd:camt.053.001.02")>
   Public Class EntryDetails1
     <XmlElement("TxDtls")>
-    Public Property TxDtls As EntryTransaction2()
+    Public Property TxDtls As New List(Of EntryTransaction2)
   End Class
 
   <XmlType([Namespace]:="urn:iso:std:iso:20022:tech:xsd:camt.053.001.02")>
@@ -142,7 +143,7 @@ Namespace Import.BaseSEPA
   <XmlType([Namespace]:="urn:iso:std:iso:20022:tech:xsd:camt.053.001.02")>
   Public Class RemittanceInformation5
     <XmlElement("Ustrd")>
-    Public Property Ustrd As String()
+    Public Property Ustrd As New List(Of String)
   End Class
 
   ' Types that the given classes name but ImporterXML never reads: no members.
