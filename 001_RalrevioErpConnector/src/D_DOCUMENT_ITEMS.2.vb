@@ -1,7 +1,5 @@
 #Region "Imports"
 
-Imports CommonLibrary.DatabaseLayer.Orm
-Imports Ralrevio.Utils
 
 #End Region
 

@@ -1,4 +1,3 @@
-Imports Ralrevio.Utils
 
 Partial Class D_DOCUMENT_ITEMS
 	Inherits OrmD_ExternaIdentifier

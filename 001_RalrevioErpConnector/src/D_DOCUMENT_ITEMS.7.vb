@@ -1,5 +1,3 @@
-Imports Ralrevio.Analytics
-Imports Ralrevio.Utils
 
 '''<summary>
 '''Class representing table D_DOCUMENT_ITEMS.

@@ -4,9 +4,6 @@ Option Explicit On
 Option Infer Off
 #End If
 
-Imports Ralrevio.Data
-Imports Ralrevio.Data.BaseEntities
-Imports Ralrevio.Data.MasterDetail
 Imports System
 
 ''' <summary>Object for data of table SHARED_ENCLOSURES
