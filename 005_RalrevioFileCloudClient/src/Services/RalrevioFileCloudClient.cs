@@ -169,7 +169,7 @@ namespace Ralrevio.FileCloud.Client.Services
 			});
 
 		/// <inheritdoc />
-		public async Task<(string documentName, Stream documentStream)> DownloadDocumentAsync(Guid subscriptionId, Guid documentId)
+		public async Task<(string fileName, Stream fileContent)> DownloadDocumentAsync(Guid subscriptionId, Guid documentId)
 			=> await InvokeWithErrorHandling(async () =>
 			{
 				// The signed download link comes from the document's properties. The properties

@@ -2,6 +2,7 @@ using Ralrevio.FileCloud.Client.Exceptions;
 using Ralrevio.FileCloud.Client.Interfaces;
 using Ralrevio.FileCloud.Client.Options;
 using Ralrevio.FileCloud.XchangeObjects.Models;
+using Version = Ralrevio.FileCloud.XchangeObjects.Models.Version;
 using System.Collections.Generic;
 using System.Threading.Tasks;
 

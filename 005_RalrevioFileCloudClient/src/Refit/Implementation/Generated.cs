@@ -20,7 +20,7 @@ namespace Refit.Implementation {
     [Obfuscation(Exclude = true)]
     [DebuggerNonUserCode]
     [EditorBrowsable(EditorBrowsableState.Never)]
-    static class Generated
+    static class GeneratedRalrevio_FileCloud_Client
     {
         /// <summary>
         /// Implements IApiService by routing every call through Refit's request builder. Each

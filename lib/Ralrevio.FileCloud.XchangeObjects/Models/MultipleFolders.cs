@@ -1,0 +1,14 @@
+namespace Ralrevio.FileCloud.XchangeObjects.Models;
+
+/// <summary>
+/// Folders to create at once in a target folder (the root folder when ParentId is not set),
+/// each given by a path whose separator is '/'; MetaData is set on every created folder.
+/// </summary>
+public class MultipleFolders
+{
+    public Guid? ParentId { get; set; }
+
+    public IEnumerable<string> Paths { get; set; }
+
+    public object MetaData { get; set; }
+}
