@@ -49,17 +49,26 @@ public sealed class BlobStorage
 
     public async Task CopyAsync(string container, string sourceBlob, string targetBlob)
     {
-        var content = await Blob(container, sourceBlob).DownloadContentAsync();
-        await Blob(container, targetBlob).UploadAsync(content.Value.Content, overwrite: true);
+        var source = (await Blob(container, sourceBlob).DownloadContentAsync()).Value;
+        await Blob(container, targetBlob).UploadAsync(source.Content, new BlobUploadOptions
+        {
+            HttpHeaders = new BlobHttpHeaders { ContentType = source.Details.ContentType, ContentDisposition = source.Details.ContentDisposition },
+            Metadata = source.Details.Metadata,
+        });
     }
 
-    /// <summary>Fetches <paramref name="sourceUri"/> (any address on this machine, e.g. a SAS address) into the blob.</summary>
-    public async Task<long> CopyFromUriAsync(Uri sourceUri, string container, string targetBlob)
+    /// <summary>Fetches <paramref name="sourceUri"/> (any address on this machine, e.g. a SAS address).</summary>
+    /// <returns>The content and the file name that the source gives in Content-Disposition, if any.</returns>
+    public static async Task<(byte[] Content, string? FileName)> FetchAsync(Uri sourceUri)
     {
-        var bytes = await Http.GetByteArrayAsync(sourceUri);
-        await Blob(container, targetBlob).UploadAsync(BinaryData.FromBytes(bytes), overwrite: true);
-        return bytes.LongLength;
+        using var response = await Http.GetAsync(sourceUri);
+        response.EnsureSuccessStatusCode();
+        var disposition = response.Content.Headers.ContentDisposition;
+        return (await response.Content.ReadAsByteArrayAsync(), disposition?.FileNameStar ?? disposition?.FileName?.Trim('"'));
     }
+
+    public Task UploadAsync(string container, string blobName, byte[] content) =>
+        Blob(container, blobName).UploadAsync(BinaryData.FromBytes(content), overwrite: true);
 
     public Task DeleteAsync(string container, string blobName) =>
         Blob(container, blobName).DeleteIfExistsAsync();

@@ -717,19 +717,17 @@ public sealed class CloudApiStore
         return copy;
     }
 
+    /// <summary>The copy is named as the source's Content-Disposition says, else after the last segment of its address.</summary>
     public async Task<CloudItem> CopyFromUriAsync(CloudSubscription s, string? sourceUri, string? destinationPath, JsonNode? metaData)
     {
         if (!Uri.TryCreate(sourceUri, UriKind.Absolute, out var uri)) throw new ApiError(400, "The source address is not an absolute URI.", "SourceUri");
-        var name = Uri.UnescapeDataString(uri.Segments.Last().Trim('/'));
-        var copy = CreateItem(s, FolderByPath(s, destinationPath, true).Id, name, File, metaData, false);
-        long size;
-        try { size = await Blobs.CopyFromUriAsync(uri, s.Container, copy.BlobName); }
-        catch (HttpRequestException ex)
-        {
-            lock (Sync) Items.Remove(copy.Id);
-            throw new ApiError(400, $"The source could not be read: {ex.Message}", "SourceUri");
-        }
-        lock (Sync) { copy.Status = 1; copy.Size = size; }
+        byte[] content;
+        string? fileName;
+        try { (content, fileName) = await BlobStorage.FetchAsync(uri); }
+        catch (HttpRequestException ex) { throw new ApiError(400, $"The source could not be read: {ex.Message}", "SourceUri"); }
+        var copy = CreateItem(s, FolderByPath(s, destinationPath, true).Id, fileName ?? Uri.UnescapeDataString(uri.Segments.Last().Trim('/')), File, metaData, false);
+        await Blobs.UploadAsync(s.Container, copy.BlobName, content);
+        lock (Sync) { copy.Status = 1; copy.Size = content.LongLength; }
         return copy;
     }
 
