@@ -6,6 +6,7 @@ Imports Ralrevio.BankTransfers.Extensions
 Imports Ralrevio.BankTransfers.FileNameFormatters
 Imports Ralrevio.BankTransfers.Import
 Imports Ralrevio.BankTransfers.PdfFillers
+Imports Ralrevio.BankTransfers.SLSPDatabanking
 Imports Ralrevio.BankTransfers.XchangeObjects
 
 ''' <summary>
@@ -117,6 +118,27 @@ Public Class EBankingManager
     ''' </summary>
     Public Function ImportStatements(path As String) As List(Of BankStatement)
         Return New ImporterXML().DeserializeXMLFile(path)
+    End Function
+
+#End Region
+
+#Region "SLSP databanking"
+
+    ''' <summary>
+    ''' Sends the payment order to the SLSP databanking server (the SLSPServerAddress setting) and
+    ''' signs it: the caller's authentication gives the login, the signing type and the code.
+    ''' </summary>
+    Public Sub ExportToSLSPDatabanking(paymentOrder As PaymentOrder, authentication As ISLSPDatabankingAuthentification, Optional progressBar As IProgressBar = Nothing)
+        Dim exporter = DirectCast(ExporterFactory.GetExporter(eEbankingExportVariant.SLSP_DATABANKING, Application, Logger), SLSPDatabankingExporter)
+        exporter.Export(paymentOrder, authentication, progressBar)
+    End Sub
+
+    ''' <summary>
+    ''' Reads a statement from the SLSP databanking server, for the account and period that the
+    ''' caller's options provider picks from the accounts offered.
+    ''' </summary>
+    Public Function ImportFromSLSPDatabanking(authentication As ISLSPDatabankingAuthentification, importOptionsProvider As ISLSPDatabankingImportOptionsProvider, Optional progressBar As IProgressBar = Nothing) As BankStatement
+        Return New SLSPDataBankingImporter(authentication, importOptionsProvider, Logger).Import(progressBar)
     End Function
 
 #End Region
