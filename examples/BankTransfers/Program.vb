@@ -6,8 +6,8 @@ Imports Ralrevio.BankTransfers.XchangeObjects
 
 ''' <summary>
 ''' Example of part 002: reads a payment order from payment-order.json, lists the catalogue, writes
-''' the order in each export format into the output folder (first argument, default ./output) and
-''' reads the camt.053 statement shipped beside it.
+''' the order in each export format and as each PDF payment-order form into the output folder
+''' (first argument, default ./output) and reads the camt.053 statement shipped beside it.
 ''' </summary>
 Module Program
 
@@ -37,6 +37,13 @@ Module Program
         Console.WriteLine($"Export {eEbankingExportVariant.SlovenskaPosta_Poukazy}: " &
                           manager.ExportToFile(order, eEbankingExportVariant.SlovenskaPosta_Poukazy, outputDir, "HCDU0001.ppe"))
 
+        ' One PDF payment-order form per variant, a page per ItemsPerPage items.
+        For Each pdfVariant In EBankingManager.GetPdfExportVariants()
+            Dim pdfPath As String = Path.Combine(outputDir, $"{pdfVariant.ExportVariant}.pdf")
+            manager.ExportPdf(New List(Of PaymentOrder) From {order}, pdfVariant.ExportVariant, pdfPath)
+            Console.WriteLine($"PDF form {pdfVariant.Name}: {pdfPath}")
+        Next
+
         Console.WriteLine("Statements read from camt053-statement.xml:")
         For Each statement In manager.ImportStatements(Path.Combine(baseDir, "camt053-statement.xml"))
             Console.WriteLine($"  {statement.StatementID} {statement.IBAN} {statement.BIC}: {statement.Items.Count} entries")
@@ -45,6 +52,9 @@ Module Program
                                   $"VS={entry.VariableSymbol} KS={entry.ConstSymbol} {entry.PartnerName} {entry.PartnerIBAN} {entry.BeneficiaryData}{entry.AdditionalEntryInformation}")
             Next
         Next
+
+        ' SLSP databanking against the bank stand-in (App.config points the server address at it).
+        SlspDatabanking.Run(manager, order)
         Return 0
     End Function
 
