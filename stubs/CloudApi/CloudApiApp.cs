@@ -49,6 +49,7 @@ public static class CloudApiApp
             }
         });
         CompanyRoutes.Map(app);
+        SubscriptionRoutes.Map(app);
         return app;
     }
 

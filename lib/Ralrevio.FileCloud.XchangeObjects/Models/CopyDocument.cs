@@ -1,13 +1,12 @@
 namespace Ralrevio.FileCloud.XchangeObjects.Models;
 
 /// <summary>
-/// Copy of a document: the target folder and the copy's document name and file name.
+/// Copy of a document: the target folder (the root folder when empty) and the copy's name
+/// (the source's name when not set).
 /// </summary>
 public class CopyDocument
 {
     public Guid ParentId { get; set; }
 
     public string Name { get; set; }
-
-    public string FileName { get; set; }
 }

@@ -1,11 +1,9 @@
 namespace Ralrevio.FileCloud.XchangeObjects.Models;
 
 /// <summary>
-/// Version to create: the ids of the documents it keeps and an optional name.
+/// Version to create: the document (a file, or a folder with everything under it) to keep.
 /// </summary>
 public class CreateVersion
 {
-    public IEnumerable<Guid> DocumentIds { get; set; }
-
-    public string Name { get; set; }
+    public Guid DocumentId { get; set; }
 }
