@@ -1,8 +1,8 @@
 // Stand-in for the product's other web services that part 003 calls through service discovery:
 // the licence server (it ALWAYS refuses: no company has a valid licence here), the permissions
-// service, the data services read by joined data, free partners and can-record-be-deleted, and
-// the e-mail API. Everything is kept in memory and every answer is computed from the requests
-// it has received. Callers authenticate with an HS256 bearer token signed with "JwtSecret".
+// service, and the data services read by joined data, free partners and can-record-be-deleted.
+// Everything is kept in memory and every answer is computed from the requests it has received.
+// Callers authenticate with an HS256 bearer token signed with "JwtSecret".
 using System.Collections.Concurrent;
 using System.Security.Claims;
 using System.Text;
@@ -23,7 +23,6 @@ public static class EswServicesApp
             Args = args,
             ContentRootPath = AppContext.BaseDirectory,
         });
-        if (url != null) builder.WebHost.UseUrls(url);
         var secret = jwtSecret ?? builder.Configuration["JwtSecret"]
             ?? throw new InvalidOperationException("JwtSecret is not set.");
 
@@ -42,6 +41,11 @@ public static class EswServicesApp
         builder.Services.AddSingleton<Store>();
 
         var app = builder.Build();
+        if (url != null)
+        {
+            app.Urls.Clear();
+            app.Urls.Add(url);
+        }
         app.UseAuthentication();
         app.UseAuthorization();
         Map(app);
@@ -106,16 +110,6 @@ public static class EswServicesApp
             if (document.CompanyId != CompanyOf(http.User)) return Results.Forbid();
             return Results.Text(document.Body?.ToJsonString() ?? "null", "application/json");
         });
-
-        // E-mail API: accepts messages and lists what it has accepted.
-        api.MapPost("/emails/{**path}", async (string? path, HttpContext http, Store store) =>
-        {
-            var body = await JsonNode.ParseAsync(http.Request.Body);
-            var id = store.Emails.Count + 1;
-            store.Emails.Enqueue(new Email(id, path ?? string.Empty, body));
-            return Results.Ok(new { id });
-        });
-        api.MapGet("/emails", (Store store) => store.Emails.ToArray());
     }
 
     private static long CompanyOf(ClaimsPrincipal user) =>
@@ -137,14 +131,11 @@ public static class EswServicesApp
 
     public record Document(long CompanyId, JsonNode? Body);
 
-    public record Email(int Id, string Path, JsonNode? Body);
-
     public class Store
     {
         public ConcurrentQueue<LicenseRequest> LicenseRequests { get; } = new();
         public ConcurrentDictionary<(long, string, string), Permission> Permissions { get; } = new();
         public ConcurrentDictionary<(long GroupId, long UserId), bool> Members { get; } = new();
         public ConcurrentDictionary<string, Document> Documents { get; } = new();
-        public ConcurrentQueue<Email> Emails { get; } = new();
     }
 }

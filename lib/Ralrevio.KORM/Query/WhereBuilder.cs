@@ -71,7 +71,8 @@ internal class WhereBuilder
     private string Operand(Expression expression)
     {
         Expression unwrapped = StripConvert(expression);
-        if (unwrapped is MemberExpression { Expression: ParameterExpression } member)
+        // The item may be cast to an interface, as in x => ((ISubResource)x).Id for a generic item.
+        if (unwrapped is MemberExpression { Expression: not null } member && StripConvert(member.Expression) is ParameterExpression)
         {
             return member.Member.Name;
         }
@@ -94,7 +95,7 @@ internal class WhereBuilder
     }
 
     private static bool IsColumn(Expression expression)
-        => StripConvert(expression) is MemberExpression { Expression: ParameterExpression };
+        => StripConvert(expression) is MemberExpression { Expression: not null } member && StripConvert(member.Expression) is ParameterExpression;
 
     private static bool IsNullValue(Expression expression)
         => !DependsOnItem(expression) && Evaluate(expression) is null;

@@ -52,9 +52,20 @@ namespace Ralrevio.Esw.Base.Application.Services
         public IEnumerable<IServiceUpgradeBuilder.ServiceUpgradeDef> GetServiceUpgrades() => _upgradeDefs;
 
         /// <summary>
-        /// Each call builds a new provider from the current registrations, so scoped services are
-        /// not shared with the app's own container.
+        /// The app's own container, set when the builder is resolved from it.
         /// </summary>
-        private IServiceUpgrade GetServiceInstance<T>() where T : IServiceUpgrade => _services.BuildServiceProvider().GetService<T>();
+        private IServiceProvider _serviceProvider;
+
+        internal ServiceUpgradeBuilder WithServiceProvider(IServiceProvider serviceProvider)
+        {
+            _serviceProvider = serviceProvider;
+            return this;
+        }
+
+        /// <summary>
+        /// Resolved in a new scope of the app's container, so singletons such as the service bus are
+        /// the app's own; a second provider built from the registrations could not create the bus again.
+        /// </summary>
+        private IServiceUpgrade GetServiceInstance<T>() where T : IServiceUpgrade => _serviceProvider.CreateScope().ServiceProvider.GetService<T>();
     }
 }

@@ -46,7 +46,9 @@ namespace Ralrevio.Esw.Base.Application.Services
                 var result = AddResult(upgrade);
                 try
                 {
-                    await upgrade.Instance.Value.UpgradeAsync();
+                    var instance = upgrade.Instance.Value;
+                    result.Name = instance.GetType().Name;
+                    await instance.UpgradeAsync();
                     // The number is saved after each success, so a failure later still keeps the
                     // earlier progress.
                     await SaveLastUpgradeNumber(upgrade.Number);
@@ -69,7 +71,6 @@ namespace Ralrevio.Esw.Base.Application.Services
         {
             var result = new ServiceUpgradeResultMessage()
             {
-                Name = upgrade.GetType().Name,
                 Number = upgrade.Number,
             };
             _upgradeResults.Add(result);

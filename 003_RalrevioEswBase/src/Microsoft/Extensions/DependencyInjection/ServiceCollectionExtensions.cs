@@ -233,7 +233,7 @@ namespace Microsoft.Extensions.DependencyInjection
             configureUpgrades(serviceUpgradeBuilder);
 
             builder.Services
-                .AddSingleton<IServiceUpgradeBuilder>(serviceUpgradeBuilder)
+                .AddSingleton<IServiceUpgradeBuilder>(provider => serviceUpgradeBuilder.WithServiceProvider(provider))
                 .AddScoped<ServiceUpgradeService>();
 
             return builder;

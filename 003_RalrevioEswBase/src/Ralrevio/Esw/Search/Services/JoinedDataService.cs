@@ -76,13 +76,13 @@ namespace Ralrevio.Esw.Search.Services
             switch (response.StatusCode)
             {
                 case HttpStatusCode.Forbidden:
-                    _logger.LogWarning(Resources.Error_JoinedDataForbiden, JsonConvert.SerializeObject(definition));
+                    _logger.LogWarning(Resources.Error_JoinedDataForbiden, definition.ServicePathName, definition.ServiceName);
                     break;
                 case HttpStatusCode.NotFound:
-                    _logger.LogWarning(Resources.Error_JoinedDataNotFound, JsonConvert.SerializeObject(definition));
+                    _logger.LogWarning(Resources.Error_JoinedDataNotFound, definition.ServicePathName, definition.ValueKey);
                     break;
                 default:
-                    _logger.LogError(Resources.Error_JoinedDataUnsuccessfullRequest, JsonConvert.SerializeObject(definition));
+                    _logger.LogError(Resources.Error_JoinedDataUnsuccessfullRequest, response.StatusCode, JsonConvert.SerializeObject(definition));
                     break;
             }
         }
