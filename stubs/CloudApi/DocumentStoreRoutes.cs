@@ -138,10 +138,10 @@ public static class DocumentStoreRoutes
             await store.RestoreVersionAsync(scope(http, store), versionId, string.IsNullOrEmpty(desktopFolderName) ? null : desktopFolderName));
         versions.MapPost("/v2/{versionId:guid}/restore", async (Guid versionId, HttpContext http, CloudApiStore store) =>
         {
-            var body = await JsonNode.ParseAsync(http.Request.Body);
+            var body = await JsonNode.ParseAsync(http.Request.Body, new JsonNodeOptions { PropertyNameCaseInsensitive = true });
             var documents = (body as JsonObject)?["documents"] ?? body ?? throw new ApiError(400, "No documents given.", "Documents");
             var chosen = documents.AsArray().Select(d => new VersionEntry(
-                (Guid)d!["documentId"]!, d["parentId"] is { } p ? (Guid)p : null, (string?)d["name"] ?? "", 0,
+                (Guid?)d!["documentId"] ?? throw new ApiError(400, "A document without its id.", "DocumentId"), d["parentId"] is { } p ? (Guid)p : null, (string?)d["name"] ?? "", 0,
                 d["metaData"]?.DeepClone(), (bool?)d["isDeleted"] ?? false, null, 0)).ToList();
             await store.RestoreVersionAsync(scope(http, store), versionId, null, chosen);
         });
