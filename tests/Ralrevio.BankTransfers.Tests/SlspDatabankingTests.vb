@@ -97,7 +97,7 @@ Public Class SlspDatabankingTests
     End Sub
 
     <Fact>
-    Public Sub Payment_ForeignItemsAreSentAndSignedOneByOne()
+    Public Sub Payment_ForeignAndNonEurItemsAreSentAndSignedOneByOne()
         Dim order = NewOrder(Item(SavingsIban, 5D, "1"), Item(SavingsIban, 6D, "2"))
         order.IsForeign = True
         order.SubmitterPhoneNr = "+421 2 1234 5678"
@@ -109,7 +109,11 @@ Public Class SlspDatabankingTests
         Dim auth = NewAuth()
         manager.ExportToSLSPDatabanking(order, auth)
         Assert.Equal(2, auth.Signed.Select(Function(d) d.ID).Distinct().Count())
-        Assert.Equal({5D, 6D}, manager.ImportFromSLSPDatabanking(NewAuth(), New ImportOptions(SavingsIban)).Items.Select(Function(i) i.TotalSum))
+        Dim nonEur = NewOrder(Item(SavingsIban, 7D, "3"))
+        nonEur.CurrencyCode = "CZK"
+        manager.ExportToSLSPDatabanking(nonEur, auth)
+        Assert.Equal(3, auth.Signed.Select(Function(d) d.ID).Distinct().Count())
+        Assert.Equal({5D, 6D, 7D}, manager.ImportFromSLSPDatabanking(NewAuth(), New ImportOptions(SavingsIban)).Items.Select(Function(i) i.TotalSum))
     End Sub
 
     <Fact>
