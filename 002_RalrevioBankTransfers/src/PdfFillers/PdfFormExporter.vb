@@ -6,6 +6,7 @@ Namespace PdfFillers
     ''' <summary>
     ''' The page pipeline of the PDF forms: the variant's template is filled once per page of
     ''' ItemsPerPage items, flattened, and the pages are merged into one PDF.
+    ''' (PdfCopy is not used: for flattened pages it names an AcroForm object it never writes.)
     ''' </summary>
     Friend Class PdfFormExporter
 
@@ -17,8 +18,9 @@ Namespace PdfFillers
                 template = buffer.ToArray()
             End Using
 
-            Dim document As New iTextSharp.text.Document()
-            Dim copy As New PdfCopy(document, outputStream)
+            ' The flattened pages are stamped as imported pages onto the pages of one new document.
+            Dim document As New iTextSharp.text.Document(New PdfReader(template).GetPageSizeWithRotation(1))
+            Dim writer As PdfWriter = PdfWriter.GetInstance(document, outputStream)
             document.Open()
             For Each order As PaymentOrder In paymentOrders
                 For first As Integer = 0 To order.Items.Count - 1 Step filler.ItemsPerPage
@@ -26,9 +28,11 @@ Namespace PdfFillers
                     Dim pageItems As List(Of PaymentOrderItem) = order.Items.Skip(first).Take(filler.ItemsPerPage).ToList()
                     Dim page As New PdfReader(FillPage(filler, template, order, pageItems))
                     For pageNumber As Integer = 1 To page.NumberOfPages
-                        copy.AddPage(copy.GetImportedPage(page, pageNumber))
+                        document.SetPageSize(page.GetPageSizeWithRotation(pageNumber))
+                        document.NewPage()
+                        writer.DirectContent.AddTemplate(writer.GetImportedPage(page, pageNumber), 0, 0)
                     Next
-                    copy.FreeReader(page)
+                    writer.FreeReader(page)
                     page.Close()
                 Next
             Next
