@@ -14,6 +14,7 @@ byte[] content = args.Length > 1 ? File.ReadAllBytes(args[1]) : Encoding.UTF8.Ge
 string fileName = args.Length > 1 ? Path.GetFileName(args[1]) : "faktura-FA2026001.txt";
 var options = new RalrevioFileCloudClientOptions { BaseUrl = api.ToString() };
 HttpMessageHandler Handler() => new HttpClientHandler();
+string root = $"Doklady {DateTime.Now:yyyy-MM-dd HH.mm.ss}"; // a folder of this run's own, so that the example can run again
 void Show(string job, object? value) => Console.WriteLine($"[{job}] {JsonConvert.SerializeObject(value)}");
 
 // 4.1 Companies of the signed-in user with the registration id (IČO).
@@ -36,8 +37,8 @@ Show("4.2 users", await subscriptions.GetAllSubscriptionUsers(companyId));
 
 // 4.3 Document store: upload (placeholder, blob PUT by SAS, status), download, move, rename, delete.
 var files = new RalrevioFileCloudClient(Handler(), options);
-Guid inbox = await files.GetFolderIdAsync(companyId, "Doklady/Prijaté", createIfNotExist: true);
-Guid archive = await files.GetFolderIdAsync(companyId, "Doklady/Archív", createIfNotExist: true);
+Guid inbox = await files.GetFolderIdAsync(companyId, $"{root}/Prijaté", createIfNotExist: true);
+Guid archive = await files.GetFolderIdAsync(companyId, $"{root}/Archív", createIfNotExist: true);
 Guid documentId = await files.UploadDocumentAsync(companyId,
     new CreateDocument { Name = fileName, ParentId = inbox, MetaData = new { documentNumber = "FA2026001" } }, new MemoryStream(content));
 var (downloadedName, stream) = await files.DownloadDocumentAsync(companyId, documentId);
@@ -46,15 +47,15 @@ Show("4.3 downloaded", new { downloadedName, bytes = stream.Length, same = ((Mem
 await files.MoveDocument(companyId, documentId, new MoveDocument(UpdateMetaDataMode.Merge) { DestinationFolderId = archive, MetaData = new { archived = true } });
 await files.RenameDocument(companyId, documentId, new RenameDocument(UpdateMetaDataMode.NoUpdate) { Name = "archived-" + fileName });
 await files.UpdateDocumentMetaDataAsync(companyId, documentId, new UpdateDocumentMetaData { MetaData = new { note = "zaúčtované" } });
-Show("4.3 archive folder", await files.GetFolderContentAsync(companyId, "Doklady/Archív"));
+Show("4.3 archive folder", await files.GetFolderContentAsync(companyId, $"{root}/Archív"));
 Show("4.3 inbox has files", await files.CheckIfFolderContainsAnyFilesAsync(companyId, inbox, recursive: false));
-var prevalidated = await files.BatchRenameFoldersPrevalidateAsync(companyId, await files.GetFolderIdAsync(companyId, "Doklady"),
+var prevalidated = await files.BatchRenameFoldersPrevalidateAsync(companyId, await files.GetFolderIdAsync(companyId, root),
     new BatchRenameFoldersPrevalidate { RenamedItems = [new() { CurrentName = "Prijaté", RenameTo = "Prijaté 2026" }] });
-await files.BatchRenameFoldersAsync(companyId, await files.GetFolderIdAsync(companyId, "Doklady"), new BatchRenameFolders
+await files.BatchRenameFoldersAsync(companyId, await files.GetFolderIdAsync(companyId, root), new BatchRenameFolders
 {
     RenamedItems = prevalidated.RenamedItems.Select(r => new BatchRenameFolders.RenamedItem(UpdateMetaDataMode.NoUpdate) { Id = r.Id, RenameTo = r.RenameTo, Token = r.Token })
 });
-Show("4.3 folders after batch rename", (await files.GetFolderContentAsync(companyId, "Doklady")).Items.Select(i => i.Name));
+Show("4.3 folders after batch rename", (await files.GetFolderContentAsync(companyId, root)).Items.Select(i => i.Name));
 Guid draft = await files.UploadDocumentAsync(companyId, new CreateDocument { Name = "koncept.txt", ParentId = inbox }, new MemoryStream("koncept"u8.ToArray()));
 await files.DeleteDocumentAsync(companyId, draft);
 Show("4.3 recycle bin", await files.GetRecycleBin(companyId));
@@ -96,10 +97,10 @@ Show("4.9 licence", license.ApplicationLicenses.Select(l => new { l.ApplicationT
 
 // 4.10 Cloud storage copy (by document id and from an address).
 var storage = new RalrevioCloudStorage(Handler(), options);
-await storage.CopyDocuments(companyId, 1, documentId, "Kópie", new { copiedFrom = documentId });
+await storage.CopyDocuments(companyId, 1, documentId, $"{root}/Kópie", new { copiedFrom = documentId });
 var source = await files.GetDocumentAsync(companyId, documentId);
-await storage.CopyDocumentFromUri(companyId, 1, source.FileCloudDocument.FileCloudUriWithCredential.ToString(), "Z adresy", null);
-Show("4.10 copies", new[] { "Kópie", "Z adresy" }.Select(p => files.GetFolderContentAsync(companyId, p).Result.Items.Select(i => i.Name)));
+await storage.CopyDocumentFromUri(companyId, 1, source.FileCloudDocument.FileCloudUriWithCredential.ToString(), $"{root}/Z adresy", null);
+Show("4.10 copies", new[] { $"{root}/Kópie", $"{root}/Z adresy" }.Select(p => files.GetFolderContentAsync(companyId, p).Result.Items.Select(i => i.Name)));
 
 // 4.11 Open banking.
 var banking = new RalrevioOpenBankingClient(Handler(), options);
