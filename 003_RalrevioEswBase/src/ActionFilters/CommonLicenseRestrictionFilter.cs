@@ -23,8 +23,7 @@ namespace Ralrevio.Esw.Base.ActionFilters
             if (!licenseHandlerInterface.IsAssignableFrom(licenseHandlerType))
             {
                 throw new ArgumentException(string.Format(Resources.ArgumentException_MandatoryInterface,
-                    paramName,
-                    licenseHandlerInterface.Name));
+                    licenseHandlerInterface.Name), paramName);
             }
 
             return Check.NotNull(licenseHandlerType, paramName);

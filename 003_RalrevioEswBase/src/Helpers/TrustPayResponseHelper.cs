@@ -53,6 +53,6 @@ namespace Ralrevio.Esw.Base.Helpers
         };
 
         public static bool IsFatalStatusCode(string statusCode)
-            => !_fatalStatusCodes.Contains(statusCode);
+            => _fatalStatusCodes.Contains(statusCode);
     }
 }

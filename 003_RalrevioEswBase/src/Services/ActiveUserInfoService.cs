@@ -103,7 +103,7 @@ namespace Ralrevio.Esw.Base.Services
             }
 
             throw new UnauthorizedAccessException(
-                string.Format(Resources.Error_UnauthorizedAccess, companyIdClaim));
+                string.Format(Resources.Error_UnauthorizedAccess, "company_id", companyIdClaim));
         }
 
         /// <summary>
