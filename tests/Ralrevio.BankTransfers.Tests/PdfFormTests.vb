@@ -66,11 +66,26 @@ Public Class PdfFormTests
     End Sub
 
     <Fact>
-    Public Sub Pdf_EveryVariantHasItsTemplate()
+    Public Sub Pdf_EveryVariantHasItsTemplateAndAnUnknownVariantIsReported()
         For Each pdfVariant In EBankingManager.GetPdfExportVariants()
             Assert.Equal(1, ExportPdf(New List(Of PaymentOrder) From {LoadOrder()}, pdfVariant.ExportVariant).NumberOfPages \ If(pdfVariant.ExportVariant = ePdfExportVariant.ZahranicnyPP, 3, 1))
         Next
-        Assert.Throws(Of ArgumentException)(Sub() ExportPdf(New List(Of PaymentOrder) From {LoadOrder()}, ePdfExportVariant.Undefined))
+        Dim logger As New RecordingLogger()
+        Dim path = IO.Path.Combine(NewOutputDir(), "unknown.pdf")
+        Assert.Throws(Of ArgumentException)(Sub() Call New EBankingManager(eApplication.Omega, logger).ExportPdf(New List(Of PaymentOrder) From {LoadOrder()}, ePdfExportVariant.Undefined, path))
+        Assert.Equal({eException.UnsupportedExportVariant}, logger.Logged)
     End Sub
+
+    Private Class RecordingLogger
+        Implements ILogger
+        Public ReadOnly Logged As New List(Of eException)
+        Public Sub LogException(ExceptionType As eException, exception As Exception, Optional Description As String = "") Implements ILogger.LogException
+            Logged.Add(ExceptionType)
+        End Sub
+        Public Sub LogEvents(EventDescription As String) Implements ILogger.LogEvents
+        End Sub
+        Public Sub LogEvents(EventType As eEventType) Implements ILogger.LogEvents
+        End Sub
+    End Class
 
 End Class
