@@ -22,11 +22,15 @@ Module Program
             item.Default_Price = 12.5D
             item.Default_Price_Vat = 15D
             item.StockItemGroups.Add(New StockItemGroup With {.Ns_Number = "1.1", .Name = "Tools"})
+            item.StockItemCodes.Add(New StockItemCode With {.Type_Name = "EAN", .Code = "8580000000017", .Is_Default = 1})
+            item.StockItemMeasureUnits.Add(New StockItemMeasureUnit With {.Name = "box", .Code = "BOX", .Coefficient = 12D})
             Print("1.5 SaveStockItem", {erp.StockItems.SaveStockItem(item)})
             Dim items = Rows(erp.StockItems.GetStockItems(all).First())
             Dim itemId = items.Rows(0).Field(Of Long)("ID")
             Console.WriteLine($"    STOCK_ITEMS: {String.Join(", ", items.Rows.Cast(Of DataRow).Select(Function(r) $"{r("ID")} {r("NS_NUMBER")} {r("NAME")}"))}")
-            Console.WriteLine($"    GROUPS: {Rows(erp.StockItems.GetStockItems(all).First().SubTables.First(Function(t) t.Name = StockItemSqlIdentifiers.Groups)).Rows.Count} row(s)")
+            For Each t In erp.StockItems.GetStockItems(all).First().SubTables
+                Console.WriteLine($"    {t.Name}: {Rows(t).Rows.Count} row(s)")
+            Next
 
             ' 1.4 partner with an address, a bank account and a contact
             Dim partner = erp.Partners.GetEmptyPartner()

@@ -63,6 +63,7 @@ Public Class ProviderTests
         item.Name = name
         item.Default_Price = 12.5D
         item.StockItemGroups.Add(New StockItemGroup With {.Ns_Number = "1.1", .Name = "Tools"})
+        item.StockItemCodes.Add(New StockItemCode With {.Type_Name = "EAN", .Code = "8580000000017"})
         Assert.Equal(eResultType.OKWithWarnings, erp.StockItems.SaveStockItem(item).MessageType)
         Return Rows(erp.StockItems.GetStockItems(All).First()).AsEnumerable().Single(Function(r) r.Field(Of String)("NAME") = name).Field(Of Long)("ID")
     End Function
@@ -165,8 +166,9 @@ Public Class ProviderTests
     Public Sub Job15_SavesAStockItemAndReadsItsBalances()
         Using erp = Connected()
             Dim itemId = SaveStockItem(erp, "Hammer")
-            Dim groups = erp.StockItems.GetStockItems(New WebApiLoadingOptions({StockItemLoadingOptions.Groups})).Single().SubTables.Single()
-            Assert.Equal("Tools", Rows(groups).Rows(0)("NAME"))
+            Dim lists = erp.StockItems.GetStockItems(New WebApiLoadingOptions({StockItemLoadingOptions.Groups, StockItemLoadingOptions.Codes})).Single().SubTables
+            Assert.Equal("Tools", Rows(lists(0)).Rows(0)("NAME"))
+            Assert.Equal("8580000000017", Rows(lists(1)).Rows(0)("CODE"))
             erp.Documents.SaveDocuments({Receipt(erp, itemId, 10D, 5D)})
 
             Dim balance As New StockItemBalance
