@@ -138,11 +138,19 @@ public sealed class JobTests(StandIn standIn) : IClassFixture<StandIn>
     }
 
     [Fact] // 4.5
-    public async Task Current_user_is_read()
+    public async Task Current_user_is_read_and_deleted()
     {
         var user = await new RalrevioUserClient(Handler(), standIn.Options).GetCurrentUserInfo();
-
         Assert.Equal((standIn.Store.CurrentUser.Id, standIn.Store.CurrentUser.Email), (user.Id, user.Email));
+
+        var ownStandIn = new StandIn();
+        await ownStandIn.InitializeAsync();
+        var client = new RalrevioUserClient(Handler(), ownStandIn.Options);
+        await client.DeleteCurrentUser();
+        var deleted = await Assert.ThrowsAsync<Exceptions.FileCloudException>(client.GetCurrentUserInfo);
+        await ownStandIn.DisposeAsync();
+
+        Assert.Equal(System.Net.HttpStatusCode.Unauthorized, deleted.StatusCode);
     }
 
     [Fact] // 4.6
