@@ -43,6 +43,14 @@ var folders = await files.CreateMultipleFoldersAsync<Dictionary<string, string>>
     new MultipleFolders { ParentId = contracts, Paths = ["Podpísané", "Koncepty/2026"], MetaData = new Dictionary<string, string> { ["owner"] = "právne" } });
 Show("5.2 multiple folders", folders.Items.Select(i => new { i.Name, i.MetaData }));
 Guid signed = folders.Items.First(i => i.Name == "Podpísané").Id;
+#pragma warning disable CS0618 // the deprecated bulk rename is still part of the client
+await files.BulkRenameFoldersAsync(subscriptionId, contracts, new BulkRenameFolders { FolderNames = new Dictionary<string, string> { ["Koncepty"] = "Návrhy" } });
+#pragma warning restore CS0618
+var placeholders = await files.CreateDocumentsPlaceholdersAsync(subscriptionId, new CreateMultipleDocumentsWithAttachmentId
+{
+    Documents = [new() { AttachmentId = "mail-1/1", Name = "príloha-1.pdf", ParentId = contracts }, new() { AttachmentId = "mail-1/2", Name = "príloha-2.pdf", ParentId = contracts }],
+});
+Show("5.2 placeholders", placeholders.Select(p => new { p.AttachmentId, p.Id, blob = p.FileCloudDocument.FileCloudUri }));
 var copied = await files.CopyDocument(subscriptionId, documentId, new CopyDocument { ParentId = signed, Name = "podpisaná " + fileName });
 var source = await files.GetDocumentAsync(subscriptionId, documentId);
 var fromUri = await files.CopyDocumentFromUri(subscriptionId, new CopyDocumentFromUri { ParentId = signed, Uri = source.FileCloudDocument.FileCloudUriWithCredential });

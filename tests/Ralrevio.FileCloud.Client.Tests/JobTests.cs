@@ -69,12 +69,21 @@ public sealed class JobTests(StandIn standIn) : IClassFixture<StandIn>
         var source = await files.GetDocumentAsync(s.Id, document);
         var fromUri = await files.CopyDocumentFromUri(s.Id, new CopyDocumentFromUri { ParentId = signed, Uri = source.FileCloudDocument.FileCloudUriWithCredential });
         await files.EnqueueZipCreationRequest(s.Id, s.FolderId, new FolderCompressorData { ZipFileName = "zmluvy.zip" });
+#pragma warning disable CS0618 // the deprecated bulk rename is still part of the client
+        await files.BulkRenameFoldersAsync(s.Id, s.FolderId, new BulkRenameFolders { FolderNames = new Dictionary<string, string> { ["Koncepty"] = "Návrhy" } });
+#pragma warning restore CS0618
+        var placeholders = await files.CreateDocumentsPlaceholdersAsync(s.Id, new CreateMultipleDocumentsWithAttachmentId
+        {
+            Documents = [new() { AttachmentId = "a1", Name = "a.pdf", ParentId = signed }, new() { AttachmentId = "a2", Name = "b.pdf", ParentId = s.FolderId }],
+        });
 
         Assert.Equal(("zmluva.txt", "Zmluva č. 17"), ((await files.DownloadDocumentAsync(s.Id, document)).fileName, await TextAsync(files.DownloadDocumentAsync(s.Id, document))));
         Assert.Equal(["Koncepty", "Podpísané", "zmluva.txt"], folders.Items.Select(i => i.Name));
+        Assert.Equal(["b.pdf", "Návrhy", "Podpísané", "zmluva.txt"], (await files.GetFolderContentByIdAsync(s.Id, s.FolderId)).Items.Select(i => i.Name));
+        Assert.Equal([("a1", "a.pdf"), ("a2", "b.pdf")], await Task.WhenAll(placeholders.Select(async p => (p.AttachmentId, (await files.GetDocumentAsync(s.Id, p.Id)).Name))));
         Assert.Equal(2026, folders.Items.Single(i => i.Name == "Podpísané").MetaData["year"]);
         Assert.Equal(17, folders.Items.Single(i => i.Name == "zmluva.txt").MetaData["number"]);
-        Assert.Equal(["kópia.txt", "zmluva.txt"], (await files.GetFolderContentByIdAsync(s.Id, signed)).Items.Select(i => i.Name));
+        Assert.Equal(["a.pdf", "kópia.txt", "zmluva.txt"], (await files.GetFolderContentByIdAsync(s.Id, signed)).Items.Select(i => i.Name));
         Assert.Equal("Zmluva č. 17", await TextAsync(files.DownloadDocumentAsync(s.Id, fromUri.Id)));
         var zipItem = (await files.GetFolderContentAsync(s.Id)).Items.Single(i => i.Name == "zmluvy.zip");
         using (var zip = new ZipArchive(new MemoryStream(await BytesAsync((await files.DownloadDocumentAsync(s.Id, zipItem.Id)).fileContent))))
