@@ -158,3 +158,19 @@ public sealed class JobTests(StandIn standIn) : IClassFixture<StandIn>
         Assert.Equal(s.Id.ToString(), properties.Metadata["subscriptionid"]);
     }
 }
+
+/// <summary>Job 5.3's user deletion, on a stand-in of its own (the deleted user is refused afterwards).</summary>
+public sealed class DeletedUserTests(StandIn standIn) : IClassFixture<StandIn>
+{
+    [Fact] // 5.3
+    public async Task Deleted_current_user_is_refused_afterwards()
+    {
+        var users = new RalrevioUserClient(new HttpClientHandler(), standIn.Options);
+        Assert.Equal(standIn.Store.CurrentUser.Email, (await users.GetCurrentUserInfo()).Email);
+
+        await users.DeleteCurrentUser();
+
+        var refused = await Assert.ThrowsAsync<FileCloudException>(() => users.GetCurrentUserInfo());
+        Assert.Equal(System.Net.HttpStatusCode.Unauthorized, refused.StatusCode);
+    }
+}
