@@ -65,7 +65,8 @@ public class PatchItemCommand : IRequest<ItemDto>, ICompanySubResourceCommand, I
     }
 
     public IEnumerable<string> ChangedProperties() => PatchDocument.Operations
-        .Select(o => typeof(Item).GetProperties().FirstOrDefault(p => p.Name.Equals(o.path.Trim('/'), StringComparison.OrdinalIgnoreCase))?.Name)
+        .SelectMany(o => new[] { o.path, o.from }).OfType<string>()
+        .Select(path => typeof(Item).GetProperties().FirstOrDefault(p => p.Name.Equals(path.Trim('/'), StringComparison.OrdinalIgnoreCase))?.Name)
         .OfType<string>().Distinct();
 
     public bool HasLicensedPropertyChanged() => ChangedProperties().Contains(nameof(Item.Price));

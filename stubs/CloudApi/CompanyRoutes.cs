@@ -65,12 +65,13 @@ public static class CompanyRoutes
         exports.MapPut("/unlockTypeBatch", (long companyId, string kind, LockBody body, CloudApiStore store) =>
             store.Lock(Company(store, companyId), Kind(kind), body.UnlockType, true, body.SinceExportRelevantChanged, body.ToExportRelevantChanged, body.DeliveryDateFrom, body.DeliveryDateTo));
 
-        // No licence is sold here: every application of every company has the free package.
+        // No licence is sold here: every application of every company has the free, unpaid package,
+        // valid until yesterday (no valid days left).
         company.MapGet("/licenses", (long companyId, HttpContext http, CloudApiStore store) =>
         {
             Company(store, companyId);
             var applicationType = int.Parse(http.Request.Headers["ApplicationType"]!);
-            return new { applicationLicenses = new[] { new { applicationType, package = 0, validUntil = DateTime.MaxValue.Date } }, isAcademicLicense = false };
+            return new { applicationLicenses = new[] { new { applicationType, package = 0, validUntil = DateTime.Today.AddDays(-1) } }, isAcademicLicense = false };
         });
 
         company.MapPost("/cloudStorage/{entityType:int}/{documentId:guid}/copy", async (long companyId, int entityType, Guid documentId, CopyBody body, CloudApiStore store) =>

@@ -68,7 +68,7 @@ public class EswBaseJobTests(EswBaseHost host) : IClassFixture<EswBaseHost>
         }
         var request = Assert.Single(await LicenseRequests(), r => r.GetProperty("companyId").GetInt64() == 78);
         Assert.Equal(78, request.GetProperty("tokenCompanyId").GetInt64());
-        Assert.Equal("1", request.GetProperty("applicationType").GetString());
+        Assert.Equal("26", request.GetProperty("applicationType").GetString());
     }
 
     [Fact] // 3.2 and 3.11 (JSON Patch)

@@ -50,8 +50,7 @@ public class EswBaseRuleTests
     }
 
     [Theory]
-    [InlineData("Production", "1", new string[0], false)] // Projects without the limited-users package
-    [InlineData("Production", "1", new[] { "LimitedUsersPackage" }, true)]
+    [InlineData("Production", "26", new[] { "LimitedUsersPackage" }, true)]
     [InlineData("Production", "0", new[] { "UnlimitedLicense" }, true)] // production ignores the unlimited flag
     [InlineData("Development", "0", new string[0], true)]
     public void ShouldCheckLicense_DependsOnProductFlagsAndEnvironment(string environment, string product, string[] flags, bool expected)

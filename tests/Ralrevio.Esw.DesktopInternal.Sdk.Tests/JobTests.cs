@@ -225,6 +225,7 @@ public sealed class JobTests(StandIn standIn) : IClassFixture<StandIn>
 
         var application = Assert.Single(license.ApplicationLicenses);
         Assert.Equal((WebApplicationType.Invoicing, PackageType.Free, false), (application.ApplicationType, application.Package, license.IsAcademicLicense));
+        Assert.Equal(0, application.DaysValid);
     }
 
     [Fact] // 4.10

@@ -1,3 +1,4 @@
+using System.Globalization;
 using System.Net;
 using System.Text.Json.Nodes;
 using Azure;
@@ -30,7 +31,7 @@ public sealed class RuleTests(StandIn standIn) : IClassFixture<StandIn>
 
         Assert.Equal(["A1", "A2", "A3"], first.Value.Select(i => i.DocumentNumber));
         Assert.Equal("B1", Assert.Single(later.Value).DocumentNumber);
-        Assert.Contains($"sinceExportRelevantChanged={first.NextPageParameters.LastExportRelevantChangedTimeStamp:MM/dd/yyyy HH:mm:ss zzz}", recorder.Requests.Last());
+        Assert.Contains(string.Create(CultureInfo.InvariantCulture, $"sinceExportRelevantChanged={first.NextPageParameters.LastExportRelevantChangedTimeStamp:MM/dd/yyyy HH:mm:ss zzz}"), recorder.Requests.Last());
     }
 
     [Fact]

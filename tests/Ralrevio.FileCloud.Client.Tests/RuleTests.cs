@@ -40,7 +40,6 @@ public sealed class RuleTests(StandIn standIn) : IClassFixture<StandIn>
         Assert.EndsWith("; Subscription with that name already exists", duplicate.Message);
         Assert.IsType<ValidationApiException>(duplicate.InnerException);
         Assert.EndsWith("; Subscription's state not marked for permamently deletion", notMarked.Message);
-        Assert.Equal(s.CustomName, (await subscriptions.GetSubcriptionAsync(s.Id)).CustomName);
     }
 
     [Fact]

@@ -2,7 +2,7 @@ namespace Ralrevio.Licenses.Types;
 
 /// <summary>
 /// Product (application type) a licence is issued for. Requests carry it as its number in the
-/// ApplicationType header.
+/// ApplicationType header, numbered as the desktop clients send it (their WebApplicationType).
 /// </summary>
 public enum Product
 {
@@ -14,5 +14,5 @@ public enum Product
     /// <summary>
     /// Projects application.
     /// </summary>
-    Projects = 1,
+    Projects = 26,
 }
