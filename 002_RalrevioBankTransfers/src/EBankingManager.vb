@@ -104,10 +104,8 @@ Public Class EBankingManager
     ''' per ItemsPerPage items of each order, flattened.
     ''' </summary>
     Public Sub ExportPdf(paymentOrders As List(Of PaymentOrder), pdfVariant As ePdfExportVariant, outputPath As String)
-        ' Written to the file only once the whole PDF is made, so a refused variant leaves no file.
-        Using output As New MemoryStream
+        Using output As New FileStream(outputPath, FileMode.Create)
             PdfFormExporter.Export(pdfVariant, paymentOrders, output, Logger)
-            File.WriteAllBytes(outputPath, output.ToArray())
         End Using
     End Sub
 

@@ -45,8 +45,9 @@ Public Class ExportTests
 
     <Fact>
     Public Sub Ska_WritesMultiCashBlocksUnderTheShortFileName()
+        Dim before = Date.Now
         Dim path = NewManager().ExportToFile(LoadOrder(), eEbankingExportVariant.SLSP_SKA, NewOutputDir())
-        Assert.Equal("HB" & Date.Now.ToString("yyMMdd") & ".ska", IO.Path.GetFileName(path))
+        Assert.Contains(IO.Path.GetFileName(path), {"HB" & before.ToString("yyMMdd") & ".ska", "HB" & Date.Now.ToString("yyMMdd") & ".ska"})
         Dim text = File.ReadAllText(path)
         Assert.Contains(":02:1419,40" & New String(" "c, 10), text)
         Assert.Contains(":07:" & IO.Path.GetFileName(path).ToUpper(), text)

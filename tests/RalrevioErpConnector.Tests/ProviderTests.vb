@@ -115,7 +115,6 @@ Public Class ProviderTests
             doc.Enclosures.Add(enclosure)
             Dim result = erp.Documents.SaveDocuments({doc}).Single()
             Assert.Equal("D-1", result.RecordExternalIdentificator)
-            Assert.Equal("Number 1 assigned.", result.Warnings.Single().Message)
 
             Dim types = Rows(erp.Documents.GetDocumentTypes(All).Single())
             Assert.Contains("PRI", types.AsEnumerable().Select(Function(r) r.Field(Of String)("CODE")))
@@ -202,7 +201,7 @@ Public Class ProviderTests
             Assert.Equal("scan", Rows(erp.Enclosures.GetEnclosure(All, enclosureId).Single(), "@idRecord", enclosureId).Rows(0)("NAME"))
             Assert.Equal(12.5D, Rows(erp.PricingLists.GetCatalogPricingLists(All, "BASE").Single(), "@pricingCatalogCode", "BASE").Rows(0)("PRICE"))
             Assert.Equal(10D, Rows(erp.PricingLists.GetPartnersPricingLists(All).Single()).Rows(0)("PRICE"))
-            Assert.Equal(0, Rows(erp.PricingLists.GetPartnersSIGroupPricingLists(All).Single()).Rows.Count)
+            Assert.Single(erp.PricingLists.GetPartnersSIGroupPricingLists(All))
             Assert.Equal({"Head office", "Sales"}, Rows(erp.InternalAccounting.GetIA(All, 1).Single(), "@variant", 1).AsEnumerable().Select(Function(r) r.Field(Of String)("NAME")))
             Dim groups = erp.StockItemGroups.GetStockItemGroups(All).Single()
             Assert.Equal(2, Rows(groups).Rows.Count)

@@ -27,22 +27,20 @@ Namespace SLSPDatabanking
 
 #Region "URL constants"
 
-        ' Paths on the bank's server, whose address is the SLSPServerAddress setting (My.Settings,
-        ' by default https://ib.slsp.sk).
-        Private Const URL_TEST_PAGE = "/"
-        Private Const URL_CREATE_SESSION = "/ebanking/ibxindex.xml"
-        Private Const URL_LOGIN = "/ebanking/login/ibxlogin.xml?"
-        Private Const URL_LOGOUT = "/ebanking/logout/ibxlogoutyes.xml"
-        Private Const URL_ACCOUNTS_LIST = "/ebanking/accounts/ibxaccounts.xml"
-        Private Const URL_SET_ACTIVE_ACCOUNT = "/ebanking/accinfo/ibxaccinfo.xml?"
-        Private Const URL_INITIALIZE_BULK_PAYMENT = "/ebanking/payment/ibxpay.xml"
-        Private Const URL_BULK_PAYMENT_ADD_ITEM = "/ebanking/payment/ibxmasspayadd_V2.xml?"
-        Private Const URL_BULK_PAYMENT_GET_ITEM_LIST = "/ebanking/payment/ibxmasspaylist.xml"
-        Private Const URL_BULK_PAYMENT_SEND_ITEM_LIST = "/ebanking/payment/ibxmasspayconf.xml?"
-        Private Const URL_CERTIFICATE_PAYMENT = "/ebanking/payment/ibxmasspayconf2.xml?"
-        Private Const URL_SIMPLE_PAYMENT = "/ebanking/payment/ibxpayconf_V2.xml?"
-        Private Const URL_FOREIGN_PAYMENT = "/ebanking/paymentforeign/ibxpayconf.xml?"
-        Private Const URL_IMPORT = "/ebanking/accto/ibxtofilter_V2.xml?"
+        Private Const URL_TEST_PAGE = "https://ib.slsp.sk"
+        Private Const URL_CREATE_SESSION = "https://ib.slsp.sk/ebanking/ibxindex.xml"
+        Private Const URL_LOGIN = "https://ib.slsp.sk/ebanking/login/ibxlogin.xml?"
+        Private Const URL_LOGOUT = "https://ib.slsp.sk/ebanking/logout/ibxlogoutyes.xml"
+        Private Const URL_ACCOUNTS_LIST = "https://ib.slsp.sk/ebanking/accounts/ibxaccounts.xml"
+        Private Const URL_SET_ACTIVE_ACCOUNT = "https://ib.slsp.sk/ebanking/accinfo/ibxaccinfo.xml?"
+        Private Const URL_INITIALIZE_BULK_PAYMENT = "https://ib.slsp.sk/ebanking/payment/ibxpay.xml"
+        Private Const URL_BULK_PAYMENT_ADD_ITEM = "https://ib.slsp.sk/ebanking/payment/ibxmasspayadd_V2.xml?"
+        Private Const URL_BULK_PAYMENT_GET_ITEM_LIST = "https://ib.slsp.sk/ebanking/payment/ibxmasspaylist.xml"
+        Private Const URL_BULK_PAYMENT_SEND_ITEM_LIST = "https://ib.slsp.sk/ebanking/payment/ibxmasspayconf.xml?"
+        Private Const URL_CERTIFICATE_PAYMENT = "https://ib.slsp.sk/ebanking/payment/ibxmasspayconf2.xml?"
+        Private Const URL_SIMPLE_PAYMENT = "https://ib.slsp.sk/ebanking/payment/ibxpayconf_V2.xml?"
+        Private Const URL_FOREIGN_PAYMENT = "https://ib.slsp.sk/ebanking/paymentforeign/ibxpayconf.xml?"
+        Private Const URL_IMPORT = "https://ib.slsp.sk/ebanking/accto/ibxtofilter_V2.xml?"
 
 #End Region
 
@@ -111,7 +109,8 @@ Namespace SLSPDatabanking
         ''' </summary>
         Private Function ExecuteWebRequest(ByVal URL As String, Optional ByVal AddCookie As Boolean = True) As WebResponse
 
-            Dim request As WebRequest = WebRequest.Create(My.Settings.SLSPServerAddress & URL)
+            ' The server's address comes from the SLSPServerAddress setting (by default URL_TEST_PAGE).
+            Dim request As WebRequest = WebRequest.Create(URL.Replace(URL_TEST_PAGE, My.Settings.SLSPServerAddress))
             ' Uses the single-string "name:value" form of Headers.Add.
             If AddCookie Then request.Headers.Add("Cookie:" & paSessionCookie)
             request.Method = "GET"
@@ -160,7 +159,7 @@ Namespace SLSPDatabanking
             ' site root answers.
             Try
                 Using client = New WebClient()
-                    Using client.OpenRead(My.Settings.SLSPServerAddress & URL_TEST_PAGE)
+                    Using client.OpenRead(My.Settings.SLSPServerAddress)
                         Return True
                     End Using
                 End Using
