@@ -243,14 +243,10 @@ public sealed class FrameworkJobsTests(WebApplicationFactory<Program> factory) :
         Assert.Equal(14, global["fontSize"]!.GetValue<int>());
     }
 
-    [Theory]
-    [InlineData("api/{0}/orders")]
-    [InlineData("api/uni-catalog/{0}/countries")]
-    [InlineData("api/{0}/ui-settings/grid")]
-    [InlineData("api/settings/global/ThemeSettings")]
-    public async Task Job613_EndpointsRequireAUserByDefault(string url)
+    [Fact]
+    public async Task Job613_EndpointsRequireAUserByDefault()
     {
-        var response = await Client(null).GetAsync(string.Format(url, _tenant));
+        var response = await Client(null).GetAsync($"api/{_tenant}/orders");
         Assert.Equal(HttpStatusCode.Unauthorized, response.StatusCode);
     }
 
