@@ -76,16 +76,4 @@ Public Class PdfFormTests
         Assert.Equal({eException.UnsupportedExportVariant}, logger.Logged)
     End Sub
 
-    Private Class RecordingLogger
-        Implements ILogger
-        Public ReadOnly Logged As New List(Of eException)
-        Public Sub LogException(ExceptionType As eException, exception As Exception, Optional Description As String = "") Implements ILogger.LogException
-            Logged.Add(ExceptionType)
-        End Sub
-        Public Sub LogEvents(EventDescription As String) Implements ILogger.LogEvents
-        End Sub
-        Public Sub LogEvents(EventType As eEventType) Implements ILogger.LogEvents
-        End Sub
-    End Class
-
 End Class

@@ -181,20 +181,4 @@ Public Class SlspDatabankingTests
         End Function
     End Class
 
-    Private Class RecordingLogger
-        Implements ILogger
-
-        Public ReadOnly Logged As New List(Of eException)
-
-        Public Sub LogException(ExceptionType As eException, exception As Exception, Optional Description As String = "") Implements ILogger.LogException
-            Logged.Add(ExceptionType)
-        End Sub
-
-        Public Sub LogEvents(EventDescription As String) Implements ILogger.LogEvents
-        End Sub
-
-        Public Sub LogEvents(EventType As eEventType) Implements ILogger.LogEvents
-        End Sub
-    End Class
-
 End Class

@@ -26,3 +26,20 @@ Friend Module TestData
     End Function
 
 End Module
+
+''' <summary>Keeps the exception types logged through the part's ILogger.</summary>
+Friend Class RecordingLogger
+    Implements ILogger
+
+    Public ReadOnly Logged As New List(Of eException)
+
+    Public Sub LogException(ExceptionType As eException, exception As Exception, Optional Description As String = "") Implements ILogger.LogException
+        Logged.Add(ExceptionType)
+    End Sub
+
+    Public Sub LogEvents(EventDescription As String) Implements ILogger.LogEvents
+    End Sub
+
+    Public Sub LogEvents(EventType As eEventType) Implements ILogger.LogEvents
+    End Sub
+End Class
