@@ -100,6 +100,9 @@ public sealed class FrameworkJobsTests(WebApplicationFactory<Program> factory) :
         var patch = await client.PatchAsync($"api/{_tenant}/orders/{id}", Json("""[{"op":"replace","path":"/customer","value":""}]""", "application/json-patch+json"));
         Assert.Equal(HttpStatusCode.BadRequest, patch.StatusCode);
         Assert.Contains("Customer", await patch.Content.ReadAsStringAsync());
+        patch = await client.PatchAsync($"api/{_tenant}/orders/{id}", Json("""[{"op":"replace","path":"/quantity","value":0}]""", "application/json-patch+json"));
+        Assert.Equal(HttpStatusCode.BadRequest, patch.StatusCode);
+        Assert.Equal(1m, (await GetJson(client, $"api/{_tenant}/orders/{id}"))["total"]!.GetValue<decimal>());
     }
 
     [Fact]
@@ -116,6 +119,9 @@ public sealed class FrameworkJobsTests(WebApplicationFactory<Program> factory) :
         await editor.PutAsJsonAsync($"api/{_tenant}/orders/{id}", new { customer = "Acme", quantity = 4, unitPrice = 2m });
         item = await GetJson(client, $"api/{_tenant}/orders/{id}");
         Assert.Equal(8m, item["total"]!.GetValue<decimal>());
+        await editor.PatchAsync($"api/{_tenant}/orders/{id}", Json("""[{"op":"replace","path":"/quantity","value":5}]""", "application/json-patch+json"));
+        item = await GetJson(client, $"api/{_tenant}/orders/{id}");
+        Assert.Equal(10m, item["total"]!.GetValue<decimal>());
         Assert.Equal("33333333-3333-3333-3333-333333333333", item["lastModifiedBy"]!.GetValue<string>());
         Assert.Equal(UserId, item["createdBy"]!.GetValue<string>());
     }

@@ -285,8 +285,6 @@ namespace Ralrevio.Framework.Modules
 
             var context = new PatchItemContext<TEntity, TKey>(id, tenantId, entity, jsonPatch, cancellationToken);
 
-            await OnBeforePatchItemAsync(context);
-
             jsonPatch.ApplyTo(entity);
 
             OneOf<Success, Error<UpdateItemValidationResult>> validationResult = await OnPatchItemValidateEntityAsync(context);
@@ -294,6 +292,8 @@ namespace Ralrevio.Framework.Modules
             {
                 return validationResult.AsT1;
             }
+
+            await OnBeforePatchItemAsync(context);
 
             await OnPatchItemAsync(context);
 
