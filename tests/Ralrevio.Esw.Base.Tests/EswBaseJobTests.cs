@@ -175,12 +175,13 @@ public class EswBaseJobTests(EswBaseHost host) : IClassFixture<EswBaseHost>
         var stub = host.StubClient(companyId: 8);
         (await stub.PutAsync("data/partners/default/free", Json(new[] { new { id = 5 }, new { id = 6 } }))).EnsureSuccessStatusCode();
         (await stub.PutAsync("data/invoicing/invoices/7", Json(new { id = 7, partnerId = 5, total = 10 }))).EnsureSuccessStatusCode();
+        (await host.StubClient(companyId: 9).PutAsync("data/invoicing/invoices/9", Json(new { id = 9 }))).EnsureSuccessStatusCode();
         var client = host.Client(companyId: 8);
 
         Assert.Equal([5, 6], (await Read(await client.GetAsync("api/partners/free"))).EnumerateArray().Select(p => p.GetInt64()));
-        var joined = (await Read(await client.GetAsync("api/joined/invoicing/invoices?keys=7&keys=8"))).EnumerateArray().ToArray();
+        var joined = (await Read(await client.GetAsync("api/joined/invoicing/invoices?keys=7&keys=8&keys=9"))).EnumerateArray().ToArray();
         Assert.Contains("\"partnerId\":5", joined[0].GetProperty("value").GetString());
-        Assert.Equal(JsonValueKind.Null, joined[1].GetProperty("value").ValueKind);
+        Assert.Equal([JsonValueKind.Null, JsonValueKind.Null], joined[1..].Select(j => j.GetProperty("value").ValueKind));
         Assert.False((await Read(await client.GetAsync("api/items/5/deletable"))).GetBoolean());
         Assert.True((await Read(await client.GetAsync("api/items/6/deletable"))).GetBoolean());
 

@@ -76,7 +76,7 @@ namespace Ralrevio.Esw.Search.Services
             switch (response.StatusCode)
             {
                 case HttpStatusCode.Forbidden:
-                    _logger.LogWarning(Resources.Error_JoinedDataForbiden, definition.ServicePathName, definition.ServiceName);
+                    _logger.LogWarning(Resources.Error_JoinedDataForbiden, definition.ServicePathName, definition.ServiceName, definition.ServicePathName);
                     break;
                 case HttpStatusCode.NotFound:
                     _logger.LogWarning(Resources.Error_JoinedDataNotFound, definition.ServicePathName, definition.ValueKey);
