@@ -144,7 +144,7 @@ Friend Class DocumentsConnector
             Dim reserved = sign * CDec(If(value("RESERVATED_AMOUNT"), 0D))
             Dim args = {"@stock", stockId, "@item", itemId, "@amount", amount, "@reserved", reserved, "@price", CDec(If(value("UNIT_PRICE"), 0D))}
             Db.Execute("INSERT OR IGNORE INTO STOCK_BALANCES(ID_STOCKS, ID_STOCK_ITEMS, BALANCE, RESERVATED, PRICE) VALUES(@stock, @item, 0, 0, 0)", args)
-            Db.Execute("UPDATE STOCK_BALANCES SET BALANCE = BALANCE + @amount, RESERVATED = RESERVATED + @reserved, PRICE = CASE WHEN @amount > 0 THEN @price ELSE PRICE END WHERE ID_STOCKS = @stock AND ID_STOCK_ITEMS = @item", args)
+            Db.Execute("UPDATE STOCK_BALANCES SET BALANCE = BALANCE + @amount, RESERVATED = RESERVATED + @reserved, PRICE = CASE WHEN CAST(@amount AS REAL) > 0 THEN @price ELSE PRICE END WHERE ID_STOCKS = @stock AND ID_STOCK_ITEMS = @item", args)
             For n = 1 To 6
                 Dim text = value("PROPERTY_VALUE_NAME_" & n)
                 If text Is Nothing OrElse amount = 0 Then Continue For

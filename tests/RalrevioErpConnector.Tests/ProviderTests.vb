@@ -169,10 +169,18 @@ Public Class ProviderTests
             Assert.Equal("Tools", Rows(lists(0)).Rows(0)("NAME"))
             Assert.Equal("8580000000017", Rows(lists(1)).Rows(0)("CODE"))
             erp.Documents.SaveDocuments({Receipt(erp, itemId, 10D, 5D)})
+            Dim issue = erp.Documents.GetEmptyDocument()
+            issue.RecordExternalIdentificator = "D-2"
+            issue.DocumentTypeId = 2
+            Dim line = issue.AddItem()
+            line.Id_Stocks = 1
+            line.Id_Stock_Items = itemId
+            line.User_Amount = 3D
+            erp.Documents.SaveDocuments({issue})
 
             Dim balance As New StockItemBalance
             balance.Fill(Rows(erp.StockItems.GetBalances(All)).Rows(0))
-            Assert.Equal(("MAIN", itemId, 15D, 10D), (balance.StockCode, balance.StockItemId, balance.Balance, balance.StockPrice))
+            Assert.Equal(("MAIN", itemId, 12D, 10D), (balance.StockCode, balance.StockItemId, balance.Balance, balance.StockPrice))
 
             Dim batch = Rows(erp.StockItems.GetBalanceForBatchProperty(All, itemId, 1, 1), "@stockItemId", itemId, "@stockId", 1L, "@propertyNumber", 1).AsEnumerable().Select(
                 Function(r)
