@@ -131,8 +131,9 @@ public class EswBaseJobTests(EswBaseHost host) : IClassFixture<EswBaseHost>
     [Fact] // 3.5
     public async Task ServiceUpgrade_RunsEachUpgradeOnce_AndKeepsTheLastNumber()
     {
-        var first = await Read(await host.CreateClient().PostAsync("api/ServiceUpgrade", null));
-        var second = await Read(await host.CreateClient().PostAsync("api/ServiceUpgrade", null));
+        Assert.Equal(HttpStatusCode.Unauthorized, (await host.CreateClient().PostAsync("api/ServiceUpgrade", null)).StatusCode);
+        var first = await Read(await host.Client().PostAsync("api/ServiceUpgrade", null));
+        var second = await Read(await host.Client().PostAsync("api/ServiceUpgrade", null));
 
         var result = Assert.Single(first.EnumerateArray());
         Assert.Equal(1, result.GetProperty("number").GetInt64());

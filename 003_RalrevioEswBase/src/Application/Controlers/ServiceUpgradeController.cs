@@ -12,7 +12,7 @@ namespace Ralrevio.Esw.Base.Application.Controlers
     /// ServiceUpgradeController.
     /// </summary>
     /// <seealso cref="Ralrevio.AspNetCore.ApiBaseController" />
-    [AllowAnonymous]
+    [Authorize]
     [ApiExplorerSettings(IgnoreApi = true)]
     [ProducesResponseType(200)]
     public class ServiceUpgradeController : ApiBaseController
