@@ -14,7 +14,7 @@ namespace Ralrevio.Esw.Base.Application.Controllers
     /// Controller that provides instructions to upgrade data for multitenant microservice.
     /// </summary>
     [ProducesResponseType(StatusCodes.Status200OK)]
-    [AllowAnonymous]
+    [Authorize]
     [ApiExplorerSettings(IgnoreApi = true)]
     public class ServiceUpgradeController : ApiBaseController
     {
