@@ -168,6 +168,12 @@ public class EswBaseJobTests(EswBaseHost host) : IClassFixture<EswBaseHost>
         Assert.Equal(HttpStatusCode.Forbidden, (await host.Client(role: "Guest").PutAsync("api/settings/color", Json("red"))).StatusCode);
 
         Assert.Equal("blue", await host.Client(role: "Guest").GetStringAsync("api/settings/color"));
+
+        var table = host.Services.GetRequiredService<IAzureTableStorageService>();
+        var entity = await table.GetEntityAsync<Microsoft.Azure.Cosmos.Table.DynamicTableEntity>("color");
+        entity.Properties["Value"] = new Microsoft.Azure.Cosmos.Table.EntityProperty("green");
+        await table.SaveEntityAsync(entity);
+        Assert.Equal("green", await host.Client(role: "Guest").GetStringAsync("api/settings/color"));
     }
 
     [Fact] // 3.8

@@ -67,11 +67,17 @@ namespace Ralrevio.Esw.Base.Services
         public async Task<T> GetEntityAsync<T>(string rowKey) where T : ITableEntity
         {
             // The prefix is added on both read and write so keys from callers stay free of it.
-            rowKey = AttachRowKeyPrefix(rowKey);
-            var retrieveOperation = TableOperation.Retrieve<T>(_options.Partition, rowKey);
+            var prefixedRowKey = AttachRowKeyPrefix(rowKey);
+            var retrieveOperation = TableOperation.Retrieve<T>(_options.Partition, prefixedRowKey);
             var retrievedResult = await _table.Value.ExecuteAsync(retrieveOperation).ConfigureAwait(false);
             // A missing entity or one of another type gives default instead of throwing.
-            return retrievedResult.Result is T entity ? entity : default;
+            if (retrievedResult.Result is T entity)
+            {
+                // The returned entity carries the unprefixed key, so saving it back prefixes it once.
+                entity.RowKey = rowKey;
+                return entity;
+            }
+            return default;
         }
 
         private string AttachRowKeyPrefix(string rowKey)
