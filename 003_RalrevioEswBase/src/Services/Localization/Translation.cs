@@ -30,9 +30,9 @@ namespace Ralrevio.Esw.Base.Services.Localization
         {
             get
             {
-                // Keyed by CurrentCulture, while ResourceManager.GetString uses CurrentUICulture.
-                // If the two cultures differ, the cached model can be stored under the wrong key.
-                var culture = CultureInfo.CurrentCulture.Name;
+                // Keyed by CurrentUICulture, which is also the culture ResourceManager.GetString uses.
+                // The cached model is therefore stored under the culture it was built in.
+                var culture = CultureInfo.CurrentUICulture.Name;
 
                 if (!_translations.TryGetValue(culture, out var translation))
                 {
