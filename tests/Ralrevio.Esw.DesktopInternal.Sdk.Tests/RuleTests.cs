@@ -41,6 +41,7 @@ public sealed class RuleTests(StandIn standIn) : IClassFixture<StandIn>
         var files = new RalrevioFileCloudClient(new HttpClientHandler(), standIn.Options);
 
         var notFound = await Assert.ThrowsAsync<FileCloudException>(() => files.GetDocumentAsync(company, Guid.NewGuid()));
+        await Assert.ThrowsAsync<FileCloudException>(() => files.GetFolderContentWithThumbnailsAsync<object>(company, Guid.NewGuid()));
         var invalid = await Assert.ThrowsAsync<FileCloudException>(() =>
             new RalrevioSubscriptionClient(new HttpClientHandler(), standIn.Options).UpdateSubcriptionAsync(company, new UpdateSubscription { CustomName = " " }));
         var placeholder = await files.CreateDocumentPlaceholderAsync(company, new CreateDocument { Name = "prázdny.pdf" });

@@ -18,6 +18,7 @@ public sealed class RuleTests(StandIn standIn) : IClassFixture<StandIn>
         var files = new RalrevioFileCloudClient(new HttpClientHandler(), standIn.Options);
 
         var missing = await Assert.ThrowsAsync<FileCloudException>(() => files.GetDocumentAsync(s.Id, Guid.NewGuid()));
+        await Assert.ThrowsAsync<FileCloudException>(() => files.GetFolderContentWithThumbnailsAsync<object>(s.Id, Guid.NewGuid()));
         Guid root = (await files.GetFolderContentAsync(s.Id)).Id;
         var rootIsNoDocument = await Assert.ThrowsAsync<FileCloudException>(() => files.DeleteDocumentAsync(s.Id, root));
 

@@ -257,7 +257,7 @@ namespace Ralrevio.Esw.DesktopInternal.Sdk.Services
 
         /// <inheritdoc />
         public async Task<FolderContentWithThumbnails<TMetaData>> GetFolderContentWithThumbnailsAsync<TMetaData>(long companyId, Guid folderId) =>
-            ConvertData<FolderContentItemWithThumbnail<object>, FolderContentWithThumbnails<TMetaData>, FolderContentItemWithThumbnail<TMetaData>, TMetaData>(await CreateApiService().GetFolderContentWithThumbnailsAsync((int)WebApplicationType, companyId, folderId).ConfigureAwait(false));
+            await InvokeWithErrorHandling(async () => ConvertData<FolderContentItemWithThumbnail<object>, FolderContentWithThumbnails<TMetaData>, FolderContentItemWithThumbnail<TMetaData>, TMetaData>(await CreateApiService().GetFolderContentWithThumbnailsAsync((int)WebApplicationType, companyId, folderId).ConfigureAwait(false)));
 
         /// <inheritdoc />
         public async Task<FolderContentItemWithThumbnail<object>> GetDocumentWithThumbnailUrlAsync(long companyId, Guid documentId) =>

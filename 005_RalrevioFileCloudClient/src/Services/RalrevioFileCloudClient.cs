@@ -292,10 +292,8 @@ namespace Ralrevio.FileCloud.Client.Services
 		/// <inheritdoc/>
 		public async Task<FolderContentWithThumbnails<TMetaData>> GetFolderContentWithThumbnailsAsync<TMetaData>(Guid subscriptionId, Guid folderId)
 		{
-			// Unlike the other methods, this call is not wrapped in InvokeWithErrorHandling. API
-			// failures reach the caller without the shared error handling.
-			return ConvertData<FolderContentItemWithThumbnail<object>, FolderContentWithThumbnails<TMetaData>, FolderContentItemWithThumbnail<TMetaData>, TMetaData>
-				(await CreateApiService().GetFolderContentWithThumbnailsAsync(subscriptionId, folderId).ConfigureAwait(false));
+			return await InvokeWithErrorHandling(async () => ConvertData<FolderContentItemWithThumbnail<object>, FolderContentWithThumbnails<TMetaData>, FolderContentItemWithThumbnail<TMetaData>, TMetaData>
+				(await CreateApiService().GetFolderContentWithThumbnailsAsync(subscriptionId, folderId).ConfigureAwait(false)));
 		}
 
 		/// <inheritdoc/>
