@@ -19,7 +19,7 @@ string newOwner = args.Length > 2 ? args[2] : "accountant@example.test";
 var options = new RalrevioFileCloudClientOptions { BaseUrl = api.ToString() };
 HttpMessageHandler Handler() => new HttpClientHandler();
 void Show(string job, object? value) => Console.WriteLine($"[{job}] {JsonConvert.SerializeObject(value)}");
-static async Task<byte[]> BytesAsync(Stream stream) { var copy = new MemoryStream(); stream.Position = 0; await stream.CopyToAsync(copy); return copy.ToArray(); }
+static async Task<byte[]> BytesAsync(Stream stream) { var copy = new MemoryStream(); await stream.CopyToAsync(copy); return copy.ToArray(); }
 
 // 5.1 Subscriptions: a new one with its first folder, renamed, a colleague's role, the members.
 var subscriptions = new RalrevioSubscriptionClient(Handler(), options);

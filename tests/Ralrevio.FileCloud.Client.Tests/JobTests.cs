@@ -18,7 +18,6 @@ public sealed class JobTests(StandIn standIn) : IClassFixture<StandIn>
     private static async Task<byte[]> BytesAsync(Stream stream)
     {
         var copy = new MemoryStream();
-        stream.Position = 0;
         await stream.CopyToAsync(copy);
         return copy.ToArray();
     }

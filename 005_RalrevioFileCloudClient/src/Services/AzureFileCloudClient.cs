@@ -53,6 +53,7 @@ namespace Ralrevio.FileCloud.Client.Services
             // The whole blob is buffered in memory before it is returned.
             MemoryStream documentStream = new();
             await cloudBlobClient.DownloadToAsync(documentStream).ConfigureAwait(false);
+            documentStream.Position = 0;
             return documentStream;
         }
 
