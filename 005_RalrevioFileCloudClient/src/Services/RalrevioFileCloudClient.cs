@@ -23,11 +23,9 @@ namespace Ralrevio.FileCloud.Client.Services
 	public class RalrevioFileCloudClient : RalrevioClientBase, IRalrevioFileCloudClient
 	{
 		/// <summary>
-		/// This field is static, so every constructor call replaces the Azure client used by all
-		/// instances in the process. The most recently built instance decides which client performs
-		/// uploads and downloads for every other instance.
+		/// Azure client that performs uploads and downloads for this instance.
 		/// </summary>
-		private static IAzureFileCloudClient _azureFileCloudClient;
+		private readonly IAzureFileCloudClient _azureFileCloudClient;
 
 		/// <summary>
 		/// Initializes a new instance of the <see cref="RalrevioFileCloudClient" /> class.
@@ -327,9 +325,9 @@ namespace Ralrevio.FileCloud.Client.Services
 				.ConfigureAwait(false));
 
 		/// <summary>
-		/// Static because it only uses the static Azure client.
+		/// Uploads through this instance's Azure client.
 		/// </summary>
-		private static async Task UploadDocumentToAzureAsync(FileCloudDocument storageDocument, Stream documentStream)
+		private async Task UploadDocumentToAzureAsync(FileCloudDocument storageDocument, Stream documentStream)
 		{
 			await _azureFileCloudClient.UploadDocumentAsync(storageDocument, documentStream)
 				.ConfigureAwait(false);
