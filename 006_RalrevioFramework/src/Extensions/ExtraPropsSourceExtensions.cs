@@ -43,7 +43,7 @@ public static class ExtraPropsSourceExtensions
             return defaultValue;
         }
 
-        Type type = typeof(TProperty);
+        Type type = Nullable.GetUnderlyingType(typeof(TProperty)) ?? typeof(TProperty);
         // Invariant culture makes a stored "1.5" convert to double 1.5 under any thread culture.
         // The value must implement IConvertible or already be TProperty, or ChangeType throws.
         return (TProperty?)Convert.ChangeType(value, type, CultureInfo.InvariantCulture);
