@@ -24,15 +24,19 @@ public class InMemoryRepository<TEntity, TKey> : IReadOnlyRepository<TEntity, TK
     public Task AddItemAsync(TenantId tenantId, TEntity item, CancellationToken cancellationToken = default)
     {
         // A null, zero, empty-Guid or empty-string Id gets a generated one.
-        if (IsEmptyKey(item!.Id!))
+        var generated = IsEmptyKey(item!.Id!);
+        if (generated)
         {
             item.Id = GenerateId();
         }
 
         item.TenantId = tenantId;
-        // TryAdd leaves an existing item for the same tenant and id in place, and its result is
-        // discarded.
-        _data.TryAdd(GetKey(tenantId, item.Id!), item);
+        // TryAdd leaves an existing item for the same tenant and id in place; a generated id
+        // that is already taken is generated again until it is free.
+        while (!_data.TryAdd(GetKey(tenantId, item.Id!), item) && generated)
+        {
+            item.Id = GenerateId();
+        }
         return Task.CompletedTask;
     }
 
