@@ -286,6 +286,8 @@ namespace Ralrevio.Framework.Modules
             var context = new PatchItemContext<TEntity, TKey>(id, tenantId, entity, jsonPatch, cancellationToken);
 
             jsonPatch.ApplyTo(entity);
+            entity.Id = id;
+            entity.TenantId = tenantId;
 
             OneOf<Success, Error<UpdateItemValidationResult>> validationResult = await OnPatchItemValidateEntityAsync(context);
             if (IsHardValidationError(validationResult, context))
