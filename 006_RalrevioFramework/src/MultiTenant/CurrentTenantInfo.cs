@@ -20,14 +20,14 @@ internal sealed class CurrentTenantInfo : ICurrentTenantInfo
     /// <returns>The new created <see cref="CurrentTenantInfo"/> object.</returns>
     public static CurrentTenantInfo Create(TenantId tenantId)
     {
-        // Every empty id maps to the one shared Empty instance instead of a new object.
+        // Every empty id maps to a fresh Empty instance.
         return tenantId != TenantId.Empty ? new CurrentTenantInfo(tenantId) : Empty;
     }
 
     /// <summary>
     /// Gets an empty CurrentTenantInfo object with <see cref="TenantId"/> = <see cref="TenantId.Empty"/>.
     /// </summary>
-    public static CurrentTenantInfo Empty { get; } = new CurrentTenantInfo(TenantId.Empty);
+    public static CurrentTenantInfo Empty => new CurrentTenantInfo(TenantId.Empty);
 
     /// <inheritdoc />
     public TenantId TenantId { get; set; }
