@@ -76,6 +76,14 @@ internal sealed class RalrevioODataResourceSerializer : ODataResourceSerializer
             // Complex properties of any other type stay where the base put them.
             if (newProperty != null)
             {
+                // The base leaves the structural set null when no structural property is selected,
+                // and its setter is not public.
+                if (node.SelectedStructuralProperties == null)
+                {
+                    typeof(SelectExpandNode).GetProperty(nameof(SelectExpandNode.SelectedStructuralProperties))
+                        .SetValue(node, new System.Collections.Generic.HashSet<Microsoft.OData.Edm.IEdmStructuralProperty>());
+                }
+
                 node.SelectedStructuralProperties.Add(newProperty);
                 complexPropertiesToRemove.Add(ep);
             }
