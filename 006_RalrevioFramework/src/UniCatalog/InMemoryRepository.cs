@@ -54,6 +54,8 @@ namespace Ralrevio.Framework.UniCatalog
             {
                 // TryUpdate succeeds only if the entry is still the value just read; a concurrent
                 // change between the two calls gives false.
+                item.TenantId = tenantId;
+                item.CatalogKey = catalog;
                 return Task.FromResult(_data.TryUpdate(key, item, oldValue));
             }
 
