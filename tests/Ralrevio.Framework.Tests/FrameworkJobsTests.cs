@@ -194,6 +194,8 @@ public sealed class FrameworkJobsTests(WebApplicationFactory<Program> factory) :
         Assert.Equal(HttpStatusCode.BadRequest, (await client.PostAsJsonAsync($"{catalogs}/colors", new { code = "", value = "None" })).StatusCode);
         var item = await GetJson(client, created.Headers.Location!.ToString());
         Assert.Equal("Red", item["value"]!.GetValue<string>());
+        await client.PostAsJsonAsync($"{catalogs}/colors", new { code = "CR", value = "Code red" });
+        Assert.Equal(["CR"], Values(await GetJson(client, $"{catalogs}/colors?$filter=value eq 'Code red'"), "code"));
     }
 
     [Fact]

@@ -28,10 +28,20 @@ namespace Ralrevio.Framework.UniCatalog
         private static string ReplaceFilter(string filter)
         {
             // Plain text replacement, case-insensitive: "code eq 'A'" becomes "CodeNormalized eq
-            // 'A'". It also hits matching text inside literals and other property names.
-            return filter?.Replace("Code", "CodeNormalized", StringComparison.OrdinalIgnoreCase)
-                .Replace("Value", "ValueNormalized", StringComparison.OrdinalIgnoreCase)
-                ?? string.Empty;
+            // 'A'". Text inside quoted literals is kept; it still hits other property names.
+            if (filter == null)
+            {
+                return string.Empty;
+            }
+
+            string[] parts = filter.Split('\'');
+            for (int i = 0; i < parts.Length; i += 2)
+            {
+                parts[i] = parts[i].Replace("Code", "CodeNormalized", StringComparison.OrdinalIgnoreCase)
+                    .Replace("Value", "ValueNormalized", StringComparison.OrdinalIgnoreCase);
+            }
+
+            return string.Join("'", parts);
         }
     }
 }
