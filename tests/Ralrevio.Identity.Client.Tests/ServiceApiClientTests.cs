@@ -111,12 +111,14 @@ public class ServiceApiClientTests(IdentityServerFixture server)
     public async Task HttpClientExtensions_PostAndGet_ReturnApiResults()
     {
         using var http = server.Factory.CreateClient();
+        http.BaseAddress = server.BaseUri;
         var email = $"j{Guid.NewGuid():N}@example.test";
 
         var posted = await http.PostAsync<RegisterResult>(new Uri(server.BaseUri, "api/account/Register"),
             new RegisterData { Email = email, Password = "p", ConfirmPassword = "p", LicenceTermsConsent = true });
         var invalid = await http.PostAsync<RegisterResult>(new Uri(server.BaseUri, "api/account/Register"), new RegisterData { Email = "none" });
         var info = await http.GetAsync<Dictionary<string, string>>(new Uri(server.BaseUri, "api/account/SendConfirmationEmail?returnUrl=x"), new { userId = email });
+        var relative = await http.GetAsync<Dictionary<string, string>>(new Uri("api/account/SendConfirmationEmail", UriKind.Relative), new { userId = email });
 
         Assert.Equal(HttpStatusCode.OK, posted.StatusCode);
         Assert.True(posted.Data.UserId > 0);
@@ -124,5 +126,6 @@ public class ServiceApiClientTests(IdentityServerFixture server)
         Assert.Null(invalid.Data);
         Assert.Equal("invalid_email", Assert.Single(invalid.Errors).Code);
         Assert.Equal(HttpStatusCode.OK, info.StatusCode);
+        Assert.Equal(HttpStatusCode.OK, relative.StatusCode);
     }
 }

@@ -86,8 +86,8 @@ namespace Ralrevio.Identity.Client
             {
                 // "&" is used when the base URI already has a query. For example "/items?page=2"
                 // with Name "a b" gives "/items?page=2&Name=a%20b".
-                string separator = String.IsNullOrEmpty(baseUri.Query) ? "?" : "&";
-                return new Uri(baseUri.ToString() + separator + query);
+                string separator = (baseUri.IsAbsoluteUri ? String.IsNullOrEmpty(baseUri.Query) : !baseUri.ToString().Contains("?")) ? "?" : "&";
+                return new Uri(baseUri.ToString() + separator + query, UriKind.RelativeOrAbsolute);
             }
             return baseUri;
         }
