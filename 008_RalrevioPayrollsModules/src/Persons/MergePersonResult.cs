@@ -23,5 +23,5 @@ public enum MergePersonResult
     /// <summary>
     /// No matching person was found to merge with.
     /// </summary>
-    NotFound = 3,
+    NotFound = 4,
 }
