@@ -108,6 +108,7 @@ public class PayrollsModulesTests
         Assert.Equal("Dohoda o pracovnej činnosti", EmploymentType.GetEmploymentByCode("dpc")!.Name);
         Assert.Null(EmploymentType.GetEmploymentByCode("XYZ"));
         Assert.True("hpp" == EmploymentType.Hpp);
+        Assert.False(EmploymentType.GetEmploymentByCode("XYZ") == "hpp" || "hpp" == EmploymentType.GetEmploymentByCode("XYZ"));
         Assert.Equal(5, EmploymentType.AllTypes.Count());
 
         Assert.Equal("Celý úväzok", EmploymentRate.GetEmploymentRate("1.00").Name);

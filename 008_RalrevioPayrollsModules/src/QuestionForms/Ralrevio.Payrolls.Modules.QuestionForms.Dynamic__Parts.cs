@@ -131,7 +131,7 @@ namespace Ralrevio.Payrolls.Modules.QuestionForms
         /// </summary>
         public static bool operator ==(string? left, EmploymentType right)
         {
-            return right.Code.Equals(left, StringComparison.OrdinalIgnoreCase);
+            return right is null ? left is null : right.Code.Equals(left, StringComparison.OrdinalIgnoreCase);
         }
 
         public static bool operator !=(string? left, EmploymentType right)
@@ -141,7 +141,7 @@ namespace Ralrevio.Payrolls.Modules.QuestionForms
 
         public static bool operator ==(EmploymentType left, string? right)
         {
-            return left.Code.Equals(right, StringComparison.OrdinalIgnoreCase);
+            return left is null ? right is null : left.Code.Equals(right, StringComparison.OrdinalIgnoreCase);
         }
 
         public static bool operator !=(EmploymentType left, string? right)
