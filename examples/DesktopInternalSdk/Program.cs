@@ -42,7 +42,6 @@ Guid archive = await files.GetFolderIdAsync(companyId, $"{root}/Archív", create
 Guid documentId = await files.UploadDocumentAsync(companyId,
     new CreateDocument { Name = fileName, ParentId = inbox, MetaData = new { documentNumber = "FA2026001" } }, new MemoryStream(content));
 var (downloadedName, stream) = await files.DownloadDocumentAsync(companyId, documentId);
-stream.Position = 0;
 Show("4.3 downloaded", new { downloadedName, bytes = stream.Length, same = ((MemoryStream)stream).ToArray().SequenceEqual(content) });
 await files.MoveDocument(companyId, documentId, new MoveDocument(UpdateMetaDataMode.Merge) { DestinationFolderId = archive, MetaData = new { archived = true } });
 await files.RenameDocument(companyId, documentId, new RenameDocument(UpdateMetaDataMode.NoUpdate) { Name = "archived-" + fileName });

@@ -29,7 +29,6 @@ public sealed class JobTests(StandIn standIn) : IClassFixture<StandIn>
 
     private static async Task<string> ReadAsync((string Filename, Stream DocumentStream) download)
     {
-        download.DocumentStream.Position = 0;
         return await new StreamReader(download.DocumentStream).ReadToEndAsync();
     }
 

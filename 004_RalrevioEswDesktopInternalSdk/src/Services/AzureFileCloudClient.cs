@@ -28,14 +28,14 @@ internal static class AzureFileCloudClient
     }
 
     /// <summary>
-    /// Returns the stream positioned at its end, so the caller must rewind it before reading; the
-    /// caller also owns and disposes it.
+    /// Returns the stream positioned at its start; the caller owns and disposes it.
     /// </summary>
     public static async Task<Stream> DownloadDocumentAsync(Uri documentUri)
     {
         var cloudBlobClient = new BlobClient(documentUri);
         var documentStream = new MemoryStream();
         await cloudBlobClient.DownloadToAsync(documentStream).ConfigureAwait(false);
+        documentStream.Position = 0;
         return documentStream;
     }
 
