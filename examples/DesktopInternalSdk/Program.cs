@@ -17,105 +17,105 @@ HttpMessageHandler Handler() => new HttpClientHandler();
 string root = $"Doklady {DateTime.Now:yyyy-MM-dd HH.mm.ss}"; // a folder of this run's own, so that the example can run again
 void Show(string job, object? value) => Console.WriteLine($"[{job}] {JsonConvert.SerializeObject(value)}");
 
-// 4.1 Companies of the signed-in user with the registration id (IČO).
+// Companies of the signed-in user with the registration id (IČO).
 var companies = await new RalrevioCompanyClient(Handler(), options).GetCompaniesAsync(WebApplicationType.DigitalOffice, "12345678");
-Show("4.1 companies", companies);
+Show("companies", companies);
 long companyId = companies.First().Id;
 
-// 4.5 Current user.
+// Current user.
 var user = await new RalrevioUserClient(Handler(), options).GetCurrentUserInfo();
-Show("4.5 user", user);
+Show("user", user);
 
-// 4.2 Subscription and user roles.
+// Subscription and user roles.
 var subscriptions = new RalrevioSubscriptionClient(Handler(), options);
 await subscriptions.UpdateSubcriptionAsync(companyId, new UpdateSubscription { CustomName = "Alfa Trade – doklady" });
 await subscriptions.SetUserRoleInSubscription(companyId, new SetUserRole("accountant@example.test", UserRole.Writer));
 await subscriptions.SetUserRoleInSubscription(companyId, new SetUserRole("new.colleague@example.test", UserRole.Reader));
-Show("4.2 subscription", await subscriptions.GetSubcriptionAsync(companyId));
-Show("4.2 my role", await subscriptions.GetCurrentUserRole(companyId));
-Show("4.2 users", await subscriptions.GetAllSubscriptionUsers(companyId));
+Show("subscription", await subscriptions.GetSubcriptionAsync(companyId));
+Show("my role", await subscriptions.GetCurrentUserRole(companyId));
+Show("users", await subscriptions.GetAllSubscriptionUsers(companyId));
 
-// 4.3 Document store: upload (placeholder, blob PUT by SAS, status), download, move, rename, delete.
+// Document store: upload (placeholder, blob PUT by SAS, status), download, move, rename, delete.
 var files = new RalrevioFileCloudClient(Handler(), options);
 Guid inbox = await files.GetFolderIdAsync(companyId, $"{root}/Prijaté", createIfNotExist: true);
 Guid archive = await files.GetFolderIdAsync(companyId, $"{root}/Archív", createIfNotExist: true);
 Guid documentId = await files.UploadDocumentAsync(companyId,
     new CreateDocument { Name = fileName, ParentId = inbox, MetaData = new { documentNumber = "FA2026001" } }, new MemoryStream(content));
 var (downloadedName, stream) = await files.DownloadDocumentAsync(companyId, documentId);
-Show("4.3 downloaded", new { downloadedName, bytes = stream.Length, same = ((MemoryStream)stream).ToArray().SequenceEqual(content) });
+Show("downloaded", new { downloadedName, bytes = stream.Length, same = ((MemoryStream)stream).ToArray().SequenceEqual(content) });
 await files.MoveDocument(companyId, documentId, new MoveDocument(UpdateMetaDataMode.Merge) { DestinationFolderId = archive, MetaData = new { archived = true } });
 await files.RenameDocument(companyId, documentId, new RenameDocument(UpdateMetaDataMode.NoUpdate) { Name = "archived-" + fileName });
 await files.UpdateDocumentMetaDataAsync(companyId, documentId, new UpdateDocumentMetaData { MetaData = new { note = "zaúčtované" } });
-Show("4.3 archive folder", await files.GetFolderContentAsync(companyId, $"{root}/Archív"));
-Show("4.3 inbox has files", await files.CheckIfFolderContainsAnyFilesAsync(companyId, inbox, recursive: false));
+Show("archive folder", await files.GetFolderContentAsync(companyId, $"{root}/Archív"));
+Show("inbox has files", await files.CheckIfFolderContainsAnyFilesAsync(companyId, inbox, recursive: false));
 var prevalidated = await files.BatchRenameFoldersPrevalidateAsync(companyId, await files.GetFolderIdAsync(companyId, root),
     new BatchRenameFoldersPrevalidate { RenamedItems = [new() { CurrentName = "Prijaté", RenameTo = "Prijaté 2026" }] });
 await files.BatchRenameFoldersAsync(companyId, await files.GetFolderIdAsync(companyId, root), new BatchRenameFolders
 {
     RenamedItems = prevalidated.RenamedItems.Select(r => new BatchRenameFolders.RenamedItem(UpdateMetaDataMode.NoUpdate) { Id = r.Id, RenameTo = r.RenameTo, Token = r.Token })
 });
-Show("4.3 folders after batch rename", (await files.GetFolderContentAsync(companyId, root)).Items.Select(i => i.Name));
+Show("folders after batch rename", (await files.GetFolderContentAsync(companyId, root)).Items.Select(i => i.Name));
 Guid draft = await files.UploadDocumentAsync(companyId, new CreateDocument { Name = "koncept.txt", ParentId = inbox }, new MemoryStream("koncept"u8.ToArray()));
 await files.DeleteDocumentAsync(companyId, draft);
-Show("4.3 recycle bin", await files.GetRecycleBin(companyId));
+Show("recycle bin", await files.GetRecycleBin(companyId));
 await files.EmptyRecycleBin(companyId);
-Show("4.3 recycle bin emptied", await files.GetRecycleBin(companyId));
+Show("recycle bin emptied", await files.GetRecycleBin(companyId));
 
-// 4.4 Document rights.
+// Document rights.
 var rights = new RalrevioDocumentRightsClient(Handler(), options);
 await rights.SetUserRightsForDocument(companyId, documentId, new UserRights { UserId = 2, Rights = AccessRights.Reader });
 await rights.SetUserRightsForDocument(companyId, documentId, new DocumentRightsInvitation { UserEmail = "auditor@example.test", Rights = AccessRights.Reader });
-Show("4.4 users with rights", await rights.GetAllUserRightsForDocument(companyId, documentId));
-Show("4.4 my rights", await rights.GetUserRightsForDocument(companyId, documentId));
+Show("users with rights", await rights.GetAllUserRightsForDocument(companyId, documentId));
+Show("my rights", await rights.GetUserRightsForDocument(companyId, documentId));
 
-// 4.6 Versions (v1 and v2) of the archive folder, and a restore.
+// Versions (v1 and v2) of the archive folder, and a restore.
 var versions = new RalrevioVersionClient(Handler(), options);
 Guid versionId = await versions.CreateVersionAsync(companyId, new CreateVersion { DocumentId = archive });
 using (var v2 = new StreamReader(await versions.CreateVersionV2Async(companyId, new CreateVersion { DocumentId = archive })))
-    Show("4.6 version v2", JsonConvert.DeserializeObject<CreateVersionV2Response>(await v2.ReadToEndAsync()));
+    Show("version v2", JsonConvert.DeserializeObject<CreateVersionV2Response>(await v2.ReadToEndAsync()));
 await files.HardDeleteDocumentAsync(companyId, documentId);
 await versions.RestoreVersionAsync(companyId, versionId);
-Show("4.6 versions", await versions.GetAllVersionsAsync(companyId));
-Show("4.6 restored document", (await files.GetDocumentAsync(companyId, documentId)).Name);
+Show("versions", await versions.GetAllVersionsAsync(companyId));
+Show("restored document", (await files.GetDocumentAsync(companyId, documentId)).Name);
 
-// 4.7 Accounting export, page by page from a time stamp.
+// Accounting export, page by page from a time stamp.
 var since = DateTimeOffset.UtcNow.AddYears(-1);
 var invoices = await new RalrevioInvoiceClient(Handler(), options).GetInvoicesAsync(companyId, since, null, null);
-Show("4.7 invoices", new { numbers = invoices.Value.Select(i => i.DocumentNumber), invoices.NextPageParameters });
-Show("4.7 received invoices", (await new RalrevioReceivedInvoiceClient(Handler(), options).GetReceivedInvoicesAsync(companyId, since, null, null)).Value.Select(i => i.DocumentNumber));
-Show("4.7 receipts", (await new RalrevioReceiptClient(Handler(), options).GetReceiptsAsync(companyId, since, null, null)).Value.Select(r => r.DocumentNumber));
+Show("invoices", new { numbers = invoices.Value.Select(i => i.DocumentNumber), invoices.NextPageParameters });
+Show("received invoices", (await new RalrevioReceivedInvoiceClient(Handler(), options).GetReceivedInvoicesAsync(companyId, since, null, null)).Value.Select(i => i.DocumentNumber));
+Show("receipts", (await new RalrevioReceiptClient(Handler(), options).GetReceiptsAsync(companyId, since, null, null)).Value.Select(r => r.DocumentNumber));
 
-// 4.8 Document locks.
+// Document locks.
 var locks = new RalrevioDocumentLockClient(Handler(), options);
-Show("4.8 lock", await locks.LockTypeBatchInvoices(companyId, new BatchLockStatus { LockType = LockType.ExportAccounting, DeliveryDateTo = new DateTime(2026, 11, 30) }));
-Show("4.8 unlock", await locks.UnlockTypeBatchInvoices(companyId, new BatchUnlockStatus { UnlockType = LockType.ExportAccounting }));
+Show("lock", await locks.LockTypeBatchInvoices(companyId, new BatchLockStatus { LockType = LockType.ExportAccounting, DeliveryDateTo = new DateTime(2026, 11, 30) }));
+Show("unlock", await locks.UnlockTypeBatchInvoices(companyId, new BatchUnlockStatus { UnlockType = LockType.ExportAccounting }));
 
-// 4.9 Licence info.
+// Licence info.
 var license = await new RalrevioLicensesClient(Handler(), options).GetLicensesAsync(WebApplicationType.Invoicing, companyId);
-Show("4.9 licence", license.ApplicationLicenses.Select(l => new { l.ApplicationType, l.Package, l.DaysValid }));
+Show("licence", license.ApplicationLicenses.Select(l => new { l.ApplicationType, l.Package, l.DaysValid }));
 
-// 4.10 Cloud storage copy (by document id and from an address).
+// Cloud storage copy (by document id and from an address).
 var storage = new RalrevioCloudStorage(Handler(), options);
 await storage.CopyDocuments(companyId, 1, documentId, $"{root}/Kópie", new { copiedFrom = documentId });
 var source = await files.GetDocumentAsync(companyId, documentId);
 await storage.CopyDocumentFromUri(companyId, 1, source.FileCloudDocument.FileCloudUriWithCredential.ToString(), $"{root}/Z adresy", null);
-Show("4.10 copies", new[] { $"{root}/Kópie", $"{root}/Z adresy" }.Select(p => files.GetFolderContentAsync(companyId, p).Result.Items.Select(i => i.Name)));
+Show("copies", new[] { $"{root}/Kópie", $"{root}/Z adresy" }.Select(p => files.GetFolderContentAsync(companyId, p).Result.Items.Select(i => i.Name)));
 
-// 4.11 Open banking.
+// Open banking.
 var banking = new RalrevioOpenBankingClient(Handler(), options);
-Show("4.11 consent", await banking.GetConsentStatusAsync(companyId));
+Show("consent", await banking.GetConsentStatusAsync(companyId));
 var accounts = await banking.GetBankAccountsAsync(companyId, retrieveBalance: true);
-Show("4.11 accounts", accounts);
-Show("4.11 transactions", await banking.GetTransactionsAsync(companyId, accounts.First().Iban, dateFrom: new DateTime(2026, 12, 1)));
+Show("accounts", accounts);
+Show("transactions", await banking.GetTransactionsAsync(companyId, accounts.First().Iban, dateFrom: new DateTime(2026, 12, 1)));
 
-// 4.12 Minimum version: the published file is fetched from the stand-in instead of its https address.
+// Minimum version: the published file is fetched from the stand-in instead of its https address.
 foreach (var (app, version) in new[] { (DesktopApplicationType.AlfaPlus, new System.Version(2026, 1, 0, 0)), (DesktopApplicationType.Omega, new System.Version(2026, 1, 9, 0)) })
-    Show($"4.12 {app} {version} is minimum or greater",
+    Show($"{app} {version} is minimum or greater",
         await new RalrevioMinimumVersionClient(new RedirectToStandIn(api), false, app, version).IsMinimumVersionOrGreater());
 
-// 4.13 Message texts.
+// Message texts.
 IRalrevioMessageService messages = new RalrevioMessageService();
-Show("4.13 texts", new[] { messages.GetMyDocumentLicenseText(), messages.GetArchiveLicenseText() });
+Show("texts", new[] { messages.GetMyDocumentLicenseText(), messages.GetArchiveLicenseText() });
 
 /// <summary>Sends every request to the stand-in, keeping its path.</summary>
 sealed class RedirectToStandIn(Uri standIn) : HttpClientHandler

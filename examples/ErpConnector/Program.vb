@@ -12,10 +12,10 @@ Module Program
 
         Using erp As IOnixConnector = New OnixConnector(programDir)
             Dim connected = erp.ConnectDB(New ConnectDBParams(dbPath, "admin", "secret"))
-            Console.WriteLine($"1.1/1.2 provider loaded from {programDir}; ConnectDB: {connected.Result} {connected.ResultErrorInfo}; state {erp.DBConnectionState}")
+            Console.WriteLine($"provider loaded from {programDir}; ConnectDB: {connected.Result} {connected.ResultErrorInfo}; state {erp.DBConnectionState}")
             If connected.Result <> eConnectResult.OK Then Return 1
 
-            ' 1.5 stock item with a group, then its id from the export
+            ' stock item with a group, then its id from the export
             Dim item = erp.StockItems.GetEmptyStockItem()
             item.RecordExternalIdentificator = "SI-1"
             item.Name = "Hammer"
@@ -24,7 +24,7 @@ Module Program
             item.StockItemGroups.Add(New StockItemGroup With {.Ns_Number = "1.1", .Name = "Tools"})
             item.StockItemCodes.Add(New StockItemCode With {.Type_Name = "EAN", .Code = "8580000000017", .Is_Default = 1})
             item.StockItemMeasureUnits.Add(New StockItemMeasureUnit With {.Name = "box", .Code = "BOX", .Coefficient = 12D})
-            Print("1.5 SaveStockItem", {erp.StockItems.SaveStockItem(item)})
+            Print("SaveStockItem", {erp.StockItems.SaveStockItem(item)})
             Dim items = Rows(erp.StockItems.GetStockItems(all).First())
             Dim itemId = items.Rows(0).Field(Of Long)("ID")
             Console.WriteLine($"    STOCK_ITEMS: {String.Join(", ", items.Rows.Cast(Of DataRow).Select(Function(r) $"{r("ID")} {r("NS_NUMBER")} {r("NAME")}"))}")
@@ -32,7 +32,7 @@ Module Program
                 Console.WriteLine($"    {t.Name}: {Rows(t).Rows.Count} row(s)")
             Next
 
-            ' 1.4 partner with an address, a bank account and a contact
+            ' partner with an address, a bank account and a contact
             Dim partner = erp.Partners.GetEmptyPartner()
             partner.RecordExternalIdentificator = "P-1"
             partner.Name = "Acme Ltd"
@@ -41,12 +41,12 @@ Module Program
             partner.Addresses.Add(New D_PARTNERS_ADDRESSES With {.City = "Kosice"})
             partner.BankAccounts.Add(New D_PARTNERS_BANKACCOUNTS With {.Account_No = "SK3112000000198742637541"})
             partner.Contacts.Add(New D_PARTNERS_CONTACTS)
-            Print("1.4 SavePartners", erp.Partners.SavePartners({partner}))
+            Print("SavePartners", erp.Partners.SavePartners({partner}))
             For Each t In Flatten(erp.Partners.GetPartners(all))
                 Console.WriteLine($"    {t.Name}: {Rows(t).Rows.Count} row(s)")
             Next
 
-            ' 1.3 a receipt with two items (one carrying batch property 1) and an enclosure
+            ' a receipt with two items (one carrying batch property 1) and an enclosure
             Dim doc = erp.Documents.GetEmptyDocument()
             doc.RecordExternalIdentificator = "D-1"
             doc.DocumentTypeId = 1
@@ -65,17 +65,17 @@ Module Program
             enclosure.SetFieldValue("ENCLOSURE", Text.Encoding.UTF8.GetBytes("2 lines"))
             doc.Enclosures.Add(enclosure)
             Dim saved = erp.Documents.SaveDocuments({doc})
-            Print("1.3 SaveDocuments", saved)
+            Print("SaveDocuments", saved)
             Console.WriteLine($"    document types: {String.Join(", ", Rows(erp.Documents.GetDocumentTypes(all).First()).Rows.Cast(Of DataRow).Select(Function(r) r("CODE")))}")
             Dim documents = erp.Documents.GetDocuments(all, 1).First()
             Dim docRow = Rows(documents, "@documentTypeId", 1L).Rows(0)
             Console.WriteLine($"    DOCUMENTS: {docRow("NS_NUMBER")} {docRow("SUBJECT")}; items {Rows(documents.SubTables(0), "@documentTypeId", 1L).Rows.Count}")
 
-            ' 1.5 balances
+            ' balances
             For Each row As DataRow In Rows(erp.StockItems.GetBalances(all)).Rows
                 Dim balance As New StockItemBalance
                 balance.Fill(row)
-                Console.WriteLine($"1.5 balance {balance.StockCode} item {balance.StockItemId}: {balance.Balance} (available {balance.Available}, price {balance.StockPrice})")
+                Console.WriteLine($"balance {balance.StockCode} item {balance.StockItemId}: {balance.Balance} (available {balance.Available}, price {balance.StockPrice})")
             Next
             For Each row As DataRow In Rows(erp.StockItems.GetBalanceForBatchProperty(all, itemId, 1, 1), "@stockItemId", itemId, "@stockId", 1L, "@propertyNumber", 1).Rows
                 Dim balance As New StockItemPropBalance
@@ -83,23 +83,23 @@ Module Program
                 Console.WriteLine($"    batch {balance.PropertyText}: {balance.Balance}")
             Next
 
-            ' 1.6 other exports
+            ' other exports
             Dim enclosureId = Rows(documents.SubTables(1)).Rows(0).Field(Of Long)("ID")
             Dim content = Rows(erp.Enclosures.GetEnclosure(all, enclosureId).First(), "@idRecord", enclosureId).Rows(0).Field(Of Byte())("ENCLOSURE")
-            Console.WriteLine($"1.6 enclosure {enclosureId}: '{Text.Encoding.UTF8.GetString(content)}'")
+            Console.WriteLine($"enclosure {enclosureId}: '{Text.Encoding.UTF8.GetString(content)}'")
             Console.WriteLine($"    stocks: {Rows(erp.Stocks.GetStocks(all).First()).Rows.Count}")
             Console.WriteLine($"    catalog BASE: {Rows(erp.PricingLists.GetCatalogPricingLists(all, "BASE").First(), "@pricingCatalogCode", "BASE").Rows(0)("PRICE")}")
             Console.WriteLine($"    partner prices: {Rows(erp.PricingLists.GetPartnersPricingLists(all).First()).Rows.Count}, group prices: {Rows(erp.PricingLists.GetPartnersSIGroupPricingLists(all).First()).Rows.Count}")
             Console.WriteLine($"    IA variant 1: {String.Join(", ", Rows(erp.InternalAccounting.GetIA(all, 1).First(), "@variant", 1).Rows.Cast(Of DataRow).Select(Function(r) r("NAME")))}")
             Console.WriteLine($"    stock item groups: {String.Join(", ", Rows(erp.StockItemGroups.GetStockItemGroups(all).First()).Rows.Cast(Of DataRow).Select(Function(r) r("NAME")))}")
 
-            ' 1.3 delete, then disconnect (1.2) and unload (1.1 by Using)
-            Print("1.3 Delete", {erp.Documents.Delete(New DocumentNumber(1, CStr(docRow("NS_NUMBER"))))})
+            ' delete, then disconnect and unload (by Using)
+            Print("Delete", {erp.Documents.Delete(New DocumentNumber(1, CStr(docRow("NS_NUMBER"))))})
             Console.WriteLine($"    documents left: {Rows(documents, "@documentTypeId", 1L).Rows.Count}; balance rows: {String.Join(", ", Rows(erp.StockItems.GetBalances(all)).Rows.Cast(Of DataRow).Select(Function(r) r("BALANCE")))}")
             erp.DisconnectDB()
-            Console.WriteLine($"1.2 DisconnectDB: state {erp.DBConnectionState}")
+            Console.WriteLine($"DisconnectDB: state {erp.DBConnectionState}")
         End Using
-        Console.WriteLine("1.1 disposed: provider domain unloaded")
+        Console.WriteLine("disposed: provider domain unloaded")
         Return 0
     End Function
 

@@ -1,4 +1,4 @@
-// Example start of part 007: runs jobs 7.1-7.9 against the identity server whose URL is given on
+// Example start of part 007: runs the identity client against the identity server whose URL is given on
 // the command line (the stand-in: dotnet run --project stubs/IdentityServer -- --urls http://127.0.0.1:5700).
 // Usage: dotnet run --project examples/IdentityClient -- http://127.0.0.1:5700/
 using IdentityModel.Client;
@@ -7,12 +7,12 @@ using Ralrevio.Identity.Client;
 var server = new Uri(args.Length > 0 ? args[0].TrimEnd('/') + "/" : "http://127.0.0.1:5700/");
 var apiUri = new Uri(server, "api/sample/");
 
-// 7.8 Resilient HttpClient factory with a short linear retry policy.
+// Resilient HttpClient factory with a short linear retry policy.
 var policy = ResiliencyPolicies.WaitAndRetryLinear(3, TimeSpan.FromMilliseconds(200));
 var factory = policy.CreateFactory();
 var identity = new IdentityClient("example-app", server, factory);
 
-// 7.2 Register a user (and once more: a duplicate).
+// Register a user (and once more: a duplicate).
 var email = $"user{Guid.NewGuid():N}@example.test";
 const string password = "Secret.123";
 var newUser = new RegisterData
@@ -21,35 +21,35 @@ var newUser = new RegisterData
     Password = password, ConfirmPassword = password, LicenceTermsConsent = true
 };
 var registered = await identity.RegisterUserAsync(newUser);
-Console.WriteLine($"7.2 register {email}: {registered.StatusCode} {registered.Data.State}, user id {registered.Data.UserId}");
+Console.WriteLine($"register {email}: {registered.StatusCode} {registered.Data.State}, user id {registered.Data.UserId}");
 var again = await identity.RegisterUserAsync(newUser);
-Console.WriteLine($"7.2 register again: {again.StatusCode} {again.Data.State}");
+Console.WriteLine($"register again: {again.StatusCode} {again.Data.State}");
 
-// 7.1 User info with a password login.
+// User info with a password login.
 var info = await identity.GetUserInfoAsync(email, password);
-Console.WriteLine($"7.1 user info: {(info.IsError ? info.Error : string.Join(", ", info.Claims.Select(c => $"{c.Type}={c.Value}")))}");
+Console.WriteLine($"user info: {(info.IsError ? info.Error : string.Join(", ", info.Claims.Select(c => $"{c.Type}={c.Value}")))}");
 var wrong = await identity.GetUserInfoAsync(email, "wrong password");
-Console.WriteLine($"7.1 wrong password: IsError={wrong.IsError} {wrong.Error}");
+Console.WriteLine($"wrong password: IsError={wrong.IsError} {wrong.Error}");
 
-// 7.3 Confirmation e-mail; the user follows the link from the stand-in's outbox.
+// Confirmation e-mail; the user follows the link from the stand-in's outbox.
 var confirm = await identity.SendConfirmationEmail(email, "https://app.example.test/welcome");
-Console.WriteLine($"7.3 confirmation e-mail: {confirm.Data}");
+Console.WriteLine($"confirmation e-mail: {confirm.Data}");
 using (var http = factory.CreateClient())
 {
-    // 7.9 JSON GET helper returning ApiResult.
+    // JSON GET helper returning ApiResult.
     var mails = await http.GetAsync<List<Dictionary<string, string>>>(new Uri(server, "stub/mails"), new { to = email });
     var link = mails.Data.Last()["link"];
-    Console.WriteLine($"7.9 GET stub/mails: {mails.StatusCode}, {mails.Data.Count} mail(s); following {link}");
+    Console.WriteLine($"GET stub/mails: {mails.StatusCode}, {mails.Data.Count} mail(s); following {link}");
     var followed = await http.GetAsync(link);
-    Console.WriteLine($"7.3 confirmation link: {(int)followed.StatusCode}");
+    Console.WriteLine($"confirmation link: {(int)followed.StatusCode}");
 }
 var confirmAgain = await identity.SendConfirmationEmail(registered.Data.UserId);
-Console.WriteLine($"7.3 confirmation e-mail again: {confirmAgain.Data}");
+Console.WriteLine($"confirmation e-mail again: {confirmAgain.Data}");
 
-// 7.4 Reset / set password e-mails.
-Console.WriteLine($"7.4 reset password e-mail: {(await identity.SendResetPasswordEmail(email)).Data}");
-Console.WriteLine($"7.4 set password e-mail: {(await identity.SendSetPasswordEmail(registered.Data.UserId)).Data}");
-Console.WriteLine($"7.4 reset password e-mail, unknown user: {(await identity.SendResetPasswordEmail("nobody@example.test")).Data}");
+// Reset / set password e-mails.
+Console.WriteLine($"reset password e-mail: {(await identity.SendResetPasswordEmail(email)).Data}");
+Console.WriteLine($"set password e-mail: {(await identity.SendSetPasswordEmail(registered.Data.UserId)).Data}");
+Console.WriteLine($"reset password e-mail, unknown user: {(await identity.SendResetPasswordEmail("nobody@example.test")).Data}");
 
 // An offline token, as a desktop program gets it at sign-in (password grant with offline_access).
 string offlineToken, tokenEndpoint;
@@ -65,31 +65,31 @@ using (var http = factory.CreateClient())
     offlineToken = token.RefreshToken;
 }
 
-// 7.5 ServiceApiClient: authenticated calls with the offline token (refresh-token flow).
+// ServiceApiClient: authenticated calls with the offline token (refresh-token flow).
 var offlineClient = new ServiceApiClient(new ApiClientSettings
 {
     ClientId = "example-app", OfflineToken = offlineToken, IdentityServerUri = server.ToString(),
     ApiBaseUri = apiUri.ToString(), ResiliencyPolicy = policy
 });
-offlineClient.TokenRefreshed += (_, e) => Console.WriteLine($"7.5 token refreshed, expires in {e.ExpiresIn} s");
+offlineClient.TokenRefreshed += (_, e) => Console.WriteLine($"token refreshed, expires in {e.ExpiresIn} s");
 using (var api = await offlineClient.CreateHttpClientAsync())
 {
     var me = await api.GetAsync<Dictionary<string, string>>(new Uri(api.BaseAddress, "whoami"), null);
-    Console.WriteLine($"7.5 whoami with offline token: {me.StatusCode} subject={me.Data?["subject"]} email={me.Data?["email"]}");
+    Console.WriteLine($"whoami with offline token: {me.StatusCode} subject={me.Data?["subject"]} email={me.Data?["email"]}");
 }
 
-// 7.6 Refresh-token handler: an access token the server does not accept gets 401, the handler
+// Refresh-token handler: an access token the server does not accept gets 401, the handler
 // refreshes with the refresh token and sends the request once more.
 var unknownToken = Base64Url("{\"alg\":\"none\"}") + "." + Base64Url($"{{\"exp\":{DateTimeOffset.UtcNow.AddHours(1).ToUnixTimeSeconds()}}}") + ".";
 var refreshHandler = new RefreshTokenDelegatingHandler(tokenEndpoint, "example-app", null, offlineToken, unknownToken, new HttpClientHandler());
-refreshHandler.TokenRefreshed += (_, e) => Console.WriteLine("7.6 token refreshed after 401");
+refreshHandler.TokenRefreshed += (_, e) => Console.WriteLine("token refreshed after 401");
 using (var http = new HttpClient(refreshHandler))
 {
     var response = await http.GetAsync(new Uri(apiUri, "whoami"));
-    Console.WriteLine($"7.6 whoami with a refused token: {(int)response.StatusCode}");
+    Console.WriteLine($"whoami with a refused token: {(int)response.StatusCode}");
 }
 
-// 7.7 Client-credentials access-token handler through ServiceApiClient.
+// Client-credentials access-token handler through ServiceApiClient.
 var serviceClient = new ServiceApiClient(new ApiClientSettings
 {
     ClientId = "example-service", ClientSecret = "example-secret", Scope = "sample.api",
@@ -101,21 +101,21 @@ for (var call = 1; call <= 2; call++)
 {
     using var api = await serviceClient.CreateHttpClientAsync();
     var me = await api.GetAsync<Dictionary<string, string>>(new Uri(api.BaseAddress, "whoami"), null);
-    Console.WriteLine($"7.7 whoami #{call} with client credentials: {me.StatusCode} subject={me.Data?["subject"]} scope={me.Data?["scope"]}, tokens issued so far {renewals}");
+    Console.WriteLine($"whoami #{call} with client credentials: {me.StatusCode} subject={me.Data?["subject"]} scope={me.Data?["scope"]}, tokens issued so far {renewals}");
 }
 
-// 7.8 Retry policy on transient errors: the sample API answers 503 twice, then 200.
+// Retry policy on transient errors: the sample API answers 503 twice, then 200.
 using (var http = factory.CreateClient())
 {
     var flaky = await http.GetAsync<Dictionary<string, int>>(new Uri(apiUri, "flaky"), new { key = Guid.NewGuid().ToString("N"), failures = 2 });
-    Console.WriteLine($"7.8 flaky API: {flaky.StatusCode} after {flaky.Data["attempts"]} attempts");
+    Console.WriteLine($"flaky API: {flaky.StatusCode} after {flaky.Data["attempts"]} attempts");
 }
 
-// 7.9 JSON POST helper (the register call above) and GET helper with a query from an object.
+// JSON POST helper (the register call above) and GET helper with a query from an object.
 using (var http = factory.CreateClient())
 {
     var posted = await http.PostAsync<Dictionary<string, object>>(new Uri(server, "api/account/Register"), new RegisterData { Email = "not-an-email" });
-    Console.WriteLine($"7.9 POST invalid registration: {posted.StatusCode}, errors: {string.Join(", ", posted.Errors?.Select(e => e.Code) ?? [])}");
+    Console.WriteLine($"POST invalid registration: {posted.StatusCode}, errors: {string.Join(", ", posted.Errors?.Select(e => e.Code) ?? [])}");
 }
 
 static string Base64Url(string text) =>

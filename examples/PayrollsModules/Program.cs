@@ -8,7 +8,7 @@ string path = args.Length > 0 ? args[0] : Path.Combine(AppContext.BaseDirectory,
 string json = File.ReadAllText(path);
 var form = JsonSerializer.Deserialize<QuestionFormDto>(json, Constants.ValueSerializerOptions)!;
 
-// 8.1 walk and edit the form
+// walk and edit the form
 Console.WriteLine($"Form {form.Key}: {form.GetAllQuestions().Count()} questions, {form.GetAllFilledQuestions().Count()} filled");
 if (form.TryGetQuestion(QuestionIds.FirstName, out var firstName))
 {
@@ -17,7 +17,7 @@ if (form.TryGetQuestion(QuestionIds.FirstName, out var firstName))
 var preview = JsonSerializer.Deserialize<QuestionFormPreviewDto>(json, Constants.ValueSerializerOptions)!.RemoveNonPublicSections();
 Console.WriteLine($"Public sections: {preview.Sections.Count} of {form.Sections.Count}");
 
-// 8.2 typed answers
+// typed answers
 foreach (var question in form.GetAllFilledQuestions())
 {
     string typed = question.QuestionType switch
@@ -37,17 +37,17 @@ foreach (var question in form.GetAllFilledQuestions())
     Console.WriteLine($"  {question.Id}: {typed}");
 }
 
-// 8.3 password masking
+// password masking
 if (form.TryGetQuestion(QuestionIds.PaySlipPassword, out var password))
 {
     Console.WriteLine($"Pay slip password read back: '{password.Value}'");
 }
 
-// 8.1 remove blank parts
+// remove blank parts
 form.RemoveBlankSectionsGroupsAndQuestions();
 Console.WriteLine($"After removing blanks: {form.Sections.Count} sections, {form.GetAllQuestions().Count()} questions");
 
-// 8.4 code catalogues
+// code catalogues
 Console.WriteLine($"Default question ids: {QuestionIds.GetAllQuestionIds().Count}, custom question types: {string.Join(", ", QuestionType.AllCustomQuestionTypes.Select(t => t.Code))}");
 Console.WriteLine($"Employment types: {string.Join("; ", EmploymentType.AllTypes.Select(t => $"{t.Code} = {t.Name}"))}");
 

@@ -3,7 +3,7 @@ Imports Ralrevio.BankTransfers.XchangeObjects
 Imports Xunit
 
 ''' <summary>
-''' Job 2.1 (catalogue from the enum attributes) and job 2.9 (camt.053 import).
+''' The catalogue from the enum attributes and the camt.053 import.
 ''' </summary>
 Public Class CatalogueAndImportTests
 

@@ -5,7 +5,7 @@ Imports Ralrevio.BankTransfers.XchangeObjects
 Imports Xunit
 
 ''' <summary>
-''' Jobs 2.2 to 2.7: the export formats written through EBankingManager from the example's order.
+''' The export formats written through EBankingManager from the example's order.
 ''' </summary>
 Public Class ExportTests
 

@@ -6,7 +6,7 @@ Imports Ralrevio.BankTransfers.XchangeObjects
 Imports Xunit
 
 ''' <summary>
-''' Job 2.8: payment-order PDF forms, filled from the order, flattened and merged.
+''' Payment-order PDF forms, filled from the order, flattened and merged.
 ''' </summary>
 Public Class PdfFormTests
 

@@ -5,7 +5,7 @@ Imports Ralrevio.BankTransfers.XchangeObjects
 Imports Xunit
 
 ''' <summary>
-''' Jobs 2.10 (send a payment order) and 2.11 (import a statement) through EBankingManager against
+''' Sending a payment order and importing a statement through EBankingManager against
 ''' the bank stand-in (stubs/SlspBank), started for each test on 127.0.0.1 with a free port; the
 ''' SLSPServerAddress setting points at it. The tests share that setting, so they run one by one.
 ''' </summary>
@@ -36,7 +36,7 @@ Public Class SlspDatabankingTests
     End Sub
 
     <Fact>
-    Public Sub Job210_SendsBulkEurOrderSignedWithEok()
+    Public Sub SendsBulkEurOrderSignedWithEok()
         Dim auth = NewAuth()
         manager.ExportToSLSPDatabanking(NewOrder(Item(SavingsIban, 120.5D, "2026001"), Item("SK6807200002891987426353", 29.5D, "2026002")), auth)
 
@@ -49,7 +49,7 @@ Public Class SlspDatabankingTests
     End Sub
 
     <Fact>
-    Public Sub Job211_ImportsTheAccountStatement()
+    Public Sub ImportsTheAccountStatement()
         manager.ExportToSLSPDatabanking(NewOrder(Item(SavingsIban, 42.1D, "777", "Nájom december")), NewAuth())
 
         Dim statement = manager.ImportFromSLSPDatabanking(NewAuth(), New ImportOptions(CurrentIban))

@@ -15,7 +15,7 @@ using Ralrevio.Licenses.Types;
 namespace Ralrevio.Esw.Base.Tests;
 
 /// <summary>
-/// Jobs 3.1-3.11 of part 003 through the example host (examples/EswBase) and the stand-in of the
+/// The jobs of part 003 through the example host (examples/EswBase) and the stand-in of the
 /// other services (stubs/EswServices), with blobs and tables in Azurite.
 /// </summary>
 public class EswBaseJobTests(EswBaseHost host) : IClassFixture<EswBaseHost>
@@ -35,7 +35,7 @@ public class EswBaseJobTests(EswBaseHost host) : IClassFixture<EswBaseHost>
     private async Task<JsonElement[]> LicenseRequests()
         => (await host.StubClient().GetFromJsonAsync<JsonElement[]>("authorization/licenses/requests"))!;
 
-    [Fact] // 3.1
+    [Fact]
     public async Task Licence_IsFetchedAndRefused_ForRestrictedActions_WhileGetsPass()
     {
         var client = host.Client(companyId: 1);
@@ -71,7 +71,7 @@ public class EswBaseJobTests(EswBaseHost host) : IClassFixture<EswBaseHost>
         Assert.Equal("26", request.GetProperty("applicationType").GetString());
     }
 
-    [Fact] // 3.2 and 3.11 (JSON Patch)
+    [Fact]
     public async Task Company_CommandPatchesOwnItem_WithJsonPatch()
     {
         var item = await Read(await host.Client().PatchAsync("api/items/1", Patch("/name", "Desk 3.2")));
@@ -96,7 +96,7 @@ public class EswBaseJobTests(EswBaseHost host) : IClassFixture<EswBaseHost>
         Assert.Equal(expected, (await host.Client().SendAsync(request)).StatusCode);
     }
 
-    [Fact] // 3.3
+    [Fact]
     public async Task Permissions_DefaultPermissionsOfTheUsersGroup_AreAddedToTheResponse()
     {
         Assert.Equal(HttpStatusCode.NoContent, (await host.Client().PostAsync("api/groups/330/default-permissions/ACCOUNTANTS", null)).StatusCode);
@@ -110,7 +110,7 @@ public class EswBaseJobTests(EswBaseHost host) : IClassFixture<EswBaseHost>
         Assert.Empty(stranger.GetProperty("permissions").EnumerateArray());
     }
 
-    [Fact] // 3.4
+    [Fact]
     public async Task PropertyChanges_ArePublishedToTheServiceBus()
     {
         (await host.Client().PatchAsync("api/items/1", Patch("/name", "Desk 3.4"))).EnsureSuccessStatusCode();
@@ -128,7 +128,7 @@ public class EswBaseJobTests(EswBaseHost host) : IClassFixture<EswBaseHost>
         Assert.Equal(1, message.GetProperty("companyId").GetInt64());
     }
 
-    [Fact] // 3.5
+    [Fact]
     public async Task ServiceUpgrade_RunsEachUpgradeOnce_AndKeepsTheLastNumber()
     {
         Assert.Equal(HttpStatusCode.Unauthorized, (await host.CreateClient().PostAsync("api/ServiceUpgrade", null)).StatusCode);
@@ -144,7 +144,7 @@ public class EswBaseJobTests(EswBaseHost host) : IClassFixture<EswBaseHost>
         Assert.True(await table.GetValueAsync<bool>("PermissionAdded_accountants_items_Read"));
     }
 
-    [Fact] // 3.6
+    [Fact]
     public async Task Blob_UploadLink_DownloadLink_AndDelete_WorkAgainstStorage()
     {
         var client = host.Client(userId: 36);
@@ -161,7 +161,7 @@ public class EswBaseJobTests(EswBaseHost host) : IClassFixture<EswBaseHost>
         Assert.Equal(HttpStatusCode.NotFound, (await client.GetAsync("api/attachments/note.txt/download-link")).StatusCode);
     }
 
-    [Fact] // 3.7 and 3.11 (role policies)
+    [Fact]
     public async Task TableSettings_AreSavedByAdmins_AndReadBack()
     {
         Assert.Equal(HttpStatusCode.NoContent, (await host.Client(role: "Admin").PutAsync("api/settings/color", Json("blue"))).StatusCode);
@@ -176,7 +176,7 @@ public class EswBaseJobTests(EswBaseHost host) : IClassFixture<EswBaseHost>
         Assert.Equal("green", await host.Client(role: "Guest").GetStringAsync("api/settings/color"));
     }
 
-    [Fact] // 3.8
+    [Fact]
     public async Task OtherServices_FreePartners_JoinedData_AndCanBeDeleted()
     {
         var stub = host.StubClient(companyId: 8);
@@ -197,7 +197,7 @@ public class EswBaseJobTests(EswBaseHost host) : IClassFixture<EswBaseHost>
         Assert.Equal([5, 6], (await Read(await client.GetAsync("api/partners/free"))).EnumerateArray().Select(p => p.GetInt64()));
     }
 
-    [Fact] // 3.9
+    [Fact]
     public async Task Context_UserAndClientApplication_FromTokenRouteAndBackupClaims()
     {
         var context = await Read(await host.Client(companyId: 4, userId: 39, role: "Guest").GetAsync("api/apps/20/context"));
@@ -214,7 +214,7 @@ public class EswBaseJobTests(EswBaseHost host) : IClassFixture<EswBaseHost>
         Assert.Equal((5, 59), (user.CompanyId, user.UserId));
     }
 
-    [Fact] // 3.10
+    [Fact]
     public async Task SecurityTest_AuthorizedNeedsAToken_UnauthorizedDoesNot()
     {
         Assert.Equal(HttpStatusCode.Unauthorized, (await host.CreateClient().GetAsync("api/SecurityTest/authorized")).StatusCode);
@@ -222,7 +222,7 @@ public class EswBaseJobTests(EswBaseHost host) : IClassFixture<EswBaseHost>
         Assert.Equal("user310@example.com", (await Read(await host.Client(userId: 310).GetAsync("api/SecurityTest/authorized"))).GetProperty("email").GetString());
     }
 
-    [Theory] // 3.11
+    [Theory]
     [InlineData("en-US", "Item Price")]
     [InlineData("sk-SK", "Položka Cena")]
     public async Task Translations_FollowTheRequestCulture(string culture, string expected)
@@ -232,7 +232,7 @@ public class EswBaseJobTests(EswBaseHost host) : IClassFixture<EswBaseHost>
         Assert.Equal(expected, $"{texts.GetProperty("itemTitle").GetString()} {texts.GetProperty("priceLabel").GetString()}");
     }
 
-    [Fact] // 3.11
+    [Fact]
     public void EmailClient_IsRegisteredWithTheConfiguredApi()
         => Assert.Equal("http://127.0.0.1:5306/emails", host.Services.GetRequiredService<EmailSenderClient>().Settings.Url);
 }

@@ -104,7 +104,7 @@ public class EswBaseRuleTests
             => Task.FromResult(new HttpResponseMessage(codes[Math.Min(Calls++, codes.Length - 1)]));
     }
 
-    [Fact] // 3.11 resiliency policy
+    [Fact]
     public async Task ResiliencyPolicy_RetriesTransientErrorsAndNotFound_UpToTheConfiguredCount()
     {
         var config = new ConfigurationBuilder().AddInMemoryCollection(new Dictionary<string, string?>
@@ -124,7 +124,7 @@ public class EswBaseRuleTests
         Assert.Equal((3, 1), (answers.Calls, refusals.Calls));
     }
 
-    [Fact] // 3.11 helpers
+    [Fact]
     public void Helpers_TrustPayCodes_Hash_StoragePaths_VatPayer_Formats()
     {
         Assert.Equal("Pick up card", TrustPayResponseHelper.GetTransactionResponseDescription("04"));

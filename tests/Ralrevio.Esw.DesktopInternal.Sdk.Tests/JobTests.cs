@@ -12,7 +12,7 @@ using Version = System.Version;
 
 namespace Ralrevio.Esw.DesktopInternal.Sdk.Tests;
 
-/// <summary>One test per job 4.1-4.13, through the clients as a desktop program builds them.</summary>
+/// <summary>One test per job, through the clients as a desktop program builds them.</summary>
 public sealed class JobTests(StandIn standIn) : IClassFixture<StandIn>
 {
     private static HttpClientHandler Handler() => new();
@@ -32,7 +32,7 @@ public sealed class JobTests(StandIn standIn) : IClassFixture<StandIn>
         return await new StreamReader(download.DocumentStream).ReadToEndAsync();
     }
 
-    [Fact] // 4.1
+    [Fact]
     public async Task Companies_of_a_registration_id_come_with_the_users_role()
     {
         long wanted = standIn.NewCompany("20202020");
@@ -44,7 +44,7 @@ public sealed class JobTests(StandIn standIn) : IClassFixture<StandIn>
         Assert.Equal((wanted, "Owner"), (company.Id, company.RoleName));
     }
 
-    [Fact] // 4.2
+    [Fact]
     public async Task Subscription_is_renamed_and_users_get_roles_or_invitations()
     {
         long company = standIn.NewCompany();
@@ -66,7 +66,7 @@ public sealed class JobTests(StandIn standIn) : IClassFixture<StandIn>
         Assert.Equal(subscription.Id, (await client.GetCurrentUserRole(company)).SubscriptionId);
     }
 
-    [Fact] // 4.3
+    [Fact]
     public async Task Document_is_uploaded_downloaded_moved_renamed_and_deleted()
     {
         var (company, folder, document, files) = await UploadedAsync("faktúra 1.txt", "Faktúra č. 1");
@@ -100,7 +100,7 @@ public sealed class JobTests(StandIn standIn) : IClassFixture<StandIn>
         public bool Paid { get; set; }
     }
 
-    [Fact] // 4.3 batch rename
+    [Fact]
     public async Task Folders_are_batch_renamed_with_the_prevalidated_tokens()
     {
         long company = standIn.NewCompany();
@@ -118,7 +118,7 @@ public sealed class JobTests(StandIn standIn) : IClassFixture<StandIn>
         Assert.Equal("2025 uzavretý", Assert.Single((await files.GetFolderContentByIdAsync(company, parent)).Items).Name);
     }
 
-    [Fact] // 4.4
+    [Fact]
     public async Task Document_rights_are_given_listed_and_removed()
     {
         var (company, _, document, _) = await UploadedAsync();
@@ -136,7 +136,7 @@ public sealed class JobTests(StandIn standIn) : IClassFixture<StandIn>
         Assert.Equal(AccessRights.Owner, (await rights.GetUserRightsForDocument(company, document)).Rights);
     }
 
-    [Fact] // 4.5
+    [Fact]
     public async Task Current_user_is_read_and_deleted()
     {
         var user = await new RalrevioUserClient(Handler(), standIn.Options).GetCurrentUserInfo();
@@ -152,7 +152,7 @@ public sealed class JobTests(StandIn standIn) : IClassFixture<StandIn>
         Assert.Equal(System.Net.HttpStatusCode.Unauthorized, deleted.StatusCode);
     }
 
-    [Fact] // 4.6
+    [Fact]
     public async Task Versions_are_created_listed_and_restored()
     {
         var (company, folder, document, files) = await UploadedAsync("plan.txt", "verzia 1");
@@ -177,7 +177,7 @@ public sealed class JobTests(StandIn standIn) : IClassFixture<StandIn>
         Assert.Equal(2, v2.Documents.Count());
     }
 
-    [Fact] // 4.7
+    [Fact]
     public async Task Accounting_documents_are_exported_page_by_page()
     {
         long company = standIn.NewCompany();
@@ -199,7 +199,7 @@ public sealed class JobTests(StandIn standIn) : IClassFixture<StandIn>
         Assert.Equal("O-1", Assert.Single(receipts.Value).ReceiptUid);
     }
 
-    [Fact] // 4.8
+    [Fact]
     public async Task Accounting_documents_are_locked_and_unlocked()
     {
         long company = standIn.NewCompany();
@@ -215,7 +215,7 @@ public sealed class JobTests(StandIn standIn) : IClassFixture<StandIn>
         Assert.Equal((1, 0, 1), ((int)locked["count"]!, (int)again["count"]!, (int)unlocked["count"]!));
     }
 
-    [Fact] // 4.9
+    [Fact]
     public async Task Licence_is_the_free_package_of_the_asked_application()
     {
         long company = standIn.NewCompany();
@@ -227,7 +227,7 @@ public sealed class JobTests(StandIn standIn) : IClassFixture<StandIn>
         Assert.Equal(0, application.DaysValid);
     }
 
-    [Fact] // 4.10
+    [Fact]
     public async Task Cloud_storage_copies_a_document_and_a_document_from_an_address()
     {
         var (company, _, document, files) = await UploadedAsync("zmluva.txt", "text zmluvy");
@@ -244,7 +244,7 @@ public sealed class JobTests(StandIn standIn) : IClassFixture<StandIn>
         }
     }
 
-    [Fact] // 4.11
+    [Fact]
     public async Task Open_banking_gives_consent_accounts_with_balance_and_transactions()
     {
         long company = standIn.NewCompany();
@@ -265,7 +265,7 @@ public sealed class JobTests(StandIn standIn) : IClassFixture<StandIn>
         Assert.Equal(-30m, Assert.Single(later).TransactionAmount);
     }
 
-    [Fact] // 4.12
+    [Fact]
     public async Task Minimum_version_is_the_latest_entry_in_force_for_the_application()
     {
         standIn.Store.SetMinimumVersion("prod", JsonNode.Parse($$"""
@@ -282,7 +282,7 @@ public sealed class JobTests(StandIn standIn) : IClassFixture<StandIn>
         Assert.False(await Check(DesktopApplicationType.AlfaPlus, new Version(99, 0, 0, 0)));
     }
 
-    [Fact] // 4.13
+    [Fact]
     public void Message_texts_tell_that_the_PRO_package_is_needed()
     {
         IRalrevioMessageService messages = new RalrevioMessageService();

@@ -10,7 +10,7 @@ using Ralrevio.FileCloud.XchangeObjects.Models;
 
 namespace Ralrevio.FileCloud.Client.Tests;
 
-/// <summary>One test per job 5.1-5.5, through the clients as a program builds them.</summary>
+/// <summary>One test per job, through the clients as a program builds them.</summary>
 public sealed class JobTests(StandIn standIn) : IClassFixture<StandIn>
 {
     private static HttpClientHandler Handler() => new();
@@ -25,7 +25,7 @@ public sealed class JobTests(StandIn standIn) : IClassFixture<StandIn>
     private static async Task<string> TextAsync(Task<(string fileName, Stream fileContent)> download) =>
         Encoding.UTF8.GetString(await BytesAsync((await download).fileContent));
 
-    [Fact] // 5.1
+    [Fact]
     public async Task Subscription_is_created_renamed_shared_and_deleted()
     {
         var colleague = standIn.Store.AddUser(5_000 + Environment.ProcessId % 1000, $"colleague{Guid.NewGuid():N}@example.test");
@@ -53,7 +53,7 @@ public sealed class JobTests(StandIn standIn) : IClassFixture<StandIn>
         Assert.True((await Assert.ThrowsAsync<FileCloudException>(() => client.GetSubcriptionAsync(created.Id))).IsNotFound());
     }
 
-    [Fact] // 5.2
+    [Fact]
     public async Task Documents_are_uploaded_copied_zipped_and_expire()
     {
         var s = await standIn.NewSubscriptionAsync();
@@ -95,7 +95,7 @@ public sealed class JobTests(StandIn standIn) : IClassFixture<StandIn>
         Assert.Equal("kópia.txt", (await files.GetDocumentAsync(s.Id, copy.Id)).Name);
     }
 
-    [Fact] // 5.3
+    [Fact]
     public async Task Rights_user_and_versions_are_kept_and_restored()
     {
         var s = await standIn.NewSubscriptionAsync();
@@ -126,7 +126,7 @@ public sealed class JobTests(StandIn standIn) : IClassFixture<StandIn>
         Assert.Equal("plán.txt", (await files.GetDocumentAsync(s.Id, document)).Name);
     }
 
-    [Fact] // 5.4
+    [Fact]
     public async Task Owner_transfers_the_subscription_to_a_known_user()
     {
         var s = await standIn.NewSubscriptionAsync();
@@ -138,7 +138,7 @@ public sealed class JobTests(StandIn standIn) : IClassFixture<StandIn>
         Assert.Equal([(standIn.Store.CurrentUser.Id, UserRole.Admin), (heir.Id, UserRole.Owner)], members.Select(m => (m.UserId, m.Role)).OrderBy(m => m.UserId));
     }
 
-    [Fact] // 5.5
+    [Fact]
     public async Task AzureFileCloudClient_uploads_with_headers_and_downloads_through_the_SAS_address()
     {
         var s = await standIn.NewSubscriptionAsync();
@@ -158,10 +158,10 @@ public sealed class JobTests(StandIn standIn) : IClassFixture<StandIn>
     }
 }
 
-/// <summary>Job 5.3's user deletion, on a stand-in of its own (the deleted user is refused afterwards).</summary>
+/// <summary>The user deletion, on a stand-in of its own (the deleted user is refused afterwards).</summary>
 public sealed class DeletedUserTests(StandIn standIn) : IClassFixture<StandIn>
 {
-    [Fact] // 5.3
+    [Fact]
     public async Task Deleted_current_user_is_refused_afterwards()
     {
         var users = new RalrevioUserClient(new HttpClientHandler(), standIn.Options);

@@ -12,7 +12,7 @@ using Ralrevio.Framework.Settings;
 namespace Ralrevio.Framework.Tests;
 
 /// <summary>
-/// Jobs 6.1-6.13 through the example host's own wiring.
+/// The jobs through the example host's own wiring.
 /// </summary>
 public sealed class FrameworkJobsTests(WebApplicationFactory<Program> factory) : IClassFixture<WebApplicationFactory<Program>>
 {
@@ -49,7 +49,7 @@ public sealed class FrameworkJobsTests(WebApplicationFactory<Program> factory) :
         => list["value"]!.AsArray().Select(i => i![property]!.ToString()).Order().ToArray();
 
     [Fact]
-    public async Task Job61_CrudModuleEndpoints()
+    public async Task CrudModuleEndpoints()
     {
         var client = Client();
         string id = await PostOrder(client, "Acme", 3, 2.5m);
@@ -71,7 +71,7 @@ public sealed class FrameworkJobsTests(WebApplicationFactory<Program> factory) :
     }
 
     [Fact]
-    public async Task Job62_ODataQueriesOnLists()
+    public async Task ODataQueriesOnLists()
     {
         var client = Client();
         await PostOrder(client, "A", 1, 1);
@@ -86,7 +86,7 @@ public sealed class FrameworkJobsTests(WebApplicationFactory<Program> factory) :
     }
 
     [Fact]
-    public async Task Job63_ValidationOnAddUpdateAndPatch()
+    public async Task ValidationOnAddUpdateAndPatch()
     {
         var client = Client();
         var add = await client.PostAsJsonAsync($"api/{_tenant}/orders", new { customer = "", quantity = 0, unitPrice = 1 });
@@ -106,7 +106,7 @@ public sealed class FrameworkJobsTests(WebApplicationFactory<Program> factory) :
     }
 
     [Fact]
-    public async Task Job64_DomainEventsAndAuditStamps()
+    public async Task DomainEventsAndAuditStamps()
     {
         var client = Client();
         string id = await PostOrder(client, "Acme", 3, 2.5m);
@@ -127,7 +127,7 @@ public sealed class FrameworkJobsTests(WebApplicationFactory<Program> factory) :
     }
 
     [Fact]
-    public async Task Job65_SettingsProviderAndManager()
+    public async Task SettingsProviderAndManager()
     {
         using var scope = factory.Services.CreateScope();
         var manager = scope.ServiceProvider.GetRequiredService<ISettingsManager>();
@@ -147,7 +147,7 @@ public sealed class FrameworkJobsTests(WebApplicationFactory<Program> factory) :
     }
 
     [Fact]
-    public async Task Job66_SettingsApiScopesAndUserPolicy()
+    public async Task SettingsApiScopesAndUserPolicy()
     {
         string userId = Guid.NewGuid().ToString();
         var client = Client(userId);
@@ -169,7 +169,7 @@ public sealed class FrameworkJobsTests(WebApplicationFactory<Program> factory) :
     }
 
     [Fact]
-    public async Task Job67_UiSettingsApi()
+    public async Task UiSettingsApi()
     {
         var client = Client();
         Assert.Equal(HttpStatusCode.NoContent, (await client.GetAsync($"api/{_tenant}/ui-settings/grid")).StatusCode);
@@ -181,7 +181,7 @@ public sealed class FrameworkJobsTests(WebApplicationFactory<Program> factory) :
     }
 
     [Fact]
-    public async Task Job68_UniCatalogReadOnlyInitializedAndValidated()
+    public async Task UniCatalogReadOnlyInitializedAndValidated()
     {
         var client = Client();
         string catalogs = $"api/uni-catalog/{_tenant}";
@@ -199,7 +199,7 @@ public sealed class FrameworkJobsTests(WebApplicationFactory<Program> factory) :
     }
 
     [Fact]
-    public async Task Job69_TenantFromRoute()
+    public async Task TenantFromRoute()
     {
         var client = Client();
         await PostOrder(client, "Mine", 1, 1);
@@ -214,7 +214,7 @@ public sealed class FrameworkJobsTests(WebApplicationFactory<Program> factory) :
     }
 
     [Fact]
-    public async Task Job610_CurrentUserFromClaims()
+    public async Task CurrentUserFromClaims()
     {
         string userId = Guid.NewGuid().ToString();
         var client = Client(userId);
@@ -224,7 +224,7 @@ public sealed class FrameworkJobsTests(WebApplicationFactory<Program> factory) :
     }
 
     [Fact]
-    public async Task Job611_OutputCachePerTenantWithETagAndEviction()
+    public async Task OutputCachePerTenantWithETagAndEviction()
     {
         var client = Client();
         await PostOrder(client, "A", 1, 1);
@@ -244,7 +244,7 @@ public sealed class FrameworkJobsTests(WebApplicationFactory<Program> factory) :
     }
 
     [Fact]
-    public async Task Job612_StoreInitializerSeedsAtStart()
+    public async Task StoreInitializerSeedsAtStart()
     {
         var global = await GetJson(Client(), "api/settings/global/ThemeSettings");
         Assert.Equal("dark", global["color"]!.GetValue<string>());
@@ -252,7 +252,7 @@ public sealed class FrameworkJobsTests(WebApplicationFactory<Program> factory) :
     }
 
     [Fact]
-    public async Task Job613_EndpointsRequireAUserByDefault()
+    public async Task EndpointsRequireAUserByDefault()
     {
         var response = await Client(null).GetAsync($"api/{_tenant}/orders");
         Assert.Equal(HttpStatusCode.Unauthorized, response.StatusCode);

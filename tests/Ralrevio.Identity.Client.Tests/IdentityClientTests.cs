@@ -6,7 +6,7 @@ namespace Ralrevio.Identity.Client.Tests;
 [Collection(nameof(IdentityServerCollection))]
 public class IdentityClientTests(IdentityServerFixture server)
 {
-    [Fact] // 7.2 and the duplicate rule
+    [Fact]
     public async Task RegisterUser_RegistersOnce_ThenAnswersDuplicate()
     {
         var client = server.CreateIdentityClient();
@@ -26,7 +26,7 @@ public class IdentityClientTests(IdentityServerFixture server)
         Assert.True(invalid.Data.IsError);
     }
 
-    [Fact] // 7.1
+    [Fact]
     public async Task GetUserInfo_WithPasswordLogin_ReturnsClaims_WrongPasswordIsError()
     {
         var (email, password, userId) = await server.RegisterUserAsync();
@@ -52,7 +52,7 @@ public class IdentityClientTests(IdentityServerFixture server)
         Assert.Equal("There was a problem with discovering metadata in the issuer's endpoint.", ex.Message);
     }
 
-    [Fact] // 7.3
+    [Fact]
     public async Task SendConfirmationEmail_MapsOk_UnknownUser_AlreadyConfirmed()
     {
         var (email, _, userId) = await server.RegisterUserAsync();
@@ -64,7 +64,7 @@ public class IdentityClientTests(IdentityServerFixture server)
         Assert.Equal(ConfirmationEmailResult.EmailAlreadyConfirmed, (await client.SendConfirmationEmail(userId)).Data);
     }
 
-    [Fact] // 7.4
+    [Fact]
     public async Task SendPasswordEmails_MapNotConfirmed_Ok_UnknownUser()
     {
         var (email, _, userId) = await server.RegisterUserAsync();

@@ -31,7 +31,7 @@ public class ServiceApiClientTests(IdentityServerFixture server)
         string.Join(".", new[] { "{\"alg\":\"none\"}", $"{{\"exp\":{expires.ToUnixTimeSeconds()}}}" }
             .Select(s => Convert.ToBase64String(Encoding.UTF8.GetBytes(s)).TrimEnd('=').Replace('+', '-').Replace('/', '_'))) + ".";
 
-    [Fact] // 7.5 (refresh-token flow with an offline token)
+    [Fact]
     public async Task ServiceApiClient_WithOfflineToken_CallsApiAsTheUser()
     {
         var (email, password, userId) = await server.RegisterUserAsync();
@@ -50,7 +50,7 @@ public class ServiceApiClientTests(IdentityServerFixture server)
         Assert.False(string.IsNullOrEmpty((await refreshed.Task.WaitAsync(TimeSpan.FromSeconds(10))).AccessToken));
     }
 
-    [Fact] // 7.6: refused token -> refresh and resend once; expired token -> refresh before sending; bad refresh token -> 401
+    [Fact] // refused token -> refresh and resend once; expired token -> refresh before sending; bad refresh token -> 401
     public async Task RefreshTokenHandler_RefreshesOn401AndExpiry_ReturnsUnauthorizedWhenRefreshFails()
     {
         var (email, password, _) = await server.RegisterUserAsync();
@@ -70,7 +70,7 @@ public class ServiceApiClientTests(IdentityServerFixture server)
         Assert.Equal(HttpStatusCode.Unauthorized, (await failingHttp.GetAsync(new Uri(ApiUri, "whoami"))).StatusCode);
     }
 
-    [Fact] // 7.7
+    [Fact]
     public async Task ServiceApiClient_WithClientCredentials_GetsOneTokenAndReusesIt()
     {
         var settings = Settings();
@@ -92,7 +92,7 @@ public class ServiceApiClientTests(IdentityServerFixture server)
         Assert.Equal(1, renewals);
     }
 
-    [Fact] // 7.8: transient errors are retried up to the retry count
+    [Fact] // transient errors are retried up to the retry count
     public async Task ResilientFactory_RetriesTransientErrors_UpToRetryCount()
     {
         using var http = server.Factory.CreateClient();
@@ -107,7 +107,7 @@ public class ServiceApiClientTests(IdentityServerFixture server)
         Assert.Equal(4, next.Data["attempts"]); // 1 call + 2 retries before
     }
 
-    [Fact] // 7.9
+    [Fact]
     public async Task HttpClientExtensions_PostAndGet_ReturnApiResults()
     {
         using var http = server.Factory.CreateClient();

@@ -14,7 +14,6 @@ public class PayrollsModulesTests
 
     private static QuestionDto Question(string type, string? value) => new() { Id = "q", QuestionType = type, Value = value };
 
-    // 8.1
     [Fact]
     public void Form_is_walked_and_edited()
     {
@@ -52,7 +51,6 @@ public class PayrollsModulesTests
         Assert.Equal("g2", Assert.Single(Assert.Single(form.Sections).Groups).Id);
     }
 
-    // 8.2
     [Fact]
     public void Answers_are_read_as_typed_values()
     {
@@ -82,7 +80,6 @@ public class PayrollsModulesTests
         Assert.Throws<JsonException>(() => Question("children-for-tax-credit", "not json").GetValueAsChildrenQuestionAnswer());
     }
 
-    // 8.3
     [Fact]
     public void Password_values_are_masked_whatever_the_order_they_are_set_in()
     {
@@ -95,7 +92,6 @@ public class PayrollsModulesTests
         Assert.Equal("secret", new OpenApiQuestionDto { QuestionType = "password", Value = "secret" }.Value);
     }
 
-    // 8.4
     [Fact]
     public void Code_catalogues_list_ids_types_and_names()
     {
@@ -117,7 +113,6 @@ public class PayrollsModulesTests
         Assert.Equal(("0.6667", string.Empty), (other.Value, other.Name));
     }
 
-    // 8.5
     [Fact]
     public void Iban_birth_number_and_children_are_formatted()
     {

@@ -4,7 +4,7 @@ Imports System.IO
 Imports System.Reflection
 
 ''' <summary>
-''' Jobs 1.1-1.6 through the stand-in provider (stubs/ErpProvider), which the build puts beside
+''' The jobs through the stand-in provider (stubs/ErpProvider), which the build puts beside
 ''' these tests; the test directory is the program directory. One class, so these run one by one.
 ''' </summary>
 Public Class ProviderTests
@@ -86,7 +86,7 @@ Public Class ProviderTests
     End Function
 
     <Fact>
-    Public Sub Job11_LoadsTheProviderAndDisposeUnloadsIt()
+    Public Sub LoadsTheProviderAndDisposeUnloadsIt()
         Dim erp As IOnixConnector = New OnixConnector(ProgramDir)
         Assert.Equal(eConnectState.Disconnected, erp.DBConnectionState)
         Assert.NotNull(erp.Documents)
@@ -95,7 +95,7 @@ Public Class ProviderTests
     End Sub
 
     <Fact>
-    Public Sub Job12_ConnectsWithBothParamsAndDisconnects()
+    Public Sub ConnectsWithBothParamsAndDisconnects()
         Using erp As IOnixConnector = New OnixConnector(ProgramDir)
             Assert.Equal(eConnectResult.OK, erp.ConnectDB(New ConnectDBParams(Db(), "admin", "secret")).Result)
             Assert.Equal(eConnectState.Connected, erp.DBConnectionState)
@@ -107,7 +107,7 @@ Public Class ProviderTests
     End Sub
 
     <Fact>
-    Public Sub Job13_SavesReadsBackAndDeletesADocument()
+    Public Sub SavesReadsBackAndDeletesADocument()
         Using erp = Connected()
             Dim doc = Receipt(erp, 1, 10D, 5D)
             doc.Subject = "Delivery"
@@ -131,7 +131,7 @@ Public Class ProviderTests
     End Sub
 
     <Fact>
-    Public Sub Job14_SavesAPartnerWithItsLists()
+    Public Sub SavesAPartnerWithItsLists()
         Using erp = Connected()
             Dim partner = erp.Partners.GetEmptyPartner()
             partner.RecordExternalIdentificator = "P-1"
@@ -162,7 +162,7 @@ Public Class ProviderTests
     End Sub
 
     <Fact>
-    Public Sub Job15_SavesAStockItemAndReadsItsBalances()
+    Public Sub SavesAStockItemAndReadsItsBalances()
         Using erp = Connected()
             Dim itemId = SaveStockItem(erp, "Hammer")
             Dim lists = erp.StockItems.GetStockItems(New WebApiLoadingOptions({StockItemLoadingOptions.Groups, StockItemLoadingOptions.Codes})).Single().SubTables
@@ -193,7 +193,7 @@ Public Class ProviderTests
     End Sub
 
     <Fact>
-    Public Sub Job16_ExportsStocksEnclosuresPricingListsIaAndGroups()
+    Public Sub ExportsStocksEnclosuresPricingListsIaAndGroups()
         Using erp = Connected()
             Dim itemId = SaveStockItem(erp, "Saw")
             Dim partner = erp.Partners.GetEmptyPartner()

@@ -1,8 +1,8 @@
-''' <summary>Job 1.7: the connector's in-process rules.</summary>
+''' <summary>The connector's in-process rules.</summary>
 Public Class RulesTests
 
     <Fact>
-    Public Sub Job17_OptionsTrackedFieldsResultAndNumberWorkTogether()
+    Public Sub OptionsTrackedFieldsResultAndNumberWorkTogether()
         Dim options As New WebApiLoadingOptions({DocumentLoadingOptions.DocItems})
         Dim loading As New DocumentLoadingOptions
         Assert.True(options.CanLoadTable(DocumentLoadingOptions.DocItems))
