@@ -307,7 +307,7 @@ Namespace Exporters
                     InitgPty = xml.Document.CreateElement("Amt")
                     CdtTrfTxInf.AppendChild(InitgPty)
 
-                    'JPI17N004554.0030 - per bank transfer
+                    'per bank transfer
                     attributes = New Dictionary(Of String, Object)
                     ' All items use the order's currency; items carry none of their own.
                     attributes("Ccy") = paymentOrder.CurrencyCode
@@ -657,7 +657,7 @@ Namespace Exporters
 
         Private Sub AddBtchBookg(xml As XMLHelper, parent As Xml.XmlNode)
 
-            'EVM-5482 - Pridanie pre kontrolu typu exportu 'Štátna pokladnica' (5.3.2018)
+            'Pridanie pre kontrolu typu exportu 'Štátna pokladnica' (5.3.2018)
             If Me.ExportVariant = eEbankingExportVariant.StatnaPokladnica_SEPA Then
                 Exit Sub
             End If
@@ -680,7 +680,7 @@ Namespace Exporters
 
         Private Sub AddPaymentItemIdentification(xml As XMLHelper, parent As Xml.XmlNode, identification As String, orderNumber As Integer)
 
-            'EVM-5482 - Pridanie pre kontrolu typu exportu 'Štátna pokladnica' (5.3.2018)
+            'Pridanie pre kontrolu typu exportu 'Štátna pokladnica' (5.3.2018)
             If Me.ExportVariant = eEbankingExportVariant.StatnaPokladnica_SEPA Then
                 ' The treasury variant uses the bare four-digit counter, e.g. "0007".
                 xml.AppendChild("InstrId", orderNumber.ToString("0000"), parent, Nothing)
@@ -690,7 +690,6 @@ Namespace Exporters
 
         End Sub
 
-        'JPI17N004554.0030
         Private Sub AddInstrForDbtrAgt(xml As XMLHelper, parent As Xml.XmlNode)
 
             If _indAdjustment_ZenreNex Then
