@@ -110,13 +110,13 @@ Namespace Exporters
                 result.Append("1")                        'Číslo xchange
                 result.Append(paDelimiter)
 
-                Dim sBankAccount As String = ""
-                Dim sBankCode As String = ""
-                Dim cKonstSymb As String = ""
+                Dim accountNrPrefix As String = ""
+                Dim accountNr As String = ""
+                Dim bankCode As String = ""
                 ' The payer account is split again for every item, giving the same result each
-                ' time. The constant-symbol output is not written.
-                BankAccountTools.GetBankAccountFROMIBAN(paymentOrder.AccountNr, sBankAccount, sBankCode, cKonstSymb)
-                result.Append(sBankAccount & "-" & sBankCode)           'Číslo účtu v protiname
+                ' time. The bank code is not written.
+                BankAccountTools.GetBankAccountFROMIBAN(paymentOrder.AccountNr, accountNrPrefix, accountNr, bankCode)
+                result.Append(accountNrPrefix & "-" & accountNr)           'Číslo účtu v protiname
                 result.Append(paDelimiter)
                 result.Append("""")
                 ' Always four slots joined by three ESC characters. A missing list or missing

@@ -63,12 +63,12 @@ Namespace Exporters
             Dim charges As Decimal
             Dim address As String
 
-            Dim bankAccount As String = String.Empty
+            Dim accountNrPrefix As String = String.Empty
+            Dim accountNr As String = String.Empty
             Dim bankCode As String = String.Empty
-            Dim constSymb As String = String.Empty
             line.Append("1")
-            BankAccountTools.GetBankAccountFROMIBAN(paymentOrder.AccountNr, bankAccount, bankCode, constSymb)
-            line.Append(bankAccount & bankCode & constSymb)
+            BankAccountTools.GetBankAccountFROMIBAN(paymentOrder.AccountNr, accountNrPrefix, accountNr, bankCode)
+            line.Append(accountNrPrefix & accountNr & bankCode)
             line.Append(New String("0"c, 20))
             ' The header carries the export day, not the maturity date.
             line.Append(Now.ToString("ddMMyyyy"))
@@ -132,9 +132,9 @@ Namespace Exporters
         End Function
 
         Private Function GenerateDespatchNote(ByVal paymentOrder As XchangeObjects.PaymentOrder, ByVal filename As String) As String
-            Dim temp1 As String = String.Empty
-            Dim temp2 As String = String.Empty
-            Dim temp3 As String = String.Empty
+            Dim accountNrPrefix As String = String.Empty
+            Dim accountNr As String = String.Empty
+            Dim bankCode As String = String.Empty
 
             Dim result As New StringBuilder
             ' Each dispatch-note value is on its own line, in a fixed order.
@@ -144,8 +144,8 @@ Namespace Exporters
             result.Append(paymentOrder.SubmitterAddress.City.TrimToFixedLength(20, " "c) & _separator)
             ' The post code is padded with '0' here, unlike the space padding in the data file.
             result.Append(paymentOrder.SubmitterAddress.PostCode.TrimToFixedLength(5, "0"c) & _separator)
-            BankAccountTools.GetBankAccountFROMIBAN(paymentOrder.AccountNr, temp1, temp2, temp3)
-            result.Append(temp1 & temp2 & temp3 & _separator) ' VII Výplatný účet tohto poistovateľa-skrátené číslo výplatného účtu
+            BankAccountTools.GetBankAccountFROMIBAN(paymentOrder.AccountNr, accountNrPrefix, accountNr, bankCode)
+            result.Append(accountNrPrefix & accountNr & bankCode & _separator) ' VII Výplatný účet tohto poistovateľa-skrátené číslo výplatného účtu
             result.Append(New String("0"c, 20) & _separator)
             ' The first four characters of the file name are the identification code.
             result.Append(filename.Left(4) & _separator)

@@ -208,27 +208,27 @@ Namespace Exporters
     ''' a odstránenie možných medzier na začiatku a konci)
     ''' </summary>
     Private Function GetPayerBIC(ByVal BIC As String) As String
-      Dim zx_banka As String = String.Empty
+      Dim payerBIC As String = String.Empty
       If String.IsNullOrEmpty(BIC) Then
         ' With no BIC, each listed variant falls back to its fixed code; any other variant gets an
         ' empty string.
         Select Case ExportVariant
           Case eEbankingExportVariant.CSOB_SKA
-            zx_banka = "CEKOSKBX"
+            payerBIC = "CEKOSKBX"
           Case eEbankingExportVariant.Sberbank_SKA
-            zx_banka = "LUBASKBX"
+            payerBIC = "LUBASKBX"
           Case eEbankingExportVariant.SLSP_SKA
-            zx_banka = "GIBASKBX"
+            payerBIC = "GIBASKBX"
           Case eEbankingExportVariant.TatraBanka_SKA
-            zx_banka = "TATRSKBX"
+            payerBIC = "TATRSKBX"
           Case eEbankingExportVariant.UniCreditBank_SKA
-            zx_banka = "UNCRSKBX"
+            payerBIC = "UNCRSKBX"
         End Select
       Else
-        zx_banka = BIC
-        zx_banka = zx_banka.RemoveWhiteSpaces.Left(11).ToUpper()
+        payerBIC = BIC
+        payerBIC = payerBIC.RemoveWhiteSpaces.Left(11).ToUpper()
       End If
-      Return zx_banka
+      Return payerBIC
     End Function
     ''' <summary>
     ''' Returns up to four separator-joined lines: the name in one or two lines of 35, then street

@@ -91,10 +91,10 @@ Namespace PdfFillers
             formFields.SetField("topmostSubform[0].Page1[0].VariableSymbol0[0]", paymentOrderItems(0).VariableSymbol)
             formFields.SetField("topmostSubform[0].Page1[0].SpecificSymbol0[0]", paymentOrderItems(0).SpecificSymbol)
             formFields.SetField("topmostSubform[0].Page1[0].ConstantSymbol0[0]", paymentOrderItems(0).ConstantSymbol)
-            Dim strTmp As String = paymentOrderItems(0).PayersReference
+            Dim payersReference As String = paymentOrderItems(0).PayersReference
             ' Keeps only the first 35 characters, so a 40-character reference loses its last 5.
             ' The reference must not be Nothing.
-            formFields.SetField("topmostSubform[0].Page1[0].PayersReference0[0]", If(strTmp.Length <= 35, strTmp, strTmp.Substring(0, 35)))
+            formFields.SetField("topmostSubform[0].Page1[0].PayersReference0[0]", If(payersReference.Length <= 35, payersReference, payersReference.Substring(0, 35)))
             formFields.SetField("topmostSubform[0].Page1[0].RemittanceInformation0[0]", FormatText(paymentOrderItems(0).RemittanceInformation))
 
             ' Same layout as row 0, for item 1.
@@ -106,8 +106,8 @@ Namespace PdfFillers
             formFields.SetField("topmostSubform[0].Page1[0].VariableSymbol1[0]", paymentOrderItems(1).VariableSymbol)
             formFields.SetField("topmostSubform[0].Page1[0].SpecificSymbol1[0]", paymentOrderItems(1).SpecificSymbol)
             formFields.SetField("topmostSubform[0].Page1[0].ConstantSymbol1[0]", paymentOrderItems(1).ConstantSymbol)
-            strTmp = paymentOrderItems(1).PayersReference
-            formFields.SetField("topmostSubform[0].Page1[0].PayersReference1[0]", If(strTmp.Length <= 35, strTmp, strTmp.Substring(0, 35)))
+            payersReference = paymentOrderItems(1).PayersReference
+            formFields.SetField("topmostSubform[0].Page1[0].PayersReference1[0]", If(payersReference.Length <= 35, payersReference, payersReference.Substring(0, 35)))
             formFields.SetField("topmostSubform[0].Page1[0].RemittanceInformation1[0]", FormatText(paymentOrderItems(1).RemittanceInformation))
 
             ' Same layout as row 0, for item 2.
@@ -119,8 +119,8 @@ Namespace PdfFillers
             formFields.SetField("topmostSubform[0].Page1[0].VariableSymbol2[0]", paymentOrderItems(2).VariableSymbol)
             formFields.SetField("topmostSubform[0].Page1[0].SpecificSymbol2[0]", paymentOrderItems(2).SpecificSymbol)
             formFields.SetField("topmostSubform[0].Page1[0].ConstantSymbol2[0]", paymentOrderItems(2).ConstantSymbol)
-            strTmp = paymentOrderItems(2).PayersReference
-            formFields.SetField("topmostSubform[0].Page1[0].PayersReference2[0]", If(strTmp.Length <= 35, strTmp, strTmp.Substring(0, 35)))
+            payersReference = paymentOrderItems(2).PayersReference
+            formFields.SetField("topmostSubform[0].Page1[0].PayersReference2[0]", If(payersReference.Length <= 35, payersReference, payersReference.Substring(0, 35)))
             formFields.SetField("topmostSubform[0].Page1[0].RemittanceInformation2[0]", FormatText(paymentOrderItems(2).RemittanceInformation))
         End Sub
 

@@ -37,7 +37,7 @@ Friend Class SLSPDatabankingExporter
 
     Private Sub DomesticCurrencyBulkPayment(ByVal paymentOrder As PaymentOrder, ByVal SigningType As ePaymentSigningType, ByVal AuthentificationProvider As ISLSPDatabankingAuthentification, ByVal progressBar As IProgressBar)
 
-        Dim ml As SLSPInternetResult
+        Dim slspResult As SLSPInternetResult
         Dim paItemCount As Integer
         Dim paItem As PaymentOrderItem
 
@@ -45,12 +45,12 @@ Friend Class SLSPDatabankingExporter
         progressBar.Initialize(1, "Inicializujem hromadnú platbu")
         progressBar.Tick()
 
-        ml = paSLSPInternet.InitializeBulkPayment()
+        slspResult = paSLSPInternet.InitializeBulkPayment()
 
         progressBar.Close()
 
-        If ml.OK() = False Then
-            Throw New SLSPDataBankingException(XchangeObjects.eException.SLSPInitializeBulkPayment, ml)
+        If slspResult.OK() = False Then
+            Throw New SLSPDataBankingException(XchangeObjects.eException.SLSPInitializeBulkPayment, slspResult)
         End If
 
         progressBar.Initialize(paymentOrder.Items.Count, "Odosielam položky príkazu")
@@ -59,12 +59,12 @@ Friend Class SLSPDatabankingExporter
 
             ' The counter is 1-based, so a failure on the first item is reported as item "č. 1".
             paItemCount = paItemCount + 1
-            ml = paSLSPInternet.BulkPaymentAddItem(paItem, paymentOrder)
-            If (ml.OK() = False) Then
+            slspResult = paSLSPInternet.BulkPaymentAddItem(paItem, paymentOrder)
+            If (slspResult.OK() = False) Then
                 ' The bar is closed before throwing so the progress display does not stay open
                 ' after a failure.
                 progressBar.Close()
-                Throw New SLSPDataBankingException(XchangeObjects.eException.SLSPBulkPaymentAddItem, "Nastala chyba pri položke príkazu č. " + paItemCount.ToString() + ":" + Environment.NewLine + ml.Text(), ml)
+                Throw New SLSPDataBankingException(XchangeObjects.eException.SLSPBulkPaymentAddItem, "Nastala chyba pri položke príkazu č. " + paItemCount.ToString() + ":" + Environment.NewLine + slspResult.Text(), slspResult)
             End If
         Next
         progressBar.Close()
@@ -74,65 +74,65 @@ Friend Class SLSPDatabankingExporter
 
         ' The steps must stay in this order: initialize, add items, get the list, send the list,
         ' then sign. Each failure throws with its own eException code and stops the rest.
-        ml = paSLSPInternet.BulkPaymentGetItemList()
+        slspResult = paSLSPInternet.BulkPaymentGetItemList()
 
         progressBar.Close()
 
-        If ml.OK() = False Then
-            Throw New SLSPDataBankingException(XchangeObjects.eException.SLSPBulkPaymentGetItemList, ml)
+        If slspResult.OK() = False Then
+            Throw New SLSPDataBankingException(XchangeObjects.eException.SLSPBulkPaymentGetItemList, slspResult)
         End If
 
         progressBar.Initialize(1, "Posielam zoznam hromadnej platby")
         progressBar.Tick()
 
-        ml = paSLSPInternet.BulkPaymentSendItemList(SigningType)
+        slspResult = paSLSPInternet.BulkPaymentSendItemList(SigningType)
 
         progressBar.Close()
 
-        If ml.OK() = False Then
-            Throw New SLSPDataBankingException(XchangeObjects.eException.SLSPBulkPaymentSendItemList, ml)
+        If slspResult.OK() = False Then
+            Throw New SLSPDataBankingException(XchangeObjects.eException.SLSPBulkPaymentSendItemList, slspResult)
         End If
 
-        ' Signing works on the result of the send step, so ml must still hold that result here.
-        paSLSPInternet.SLSPCertificatePaymentBulk(ml, SigningType, AuthentificationProvider, progressBar)
+        ' Signing works on the result of the send step, so slspResult must still hold that result here.
+        paSLSPInternet.SLSPCertificatePaymentBulk(slspResult, SigningType, AuthentificationProvider, progressBar)
 
     End Sub
 
     Private Sub ForeignCurrencySimplePayment(ByVal Item As PaymentOrderItem, ByVal PaymentOrder As PaymentOrder, ByVal SigningType As ePaymentSigningType, ByVal AuthentificationProvider As ISLSPDatabankingAuthentification, ByVal progressBar As IProgressBar)
 
-        Dim ml As SLSPInternetResult
+        Dim slspResult As SLSPInternetResult
 
         progressBar.Initialize(PaymentOrder.Items.Count, "Odosielam položku príkazu")
         progressBar.Tick()
 
-        ml = paSLSPInternet.SimplePayment(Item, PaymentOrder, SigningType)
+        slspResult = paSLSPInternet.SimplePayment(Item, PaymentOrder, SigningType)
 
         progressBar.Close()
 
-        If (ml.OK() = False) Then
-            Throw New SLSPDataBankingException(XchangeObjects.eException.SLSPSimplePayment, ml)
+        If (slspResult.OK() = False) Then
+            Throw New SLSPDataBankingException(XchangeObjects.eException.SLSPSimplePayment, slspResult)
         End If
 
-        paSLSPInternet.SLSPCertificatePaymentSimple(ml, SigningType, AuthentificationProvider, progressBar)
+        paSLSPInternet.SLSPCertificatePaymentSimple(slspResult, SigningType, AuthentificationProvider, progressBar)
 
     End Sub
 
     Private Sub ForeignPayment(ByVal Item As PaymentOrderItem, ByVal PaymentOrder As PaymentOrder, ByVal SigningType As ePaymentSigningType, ByVal AuthentificationProvider As ISLSPDatabankingAuthentification, ByVal progressBar As IProgressBar)
 
-        Dim ml As SLSPInternetResult
+        Dim slspResult As SLSPInternetResult
 
         progressBar.Initialize(PaymentOrder.Items.Count, "Odosielam položku príkazu")
         progressBar.Tick()
 
-        ml = paSLSPInternet.ForeignPayment(Item, PaymentOrder, SigningType)
+        slspResult = paSLSPInternet.ForeignPayment(Item, PaymentOrder, SigningType)
 
         progressBar.Close()
 
-        If (ml.OK() = False) Then
-            Throw New SLSPDataBankingException(XchangeObjects.eException.SLSPForeignPayment, ml)
+        If (slspResult.OK() = False) Then
+            Throw New SLSPDataBankingException(XchangeObjects.eException.SLSPForeignPayment, slspResult)
         End If
 
-        paSLSPInternet.SLSPCertificatePaymentSimple(ml, SigningType, AuthentificationProvider, progressBar)
+        paSLSPInternet.SLSPCertificatePaymentSimple(slspResult, SigningType, AuthentificationProvider, progressBar)
 
     End Sub
 

@@ -28,7 +28,7 @@ Namespace SLSPDatabanking
 		End Function
 
 		Public Function Import(Optional ByVal progressBar As IProgressBar = Nothing) As BankStatement
-			Dim _OK As Boolean = True
+			Dim _Closing As Boolean = True
 			Try
 				' Later steps call the progress bar without checking for Nothing, so a placeholder
 				' stands in.
@@ -43,11 +43,11 @@ Namespace SLSPDatabanking
 			Catch ex As SLSPDataBankingException
 				' InternetNotAvailable is raised before any session exists, so only then is logout
 				' skipped; success and every other failure still log out.
-				_OK = ex.ExType <> eException.InternetNotAvailable
+				_Closing = ex.ExType <> eException.InternetNotAvailable
 				paSLSPInternet.Logger.LogException(ex.ExType, ex, ex.Message)
 				Throw
 			Finally
-				If _OK Then
+				If _Closing Then
 					paSLSPInternet.SLSPLogOut()
 				End If
 			End Try
