@@ -39,8 +39,7 @@ Public Class ImporterXML
         Dim result As New List(Of BankStatement)
 
         For Each oStatement As AccountStatement2 In xmlBS.BkToCstmrStmt.Stmt
-            Dim bs As BankStatement = CreateBankStatement(oStatement)
-            result.Add(bs)
+            result.Add(CreateBankStatement(oStatement))
         Next
 
         Return result
@@ -59,8 +58,7 @@ Public Class ImporterXML
 
         bankStmt.Items = New List(Of BankStatementItem)(statement.Ntry.Count)
         For Each itm As ReportEntry2 In statement.Ntry
-            Dim bsItem As BankStatementItem = CreateBankStatementItem(itm)
-            bankStmt.Items.Add(bsItem)
+            bankStmt.Items.Add(CreateBankStatementItem(itm))
         Next
 
         Return bankStmt

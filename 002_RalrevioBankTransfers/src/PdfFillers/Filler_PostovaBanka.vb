@@ -20,14 +20,14 @@ Namespace PdfFillers
     End Property
 
     Public Overrides Sub FillPage(ByVal formFields As iTextSharp.text.pdf.AcroFields, ByVal paymentOrder As PaymentOrder, ByVal paymentOrderItems As System.Collections.Generic.IList(Of PaymentOrderItem))
-      ' The literal 4 must equal ItemsPerPage, because rows 0 to 3 are indexed directly below. The
+      ' ItemsPerPage must stay 4, because rows 0 to 3 are indexed directly below. The
       ' padding adds empty items to the caller's list.
-      While paymentOrderItems.Count < 4
+      While paymentOrderItems.Count < ItemsPerPage
         paymentOrderItems.Add(New PaymentOrderItem)
       End While
 
       ' Do prveho riadka sumar
-      Dim totalAmount As Decimal = paymentOrderItems.Sum(Function(x) CType(x.Amount, Decimal))
+      Dim totalAmount As Decimal = paymentOrderItems.Sum(Function(x) x.Amount)
       ' The integral part goes into the total field and the decimal part into the separate "cent"
       ' field.
       formFields.SetField("Celková suma  Total amount", totalAmount.GetIntegralPart.ToString)

@@ -37,7 +37,7 @@ Namespace PdfFillers
       End While
 
       'Do prveho riadka sumar
-      Dim totalAmount As Decimal = paymentOrderItems.Sum(Function(x) CType(x.Amount, Decimal))
+      Dim totalAmount As Decimal = paymentOrderItems.Sum(Function(x) x.Amount)
       formFields.SetField("eur_total", FormatAmount(totalAmount, 2))
 
       formFields.SetField("accNumberPayers", paymentOrder.AccountNr)

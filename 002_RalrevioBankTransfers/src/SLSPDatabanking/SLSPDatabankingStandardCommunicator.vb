@@ -70,7 +70,7 @@ Namespace SLSPDatabanking
 		' odhlasenie sa zo systemu. Pozn. Nemusi sa volat...
 		Public Sub SLSPLogOut()
 			' The result is ignored, so a failed logout never throws.
-			Dim _Result As SLSPInternetResult = LogOut()
+			LogOut()
 
 		End Sub
 
