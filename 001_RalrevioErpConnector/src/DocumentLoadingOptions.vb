@@ -43,7 +43,7 @@ Public Class DocumentLoadingOptions
         ' The table argument must not be Nothing, or Equals throws. Comparison uses
         ' current-culture case folding, so docitems and All both match.
         If table.Equals(DocItems, StringComparison.CurrentCultureIgnoreCase) _
-            OrElse table.Equals("ALL", StringComparison.CurrentCultureIgnoreCase) _
+            OrElse table.Equals(WebApiLoadingOptions.AllTables, StringComparison.CurrentCultureIgnoreCase) _
         Then
             paResult.Add(D_DOCUMENT_ITEMS.DataTableName)
         End If
