@@ -248,9 +248,9 @@ namespace Ralrevio.Framework.Modules
 
             await OnBeforeDeleteItemAsync(context);
 
-            bool isDeleteResulTive = await OnDeleteItemAsync(context);
+            bool isDeleted = await OnDeleteItemAsync(context);
 
-            if (!isDeleteResulTive)
+            if (!isDeleted)
             {
                 return NotFound();
             }

@@ -26,10 +26,10 @@ internal class CurrentTenantMiddleware
         // Both services come from the request scope, so scoped registrations get the instances of
         // this request.
         var tenantResolver = context.RequestServices.GetRequiredService<ITenantResolver>();
-        var currentTenantAccesor = context.RequestServices.GetRequiredService<ICurrentTenantAccessor>();
+        var currentTenantAccessor = context.RequestServices.GetRequiredService<ICurrentTenantAccessor>();
         // Set before next() so everything later in the pipeline sees the tenant. An empty resolved
         // id is stored as CurrentTenantInfo.Empty.
-        currentTenantAccesor.CurrentTenant = CurrentTenantInfo.Create(await tenantResolver.ResolveAsync(context));
+        currentTenantAccessor.CurrentTenant = CurrentTenantInfo.Create(await tenantResolver.ResolveAsync(context));
 
         await next();
     }

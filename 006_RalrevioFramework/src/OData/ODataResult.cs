@@ -60,7 +60,7 @@ public class ODataResult<T> : IResult,
             throw new InvalidOperationException("ODataQuery endpoint metadata not found maybe this is not a valid endpoint.");
         }
 
-        var deserializer = httpContext.RequestServices.GetRequiredService<ODataOutputSerializer>();
+        var serializer = httpContext.RequestServices.GetRequiredService<ODataOutputSerializer>();
 
         var value = Result as object;
 
@@ -116,7 +116,7 @@ public class ODataResult<T> : IResult,
             httpContext.Response.StatusCode = (int)_statusCode;
         }
 
-        await deserializer.WriteAsync(httpContext, value!);
+        await serializer.WriteAsync(httpContext, value!);
     }
 
     /// <summary>

@@ -45,24 +45,24 @@ public static class EndpointRouteBuilderExtensions
     /// </summary>
     private static void CheckSettingNamesUniqueness(SettingsApiOptions options, ISettingsNameProvider nameProvider)
     {
-        var nextTypes = new Dictionary<string, List<Type>>(StringComparer.OrdinalIgnoreCase);
+        var typesByName = new Dictionary<string, List<Type>>(StringComparer.OrdinalIgnoreCase);
 
         foreach (var settingType in options.SettingTypes)
         {
             var settingName = nameProvider.GetName(settingType);
-            if (nextTypes.TryGetValue(settingName, out var types))
+            if (typesByName.TryGetValue(settingName, out var types))
             {
                 types.Add(settingType);
             }
             else
             {
-                nextTypes.Add(settingName, new List<Type>() { settingType });
+                typesByName.Add(settingName, new List<Type>() { settingType });
             }
         }
 
         // Only names shared by more than one type are reported, e.g. "Theme" and "theme" from two
         // different classes.
-        var existedNames = nextTypes.Where(item => item.Value.Count > 1).Select(item => item.Key).ToList();
+        var existedNames = typesByName.Where(item => item.Value.Count > 1).Select(item => item.Key).ToList();
 
         if (existedNames.Count > 0)
         {
@@ -72,7 +72,7 @@ public static class EndpointRouteBuilderExtensions
             foreach (var name in existedNames)
             {
                 sb.AppendLine();
-                sb.Append($"{name}: {string.Join(", ", nextTypes[name].Select(type => type.FullName))}");
+                sb.Append($"{name}: {string.Join(", ", typesByName[name].Select(type => type.FullName))}");
             }
 
             throw new InvalidOperationException(sb.ToString());

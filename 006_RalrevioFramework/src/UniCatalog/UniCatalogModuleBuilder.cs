@@ -33,7 +33,7 @@ namespace Ralrevio.Framework.UniCatalog
 
 			// Validators are resolved on every call: first the exact catalog key, then the default
 			// key, then the built-in default.
-			Services.AddSingleton<Func<CatalogKey, UniCatalogValidator>>(f => c => GetValidatorFactory(f, c));
+			Services.AddSingleton<Func<CatalogKey, UniCatalogValidator>>(f => c => GetValidator(f, c));
 			// This plain factory is overwritten if caching is enabled, because the catalog list
 			// replaces this descriptor.
 			Services.AddScoped<Func<IRepository>>(f => () => CreateRepository(f));
@@ -167,7 +167,7 @@ namespace Ralrevio.Framework.UniCatalog
 			return this;
 		}
 
-		private static UniCatalogValidator GetValidatorFactory(IServiceProvider serviceProvider, CatalogKey catalogKey)
+		private static UniCatalogValidator GetValidator(IServiceProvider serviceProvider, CatalogKey catalogKey)
 		{
 			var validators = serviceProvider.GetServices<IUniCatalogValidator>();
 
