@@ -147,8 +147,7 @@ public readonly struct UserId
 
         if (obj is UserId)
         {
-            var other = (UserId)obj;
-            return Equals(other);
+            return Equals((UserId)obj);
         }
 
         return false;

@@ -29,8 +29,8 @@ public static class ModuleHelper
     // Both branches return the location and item id; they differ only in the result type, success
     // or validation error.
     return serviceResult.Match<Results<AddItemHttpResult<AddItemResult<TItemId>>, AddItemHttpResult<AddItemErrorResult<TItemId>>>>(
-      success => (AddItemHttpResult<AddItemResult<TItemId>>)AddItemHttpResult.Success(location, itemId),
-      error => (AddItemHttpResult<AddItemErrorResult<TItemId>>)AddItemHttpResult.Error(location, itemId, error.Value));
+      success => AddItemHttpResult.Success(location, itemId),
+      error => AddItemHttpResult.Error(location, itemId, error.Value));
   }
 
   /// <summary>

@@ -119,7 +119,7 @@ namespace Ralrevio.Framework.UniCatalog
 			{
 				ExtraProps = catalogItem.ExtraProps,
 				TenantId = tenantId!,
-				CatalogKey = (string)catalogKey
+				CatalogKey = catalogKey
 			};
 	}
 }
