@@ -37,7 +37,7 @@ public sealed class ApiBuilderContext<TEntity, TEntityDto, TCreateInputDto, TUpd
     private (string Pattern, Action<RouteHandlerBuilder> Builder)? _put;
     private (string Pattern, Action<RouteHandlerBuilder> Builder)? _patch;
     private (string Pattern, Action<RouteHandlerBuilder> Builder)? _delete;
-    private (string BasePath, Action<RouteGroupBuilder> Builer) _group;
+    private (string BasePath, Action<RouteGroupBuilder> Builder) _group;
     private Action<RouteGroupBuilder> _customEndpoints = default!;
     private readonly Dictionary<string, Action<RouteGroupBuilder>> _customEndpointGroups = new(StringComparer.OrdinalIgnoreCase);
 
@@ -92,7 +92,7 @@ public sealed class ApiBuilderContext<TEntity, TEntityDto, TCreateInputDto, TUpd
         {
             c.WithTags(Options.OpenApiTags!)
              .WithOpenApi()
-             .WithMetadata(new ODataEndpointMetadata("api/krosmoduleodata", typeof(TEntityDto).GetEntityName()))
+             .WithMetadata(new ODataEndpointMetadata(Constants.ODataPath, typeof(TEntityDto).GetEntityName()))
              .WithMetadata(Options)
              .WithMetadata(Options.OutputCache);
 
@@ -339,7 +339,7 @@ public sealed class ApiBuilderContext<TEntity, TEntityDto, TCreateInputDto, TUpd
     {
         // SetEndpoints must be called before BuildApi, otherwise _endpoints is null here.
         RouteGroupBuilder group = _endpoints.MapGroup(_group.BasePath);
-        _group.Builer(group);
+        _group.Builder(group);
 
         // CRUD endpoints are mapped in a fixed order, then custom endpoints, so custom routes come
         // after the standard ones in the group.

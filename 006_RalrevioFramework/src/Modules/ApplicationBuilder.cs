@@ -55,7 +55,7 @@ internal sealed class ApplicationBuilder : IApplicationBuilder
                 // are resolved. Entity sets added by later AddModule calls are therefore still in
                 // the model.
                 options.AddRouteComponents(
-                    "api/krosmoduleodata",
+                    Constants.ODataPath,
                     _odataModelBuilder.GetEdmModel(),
                     services => services.AddODataRouteServices());
             });

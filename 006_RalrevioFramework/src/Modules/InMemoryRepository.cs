@@ -104,7 +104,7 @@ public class InMemoryRepository<TEntity, TKey> : IReadOnlyRepository<TEntity, TK
 
         // Sleeps one millisecond so back-to-back calls on one thread tend to get distinct values.
         Thread.Sleep(1);
-        return (int)(idDate.Ticks / 10000L);
+        return (int)(idDate.Ticks / TimeSpan.TicksPerMillisecond);
     }
 
     private static bool IsEmptyKey(TKey id)

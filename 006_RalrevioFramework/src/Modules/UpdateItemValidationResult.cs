@@ -47,7 +47,7 @@ public class UpdateItemValidationResult
     /// <summary>
     /// Gets or sets the error status code. Default value is 400.
     /// </summary>
-    public int ErrorStatusCode { get; set; } = 400;
+    public int ErrorStatusCode { get; set; } = StatusCodes.Status400BadRequest;
 
     /// <summary>
     /// Gets the validation result

@@ -11,7 +11,7 @@ public sealed class DefaultValueSettingsValueProvider : ISettingsValueProvider
     public const string ProviderName = "D";
 
     /// <inheritdoc/>
-    public string Name => "D";
+    public string Name => ProviderName;
 
     /// <inheritdoc/>
     public Task<T> GetOrDefault<T>(string settingName) => Task.FromResult(default(T));

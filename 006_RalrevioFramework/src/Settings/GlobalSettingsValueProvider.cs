@@ -16,7 +16,7 @@ public sealed class GlobalSettingsValueProvider : SettingsValueProvider
     }
 
     /// <inheritdoc/>
-    public override string Name => "G";
+    public override string Name => ProviderName;
 
     /// <inheritdoc/>
     public override Task<T?> GetOrDefault<T>(string settingName) where T : default

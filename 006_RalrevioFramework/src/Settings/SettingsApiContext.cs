@@ -122,7 +122,7 @@ internal sealed class SettingsApiContext<TSetting> : SettingsApiContext, ISettin
         // The route template may hold a literal "{settingName}" placeholder; it is filled with the
         // webalized setting name, while every other placeholder such as a tenant or user id stays
         // for the router to bind.
-        string route = GetEndpointRoute(scope, options).Replace("{settingName}", settingName.Webalize());
+        string route = GetEndpointRoute(scope, options).Replace(SettingsApiOptions.SettingNameKey, settingName.Webalize());
 
         // Used only in the debug logs below; MapGet and MapPut receive the bare route, so the
         // prefix must already be applied by the group that owns the endpoints.
@@ -138,9 +138,9 @@ internal sealed class SettingsApiContext<TSetting> : SettingsApiContext, ISettin
 
             var routeBuilder = endpoints
                 .MapGet(route, handlers.getHandler)
-                .Produces<TSetting>(200)
-                .Produces(400)
-                .Produces(204)
+                .Produces<TSetting>(StatusCodes.Status200OK)
+                .Produces(StatusCodes.Status400BadRequest)
+                .Produces(StatusCodes.Status204NoContent)
                 .WithName($"Get {scope} settings for '{settingName}'")
                 .WithSummary($"Get value of specified setting in {scope} scope.");
 
@@ -155,8 +155,8 @@ internal sealed class SettingsApiContext<TSetting> : SettingsApiContext, ISettin
 
             var routeBuilder = endpoints
                 .MapPut(route, handlers.putHandler)
-                .Produces(200)
-                .Produces(400)
+                .Produces(StatusCodes.Status200OK)
+                .Produces(StatusCodes.Status400BadRequest)
                 .Accepts<TSetting>("application/json")
                 .WithName($"Put {scope} settings for '{settingName}'")
                 .WithSummary($"Save value of specified setting in {scope} scope.");
@@ -198,7 +198,7 @@ internal sealed class SettingsApiContext<TSetting> : SettingsApiContext, ISettin
 
         // Same placeholder substitution as for the other scopes, so the current route may also
         // contain "{settingName}".
-        string route = GetEndpointRoute(CurrentScope, options).Replace("{settingName}", settingName.Webalize());
+        string route = GetEndpointRoute(CurrentScope, options).Replace(SettingsApiOptions.SettingNameKey, settingName.Webalize());
 
         string settingUrl = $"{options.RoutePrefix.TrimEnd('/')}/{route}";
         var endpointTypes = GetEndpointTypes(CurrentScope, options);
@@ -210,7 +210,7 @@ internal sealed class SettingsApiContext<TSetting> : SettingsApiContext, ISettin
             var routeBuilder = endpoints
                 .MapGet(route, OnGetCurrent)
                 .Produces<TSetting>()
-                .Produces(204)
+                .Produces(StatusCodes.Status204NoContent)
                 .WithName($"Get {CurrentScope} settings for '{settingName}'")
                 .WithSummary($"Get value of specified setting in current scope.");
 

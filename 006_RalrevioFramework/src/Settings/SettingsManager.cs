@@ -63,15 +63,15 @@ public sealed class SettingsManager : ISettingsManager
 
     /// <inheritdoc />
     public Task<T?> GetGlobal<T>(CancellationToken cancellationToken = default)
-        => _store.GetSetting<T>(_nameProvider.GetName<T>(), "G", null, cancellationToken);
+        => _store.GetSetting<T>(_nameProvider.GetName<T>(), GlobalSettingsValueProvider.ProviderName, null, cancellationToken);
 
     /// <inheritdoc />
     public Task SetGlobal<T>(T value, CancellationToken cancellationToken = default)
         => value is null
             ? DeleteGlobal<T>(cancellationToken)
-            : _store.SaveSetting(_nameProvider.GetName<T>(), "G", null, value, cancellationToken);
+            : _store.SaveSetting(_nameProvider.GetName<T>(), GlobalSettingsValueProvider.ProviderName, null, value, cancellationToken);
 
     /// <inheritdoc />
     public Task DeleteGlobal<T>(CancellationToken cancellationToken = default)
-        => _store.DeleteSetting(_nameProvider.GetName<T>(), "G", null, cancellationToken);
+        => _store.DeleteSetting(_nameProvider.GetName<T>(), GlobalSettingsValueProvider.ProviderName, null, cancellationToken);
 }

@@ -28,7 +28,7 @@ namespace Ralrevio.Framework.UniCatalog
 			// The catalog endpoint route is matched ignoring case and a trailing slash, so
 			// "api/uni-catalog/{tenantId}/{catalogKey}/" still matches.
 			if (odataEndpointPath is not null &&
-				odataEndpointPath.TrimEnd('/')?.Equals("api/uni-catalog/{tenantId}/{catalogKey}", StringComparison.OrdinalIgnoreCase) == true)
+				odataEndpointPath.TrimEnd('/')?.Equals(EndpointRouteBuilderExtensions.UniCatalogRouteTemplate, StringComparison.OrdinalIgnoreCase) == true)
 			{
 				// Every catalog endpoint is parsed as the UniCatalogItem entity set, because the
 				// route itself names no entity set.

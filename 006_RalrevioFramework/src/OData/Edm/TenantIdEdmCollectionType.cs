@@ -25,7 +25,7 @@ internal sealed class TenantIdEdmCollectionType : IEdmCollectionType, IEdmSchema
     /// Together with Name this gives the full name Ralrevio.Framework.OData.Edm.TenantIdCollection,
     /// as used in error messages.
     /// </summary>
-    public string Namespace => "Ralrevio.Framework.OData.Edm";
+    public string Namespace => EdmHelper.Namespace;
 
     public string Name { get; } = "TenantIdCollection";
 }

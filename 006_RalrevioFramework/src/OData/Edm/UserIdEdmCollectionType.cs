@@ -24,7 +24,7 @@ internal sealed class UserIdEdmCollectionType : IEdmCollectionType, IEdmSchemaTy
 
     public EdmSchemaElementKind SchemaElementKind => EdmSchemaElementKind.TypeDefinition;
 
-    public string Namespace => "Ralrevio.Framework.OData.Edm";
+    public string Namespace => EdmHelper.Namespace;
 
     /// <summary>
     /// Together with Namespace this gives the full name

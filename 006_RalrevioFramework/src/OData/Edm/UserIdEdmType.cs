@@ -19,7 +19,7 @@ internal sealed class UserIdEdmType : IEdmType, IEdmSchemaType
     public EdmSchemaElementKind SchemaElementKind => EdmSchemaElementKind.TypeDefinition;
 
     /// <inheritdoc />
-    public string Namespace => "Ralrevio.Framework.OData.Edm";
+    public string Namespace => EdmHelper.Namespace;
 
     /// <inheritdoc />
     public string Name => "UserId";
