@@ -15,7 +15,7 @@ string fileName = args.Length > 1 ? Path.GetFileName(args[1]) : "faktura-FA20260
 var options = new RalrevioFileCloudClientOptions { BaseUrl = api.ToString() };
 HttpMessageHandler Handler() => new HttpClientHandler();
 string root = $"Doklady {DateTime.Now:yyyy-MM-dd HH.mm.ss}"; // a folder of this run's own, so that the example can run again
-void Show(string job, object? value) => Console.WriteLine($"[{job}] {JsonConvert.SerializeObject(value)}");
+void Show(string label, object? value) => Console.WriteLine($"[{label}] {JsonConvert.SerializeObject(value)}");
 
 // Companies of the signed-in user with the registration id (IČO).
 var companies = await new RalrevioCompanyClient(Handler(), options).GetCompaniesAsync(WebApplicationType.DigitalOffice, "12345678");

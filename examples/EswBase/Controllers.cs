@@ -1,4 +1,4 @@
-// Controllers of the example service; each runs one of the library's jobs.
+// Controllers of the example service; each exercises one of the library's services.
 using MediatR;
 using Microsoft.AspNetCore.Authorization;
 using Microsoft.AspNetCore.Mvc;

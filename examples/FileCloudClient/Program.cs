@@ -18,7 +18,7 @@ string fileName = args.Length > 1 ? Path.GetFileName(args[1]) : "zmluva-2026-17.
 string newOwner = args.Length > 2 ? args[2] : "accountant@example.test";
 var options = new RalrevioFileCloudClientOptions { BaseUrl = api.ToString() };
 HttpMessageHandler Handler() => new HttpClientHandler();
-void Show(string job, object? value) => Console.WriteLine($"[{job}] {JsonConvert.SerializeObject(value)}");
+void Show(string label, object? value) => Console.WriteLine($"[{label}] {JsonConvert.SerializeObject(value)}");
 static async Task<byte[]> BytesAsync(Stream stream) { var copy = new MemoryStream(); await stream.CopyToAsync(copy); return copy.ToArray(); }
 
 // Subscriptions: a new one with its first folder, renamed, a colleague's role, the members.

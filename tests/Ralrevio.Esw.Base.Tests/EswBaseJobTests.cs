@@ -15,7 +15,7 @@ using Ralrevio.Licenses.Types;
 namespace Ralrevio.Esw.Base.Tests;
 
 /// <summary>
-/// The jobs of part 003 through the example host (examples/EswBase) and the stand-in of the
+/// Part 003's services through the example host (examples/EswBase) and the stand-in of the
 /// other services (stubs/EswServices), with blobs and tables in Azurite.
 /// </summary>
 public class EswBaseJobTests(EswBaseHost host) : IClassFixture<EswBaseHost>

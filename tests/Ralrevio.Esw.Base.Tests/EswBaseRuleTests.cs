@@ -17,7 +17,7 @@ using Ralrevio.Tasks.Application.Services;
 namespace Ralrevio.Esw.Base.Tests;
 
 /// <summary>
-/// Rules that the jobs of part 003 rest on: licence check decisions, user claims, retry policy, helpers.
+/// Rules that part 003 rests on: licence check decisions, user claims, retry policy, helpers.
 /// </summary>
 public class EswBaseRuleTests
 {

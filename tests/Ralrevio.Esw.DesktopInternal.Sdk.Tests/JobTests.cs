@@ -12,7 +12,7 @@ using Version = System.Version;
 
 namespace Ralrevio.Esw.DesktopInternal.Sdk.Tests;
 
-/// <summary>One test per job, through the clients as a desktop program builds them.</summary>
+/// <summary>One test per client feature, through the clients as a desktop program builds them.</summary>
 public sealed class JobTests(StandIn standIn) : IClassFixture<StandIn>
 {
     private static HttpClientHandler Handler() => new();

@@ -9,7 +9,7 @@ using Ralrevio.Esw.DesktopInternal.Sdk.Services;
 
 namespace Ralrevio.Esw.DesktopInternal.Sdk.Tests;
 
-/// <summary>The rules the jobs rest on: export paging, error mapping, blob upload, argument guards.</summary>
+/// <summary>The rules the clients rest on: export paging, error mapping, blob upload, argument guards.</summary>
 public sealed class RuleTests(StandIn standIn) : IClassFixture<StandIn>
 {
     [Fact]

@@ -10,7 +10,7 @@ using Ralrevio.FileCloud.XchangeObjects.Models;
 
 namespace Ralrevio.FileCloud.Client.Tests;
 
-/// <summary>One test per job, through the clients as a program builds them.</summary>
+/// <summary>One test per client feature, through the clients as a program builds them.</summary>
 public sealed class JobTests(StandIn standIn) : IClassFixture<StandIn>
 {
     private static HttpClientHandler Handler() => new();

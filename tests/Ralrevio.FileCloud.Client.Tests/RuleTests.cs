@@ -8,7 +8,7 @@ using Refit;
 
 namespace Ralrevio.FileCloud.Client.Tests;
 
-/// <summary>The rules the jobs rest on: not-found mapping, API errors wrapped in FileCloudException, other errors passed on.</summary>
+/// <summary>The rules the clients rest on: not-found mapping, API errors wrapped in FileCloudException, other errors passed on.</summary>
 public sealed class RuleTests(StandIn standIn) : IClassFixture<StandIn>
 {
     [Fact]

@@ -12,7 +12,7 @@ using Ralrevio.Framework.Settings;
 namespace Ralrevio.Framework.Tests;
 
 /// <summary>
-/// The jobs through the example host's own wiring.
+/// The framework's features through the example host's own wiring.
 /// </summary>
 public sealed class FrameworkJobsTests(WebApplicationFactory<Program> factory) : IClassFixture<WebApplicationFactory<Program>>
 {

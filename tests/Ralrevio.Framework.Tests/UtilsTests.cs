@@ -6,7 +6,7 @@ using Ralrevio.Utils;
 namespace Ralrevio.Framework.Tests;
 
 /// <summary>
-/// What the jobs rest on in Ralrevio.Utils.
+/// What the framework rests on in Ralrevio.Utils.
 /// </summary>
 public sealed class UtilsTests
 {

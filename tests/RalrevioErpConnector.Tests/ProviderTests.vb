@@ -4,7 +4,7 @@ Imports System.IO
 Imports System.Reflection
 
 ''' <summary>
-''' The jobs through the stand-in provider (stubs/ErpProvider), which the build puts beside
+''' The connector's features through the stand-in provider (stubs/ErpProvider), which the build puts beside
 ''' these tests; the test directory is the program directory. One class, so these run one by one.
 ''' </summary>
 Public Class ProviderTests
