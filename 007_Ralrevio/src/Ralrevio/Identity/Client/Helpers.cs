@@ -25,20 +25,20 @@ namespace Ralrevio.Identity.Client
                 // they produce the same string.
                 if (string.IsNullOrEmpty(_userAgentString) == true)
                 {
-                    string name1 = "Unknown";
-                    string version1 = "0.0";
-                    string name2 = "Unknown";
-                    string version2 = "0.0";
+                    string entryName = "Unknown";
+                    string entryVersion = "0.0";
+                    string libraryName = "Unknown";
+                    string libraryVersion = "0.0";
                     // If GetEntryAssembly returns null, GetAssemblyInfo swallows the failure and
                     // "Unknown"/"0.0" remain.
-                    GetAssemblyInfo(Assembly.GetEntryAssembly(), ref name1, ref version1);
-                    GetAssemblyInfo(Assembly.GetExecutingAssembly(), ref name2, ref version2);
+                    GetAssemblyInfo(Assembly.GetEntryAssembly(), ref entryName, ref entryVersion);
+                    GetAssemblyInfo(Assembly.GetExecutingAssembly(), ref libraryName, ref libraryVersion);
                     // Parentheses are stripped because the OS text is wrapped in parentheses in
                     // the format below.
                     string operatingSystem =
                         System.Text.RegularExpressions.Regex.Replace(System.Environment.OSVersion.VersionString, "[()]", string.Empty);
 
-                    _userAgentString = $"{name1}/{version1} ({operatingSystem}) {name2}/{version2}";
+                    _userAgentString = $"{entryName}/{entryVersion} ({operatingSystem}) {libraryName}/{libraryVersion}";
                 }
 
                 return _userAgentString;

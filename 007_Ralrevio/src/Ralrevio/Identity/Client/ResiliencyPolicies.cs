@@ -44,7 +44,7 @@ namespace Ralrevio.Identity.Client
         /// <returns><see cref="IAsyncPolicy{HttpResponseMessage}">Polly Policy</see></returns>
         public static IAsyncPolicy<HttpResponseMessage> WaitAndRetryLinear(int retryCount, TimeSpan retryInterval)
         {
-            return CreatePolicy(builer => builer.WaitAndRetryAsync(retryCount, _ => retryInterval));
+            return CreatePolicy(builder => builder.WaitAndRetryAsync(retryCount, _ => retryInterval));
         }
 
         /// <summary>
@@ -56,7 +56,7 @@ namespace Ralrevio.Identity.Client
         {
             // The wait is 2^n seconds for retry n, starting at 1. With 5 retries that gives 2, 4,
             // 8, 16 and 32 seconds, or 62 seconds of waiting at most.
-            return CreatePolicy(builer => builer.WaitAndRetryAsync(retryCount, retryNumber => TimeSpan.FromSeconds(Math.Pow(2, retryNumber))));
+            return CreatePolicy(builder => builder.WaitAndRetryAsync(retryCount, retryNumber => TimeSpan.FromSeconds(Math.Pow(2, retryNumber))));
         }
 
         private static IAsyncPolicy<HttpResponseMessage> CreatePolicy(

@@ -121,7 +121,7 @@ namespace Ralrevio.Identity.Client
         /// will be cached and automatically renewed accessToken after its expiration
         /// and handeling http request.
         /// </summary>
-        /// <param name="settings">Settings for osbjoenct create.</param>
+        /// <param name="settings">Settings for object create.</param>
         public ServiceApiClient(ApiClientSettings settings) : base(settings)
         {
         }
@@ -145,22 +145,22 @@ namespace Ralrevio.Identity.Client
             // client-credentials flow is used with the id, secret and scope.
             if (!string.IsNullOrWhiteSpace(OfflineToken))
             {
-                var referParussHandler = new RefreshTokenDelegatingHandler(discoConfiguration.TokenEndpoint, ClientId, OfflineToken, innerHandler);
+                var refreshTokenHandler = new RefreshTokenDelegatingHandler(discoConfiguration.TokenEndpoint, ClientId, OfflineToken, innerHandler);
 
-                referParussHandler.TokenRefreshed += TokenRefreshedHandler;
+                refreshTokenHandler.TokenRefreshed += TokenRefreshedHandler;
 
                 if (policy != null)
                 {
-                    policy.InnerHandler = referParussHandler;
+                    policy.InnerHandler = refreshTokenHandler;
                 }
 
-                return referParussHandler;
+                return refreshTokenHandler;
             }
             else
             {
                 // The last token and its expiry are passed in, so a newly built handler can reuse
                 // a token that has not expired instead of requesting another.
-                var olaParussHandler = new AccessTokenDelegatingHandler(
+                var accessTokenHandler = new AccessTokenDelegatingHandler(
                     discoConfiguration.TokenEndpoint,
                     ClientId,
                     ClientSecret,
@@ -169,14 +169,14 @@ namespace Ralrevio.Identity.Client
                     _accessToken,
                     _tokenValidTo);
 
-                olaParussHandler.TokenRenewed += TokenRenewedHandler;
+                accessTokenHandler.TokenRenewed += TokenRenewedHandler;
 
                 if (policy != null)
                 {
-                    policy.InnerHandler = olaParussHandler;
+                    policy.InnerHandler = accessTokenHandler;
                 }
 
-                return olaParussHandler;
+                return accessTokenHandler;
             }
         }
 
