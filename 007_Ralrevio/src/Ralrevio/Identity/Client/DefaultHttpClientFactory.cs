@@ -16,11 +16,10 @@ namespace Ralrevio.Identity.Client
         /// <returns></returns>
         public virtual HttpClient CreateHttpClient(HttpMessageHandler handler)
         {
-            // The 30-second timeout is written here separately from
-            // Helpers.DefaultTimeoutInSeconds. The handler is disposed together with the client.
+            // The handler is disposed together with the client.
             return new HttpClient(handler)
                          {
-                             Timeout = TimeSpan.FromSeconds(30)
+                             Timeout = TimeSpan.FromSeconds(Helpers.DefaultTimeoutInSeconds)
                          };
         }
 

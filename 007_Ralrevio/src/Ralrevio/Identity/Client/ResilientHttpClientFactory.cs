@@ -39,11 +39,9 @@ namespace Ralrevio.Identity.Client
             {
                 // The policy runs around the inner send, so each retry sends the same request
                 // message again through the inner handler.
-                var result = await _policy
+                return await _policy
                     .ExecuteAsync(async (ct) =>
                         await base.SendAsync(request, ct), cancellationToken, _continueOnCapturedContext);
-
-                return result;
             }
         }
         #endregion
@@ -163,7 +161,7 @@ namespace Ralrevio.Identity.Client
         /// <summary>
         /// Gets or sets a default timeout for <see cref="HttpClient"/> to 30 seconds.
         /// </summary>
-        public static TimeSpan DefaultTimeout { get; } = TimeSpan.FromSeconds(30);
+        public static TimeSpan DefaultTimeout { get; } = TimeSpan.FromSeconds(Helpers.DefaultTimeoutInSeconds);
 
         /// <summary>
         /// The timeout span to use with the <see cref="HttpClient"/>.
