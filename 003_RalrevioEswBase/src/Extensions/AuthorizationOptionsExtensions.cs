@@ -17,28 +17,28 @@ namespace Ralrevio.Esw.Base.Extensions
             // Each policy lists every role at or above its level, so Owner passes all four
             // policies and Guest passes only Guest. A newly added role must be added to each lower
             // policy.
-            options.AddPolicy("Owner", policyAdmin =>
+            options.AddPolicy("Owner", policy =>
             {
-                policyAdmin.AuthenticationSchemes.Add(scheme);
-                policyAdmin.RequireClaim("user_role", "Owner");
+                policy.AuthenticationSchemes.Add(scheme);
+                policy.RequireClaim("user_role", "Owner");
             });
 
-            options.AddPolicy("Admin", policyAdmin =>
+            options.AddPolicy("Admin", policy =>
             {
-                policyAdmin.AuthenticationSchemes.Add(scheme);
-                policyAdmin.RequireClaim("user_role", "Admin", "Owner");
+                policy.AuthenticationSchemes.Add(scheme);
+                policy.RequireClaim("user_role", "Admin", "Owner");
             });
 
-            options.AddPolicy("Contributor", policyAdmin =>
+            options.AddPolicy("Contributor", policy =>
             {
-                policyAdmin.AuthenticationSchemes.Add(scheme);
-                policyAdmin.RequireClaim("user_role", "Admin", "Owner", "Contributor");
+                policy.AuthenticationSchemes.Add(scheme);
+                policy.RequireClaim("user_role", "Admin", "Owner", "Contributor");
             });
 
-            options.AddPolicy("Guest", policyAdmin =>
+            options.AddPolicy("Guest", policy =>
             {
-                policyAdmin.AuthenticationSchemes.Add(scheme);
-                policyAdmin.RequireClaim("user_role", "Admin", "Owner", "Contributor", "Guest");
+                policy.AuthenticationSchemes.Add(scheme);
+                policy.RequireClaim("user_role", "Admin", "Owner", "Contributor", "Guest");
             });
         }
     }

@@ -21,16 +21,16 @@ namespace Ralrevio.Esw.Base.Mapping
 
             var type = typeof(TSource);
             var changingPropertyType = typeof(ChangingProperty<>);
-            var destPropertyTypes =
+            var destProperties =
                 typeof(TDestination).GetPublicProperties().ToDictionary(p => p.Name, p => p);
 
             // Only public instance properties whose name also exists on the message are mapped.
             // Other source properties are ignored.
             foreach (var property in type.GetProperties(BindingFlags.Instance | BindingFlags.Public))
             {
-                if (destPropertyTypes.ContainsKey(property.Name))
+                if (destProperties.ContainsKey(property.Name))
                 {
-                    var destPropertyInfo = destPropertyTypes[property.Name];
+                    var destPropertyInfo = destProperties[property.Name];
                     var destPropertyType = destPropertyInfo.PropertyType;
                     // A message property of type ChangingProperty<> carries whether the value
                     // changed. Any other message property just copies the current value from the

@@ -38,7 +38,7 @@ namespace Ralrevio.Esw.Base.Application.Controllers
         {
             var result = await _upgradeService.UpgradeAsync();
 
-            if (result.Any(result => result.Result != ServiceUpgradeService.ServiceUpgradeResult.Success))
+            if (result.Any(message => message.Result != ServiceUpgradeService.ServiceUpgradeResult.Success))
             {
                 return StatusCode((int)System.Net.HttpStatusCode.InternalServerError, result);
             }

@@ -40,7 +40,7 @@ namespace Microsoft.Extensions.DependencyInjection
 
             // The mapping must ignore nulls so a setting missing from configuration keeps its
             // default instead of overwriting it with null.
-            ConfigureAutoMapper();
+            ConfigureMapster();
             configuration.GetSection<HttpResiliencyPolicyOptions>("HttpResiliencyPolicy").Adapt(_httpResiliencyPolicy);
 
             // The policy is built once here and shared by every handler instance the factory
@@ -51,7 +51,7 @@ namespace Microsoft.Extensions.DependencyInjection
             return builder;
         }
 
-        private static void ConfigureAutoMapper()
+        private static void ConfigureMapster()
             => TypeAdapterConfig<HttpResiliencyPolicyOptions, HttpResiliencyPolicyOptions>.NewConfig().IgnoreNullValues(true);
 
         /// <summary>

@@ -178,11 +178,11 @@ namespace Microsoft.Extensions.DependencyInjection
         {
             // The mapper is set up and built now, at registration time, and the same instance is
             // then registered as a singleton.
-            var bus = new ServiceBusMessagesMapper(services);
-            setupAction(bus);
-            bus.BuildAutoMapper(profiles);
+            var serviceBusMessagesMapper = new ServiceBusMessagesMapper(services);
+            setupAction(serviceBusMessagesMapper);
+            serviceBusMessagesMapper.BuildAutoMapper(profiles);
 
-            return services.AddSingleton(bus)
+            return services.AddSingleton(serviceBusMessagesMapper)
                 .AddTransient<INotificationHandler<EntityPropertiesChangeNotification>, EntityPropertiesChangeNotificationHandler>()
                 .AddScoped<IEntityPropertiesChangedServiceBusPublisher, EntityPropertiesChangedServiceBusPublisher>();
         }
