@@ -250,7 +250,7 @@ namespace Ralrevio.Esw.Base.Providers
             object resourceKey, Dictionary<string, string> queryParams = null, IEnumerable<string> urlSegments = null)
         {
             // The base URL comes from service discovery by service and path names.
-            Url url = (Url)_serviceDiscoveryProvider.GetPath(serviceName, servicePathName);
+            Url url = _serviceDiscoveryProvider.GetPath(serviceName, servicePathName);
             if (resourceKey != null)
             {
                 // The key is appended without encoding, so a key containing '/' or '?' changes the

@@ -291,15 +291,13 @@ namespace Ralrevio.Esw.Base.Services
         /// </summary>
         private static SharedAccessBlobPolicy CreateSharedAccessPolicy(SharedAccessBlobPermissions permissions, TimeSpan sharedAccessExpiryTime)
         {
-            var sharedAccessBlobPolicy = new SharedAccessBlobPolicy()
+            return new SharedAccessBlobPolicy()
             {
                 Permissions = permissions,
 
                 // The expiry time for the blob-level shared access signature.
                 SharedAccessExpiryTime = DateTime.UtcNow + sharedAccessExpiryTime
             };
-
-            return sharedAccessBlobPolicy;
         }
 
         #endregion

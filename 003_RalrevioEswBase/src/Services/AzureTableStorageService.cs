@@ -54,13 +54,11 @@ namespace Ralrevio.Esw.Base.Services
         ///<inheritdoc/>
         public async Task<TValue> GetValueAsync<TDbValue, TValue>(string rowKey, Func<TDbValue, TValue> converter)
         {
-            Func<TDbValue, TValue> localConverter = converter;
-
             var dbValue = await GetValueAsync<TDbValue>(rowKey).ConfigureAwait(false);
 
             // The converter also gets default(TDbValue) when the row is missing, so it must handle
             // that value.
-            return localConverter.Invoke(dbValue);
+            return converter.Invoke(dbValue);
         }
 
         ///<inheritdoc/>
