@@ -60,6 +60,7 @@ Public NotInheritable Class OnixConnector
         Catch ex As Exception
             ' Throw without an argument keeps the original stack trace.
             paConnectState = eConnectState.Faulted
+            UnloadONIXAppDomain()
             Throw
         End Try
 
@@ -70,11 +71,13 @@ Public NotInheritable Class OnixConnector
         ' Against provider 9.7 it passes; against 9.5 or 10.0 it throws.
         If connectorVersion.Major <> Version.Major Then
             paConnectState = eConnectState.Faulted
+            UnloadONIXAppDomain()
             ' First argument is this library's version, second the provider's.
             Throw New IncompatibleException(Version, connectorVersion)
 
         ElseIf Version.Minor > connectorVersion.Minor Then
             paConnectState = eConnectState.Faulted
+            UnloadONIXAppDomain()
             Throw New IncompatibleException(Version, connectorVersion)
         End If
 
