@@ -103,6 +103,11 @@ Public Class ExportTests
         Dim note = File.ReadAllLines(IO.Path.ChangeExtension(path, "spr"), latin2)
         Assert.Equal({"HCDU", "0001", "00003", "0000001419.40", "0000003.60", "0000001423.00"}, note.Skip(7).Take(6))
         Assert.Equal("Horská chata Ďumbier s.r.o. ", note(0))
+        ' The charge follows the printed amount: 150.004 is printed as 150.00 and charged 0.90.
+        Dim order = LoadOrder()
+        order.Items(0).Amount = 150.004D
+        Dim cut = File.ReadAllLines(manager.ExportToFile(order, eEbankingExportVariant.SlovenskaPosta_Poukazy, NewOutputDir(), "HCDU0002.ppe"), latin2)
+        Assert.Contains("0000150.000000.90000", cut(1))
     End Sub
 
     <Fact>

@@ -97,16 +97,16 @@ Namespace Exporters
                 line.Append(item.BeneficiaryAddress.PostCode.RemoveWhiteSpaces.TrimToFixedLength(5, " "c))
                 line.Append(New String(" "c, 28))                       '3.    nepoužité
 
-                ' The amount is rounded with RoundDown, but the charge uses the unrounded amount.
-                ' For example, 30.004 is printed as 0000030.00 yet charged 0.90, because it is
-                ' above 30.
+                ' The amount is rounded with RoundDown, and the charge uses the rounded amount.
+                ' For example, 30.004 is printed as 0000030.00 and charged 0.80, because it is
+                ' not above 30.
                 newAmount = item.Amount.RoundEx(2, DecimalExtensions.eRoundType.RoundDown)
                 ' Invariant culture forces '.' as the separator. For example, 125.5 becomes
                 ' 0000125.50.
                 line.Append(newAmount.ToString("0000000.00", CultureInfo.InvariantCulture))                      '4.    Výška poštového poukazu
                 ' Totals sum the rounded amounts, so they match the printed lines.
                 _totalAmount += newAmount
-                charges = GetCharges(item.Amount)
+                charges = GetCharges(newAmount)
 
                 _totalCharges += charges
                 line.Append(charges.ToString("0000.00", CultureInfo.InvariantCulture))       '5.    Povinná výška poplatku
