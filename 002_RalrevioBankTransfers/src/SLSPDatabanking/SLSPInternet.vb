@@ -172,17 +172,18 @@ Namespace SLSPDatabanking
         Public Function CreateSession() As SLSPInternetResult
 
             Try
-                Dim response As WebResponse = ExecuteWebRequest(URL_CREATE_SESSION, False)
-                ' Without a Set-Cookie header this is Nothing, IndexOf throws, and the call
-                ' returns a failed result.
-                paSessionCookie = response.Headers("Set-Cookie")
-                Dim nPos As Integer = paSessionCookie.IndexOf(";")
-                ' Cuts the header at its first ';', so "ID=x; path=/" keeps "ID=x". A header with
-                ' no ';' is kept whole.
-                If (nPos > 0) Then paSessionCookie = paSessionCookie.Left(nPos)
-                ' The cookie is taken before the body is read, so it is kept even when the reply
-                ' reports an error.
-                Return Me.GetResultFromXML(response.GetResponseStream)
+                Using response As WebResponse = ExecuteWebRequest(URL_CREATE_SESSION, False)
+                    ' Without a Set-Cookie header this is Nothing, IndexOf throws, and the call
+                    ' returns a failed result.
+                    paSessionCookie = response.Headers("Set-Cookie")
+                    Dim nPos As Integer = paSessionCookie.IndexOf(";")
+                    ' Cuts the header at its first ';', so "ID=x; path=/" keeps "ID=x". A header with
+                    ' no ';' is kept whole.
+                    If (nPos > 0) Then paSessionCookie = paSessionCookie.Left(nPos)
+                    ' The cookie is taken before the body is read, so it is kept even when the reply
+                    ' reports an error.
+                    Return Me.GetResultFromXML(response.GetResponseStream)
+                End Using
             Catch ex As Exception
                 Return New SLSPInternetResult With {.OK = False, .Text = ex.Message}
             End Try
@@ -208,8 +209,9 @@ Namespace SLSPDatabanking
                     & "&lng2=sk"
 
                 ' Needs the cookie from CreateSession.
-                Dim response As WebResponse = ExecuteWebRequest(url, True)
-                Return Me.GetResultFromXML(response.GetResponseStream)
+                Using response As WebResponse = ExecuteWebRequest(url, True)
+                    Return Me.GetResultFromXML(response.GetResponseStream)
+                End Using
 
             Catch ex As Exception
                 Return New SLSPInternetResult With {.OK = False, .Text = ex.Message}
@@ -220,9 +222,10 @@ Namespace SLSPDatabanking
         Public Function LogOut() As SLSPInternetResult
 
             Try
-                Dim response As WebResponse = ExecuteWebRequest(URL_LOGOUT, True)
+                Using response As WebResponse = ExecuteWebRequest(URL_LOGOUT, True)
 
-                Return Me.GetResultFromXML(response.GetResponseStream)
+                    Return Me.GetResultFromXML(response.GetResponseStream)
+                End Using
 
             Catch ex As Exception
                 Return New SLSPInternetResult With {.OK = False, .Text = ex.Message}
@@ -233,8 +236,9 @@ Namespace SLSPDatabanking
         Public Function GetListOfAccounts() As SLSPInternetResult
 
             Try
-                Dim response As WebResponse = ExecuteWebRequest(URL_ACCOUNTS_LIST, True)
-                Return Me.GetResultFromXML(response.GetResponseStream)
+                Using response As WebResponse = ExecuteWebRequest(URL_ACCOUNTS_LIST, True)
+                    Return Me.GetResultFromXML(response.GetResponseStream)
+                End Using
             Catch ex As Exception
                 Return New SLSPInternetResult With {.OK = False, .Text = ex.Message}
             End Try
@@ -262,8 +266,9 @@ Namespace SLSPDatabanking
                     & "&ucis=" & BankAccount.accountnumber _
                     & "&uprcis=" & BankAccount.accountprefix
 
-                Dim response As WebResponse = ExecuteWebRequest(url, True)
-                Return Me.GetResultFromXML(response.GetResponseStream)
+                Using response As WebResponse = ExecuteWebRequest(url, True)
+                    Return Me.GetResultFromXML(response.GetResponseStream)
+                End Using
             Catch ex As Exception
                 Return New SLSPInternetResult With {.OK = False, .Text = ex.Message}
             End Try
@@ -274,8 +279,9 @@ Namespace SLSPDatabanking
 
             Try
                 'vstup do menu hromadných prevodov
-                Dim response As WebResponse = ExecuteWebRequest(URL_INITIALIZE_BULK_PAYMENT, True)
-                Return Me.GetResultFromXML(response.GetResponseStream)
+                Using response As WebResponse = ExecuteWebRequest(URL_INITIALIZE_BULK_PAYMENT, True)
+                    Return Me.GetResultFromXML(response.GetResponseStream)
+                End Using
             Catch ex As Exception
                 Return New SLSPInternetResult With {.OK = False, .Text = ex.Message}
             End Try
@@ -303,8 +309,9 @@ Namespace SLSPDatabanking
                                     & "&typu=" & PaymentType(paymentOrder.MaturityDate) _
                                     & "&datum_valuty=" & paymentOrder.MaturityDate.ToString("dd.MM.yyyy") _
                                     & "&pa=1"
-                Dim response As WebResponse = ExecuteWebRequest(url, True)
-                Return Me.GetResultFromXML(response.GetResponseStream)
+                Using response As WebResponse = ExecuteWebRequest(url, True)
+                    Return Me.GetResultFromXML(response.GetResponseStream)
+                End Using
             Catch ex As Exception
                 Return New SLSPInternetResult With {.OK = False, .Text = ex.Message}
             End Try
@@ -315,8 +322,9 @@ Namespace SLSPDatabanking
 
             Try
                 'zostava súhrnu príkazov
-                Dim response As WebResponse = ExecuteWebRequest(URL_BULK_PAYMENT_GET_ITEM_LIST, True)
-                Return Me.GetResultFromXML(response.GetResponseStream)
+                Using response As WebResponse = ExecuteWebRequest(URL_BULK_PAYMENT_GET_ITEM_LIST, True)
+                    Return Me.GetResultFromXML(response.GetResponseStream)
+                End Using
             Catch ex As Exception
                 Return New SLSPInternetResult With {.OK = False, .Text = ex.Message}
             End Try
@@ -327,8 +335,9 @@ Namespace SLSPDatabanking
 
             Try
                 'odoslanie zoznamu prevodov
-                Dim response As WebResponse = ExecuteWebRequest(URL_BULK_PAYMENT_SEND_ITEM_LIST & SigningTypeToURLParameter(SigningType), True)
-                Return Me.GetResultFromXML(response.GetResponseStream)
+                Using response As WebResponse = ExecuteWebRequest(URL_BULK_PAYMENT_SEND_ITEM_LIST & SigningTypeToURLParameter(SigningType), True)
+                    Return Me.GetResultFromXML(response.GetResponseStream)
+                End Using
             Catch ex As Exception
                 Return New SLSPInternetResult With {.OK = False, .Text = ex.Message}
             End Try
@@ -339,12 +348,13 @@ Namespace SLSPDatabanking
 
             Try
                 'potvrdenie hromadného príkazu certifikátom
-                Dim response As WebResponse = ExecuteWebRequest(URL_CERTIFICATE_PAYMENT _
+                Using response As WebResponse = ExecuteWebRequest(URL_CERTIFICATE_PAYMENT _
                                                               & If(String.IsNullOrEmpty(TransactionID), "", "trans_id=" & EncodeParameter(TransactionID) & "&") _
                                                               & "sign_1=" & EncodeParameter(CertificationCode) _
                                                               & "&eok_1=" & EncodeParameter(paClientID) _
                                                               & "&" & SigningTypeToURLParameter(SigningType), True)
-                Return Me.GetResultFromXML(response.GetResponseStream)
+                    Return Me.GetResultFromXML(response.GetResponseStream)
+                End Using
             Catch ex As Exception
                 Return New SLSPInternetResult With {.OK = False, .Text = ex.Message}
             End Try
@@ -375,8 +385,9 @@ Namespace SLSPDatabanking
                     & "&zrpr=0" _
                     & "&pa=1"
 
-                Dim response As WebResponse = ExecuteWebRequest(url, True)
-                Return Me.GetResultFromXML(response.GetResponseStream)
+                Using response As WebResponse = ExecuteWebRequest(url, True)
+                    Return Me.GetResultFromXML(response.GetResponseStream)
+                End Using
             Catch ex As Exception
                 Return New SLSPInternetResult With {.OK = False, .Text = ex.Message}
             End Try
@@ -430,8 +441,9 @@ Namespace SLSPDatabanking
                     & "&zps_zrychlenaplatba=0" _
                     & "&" & SigningTypeToURLParameter(SigningType)
 
-                Dim response As WebResponse = ExecuteWebRequest(url, True)
-                Return Me.GetResultFromXML(response.GetResponseStream)
+                Using response As WebResponse = ExecuteWebRequest(url, True)
+                    Return Me.GetResultFromXML(response.GetResponseStream)
+                End Using
             Catch ex As Exception
                 Return New SLSPInternetResult With {.OK = False, .Text = ex.Message}
             End Try
@@ -460,8 +472,9 @@ Namespace SLSPDatabanking
                     url.Append("next")
                 End If
 
-                Dim response As WebResponse = ExecuteWebRequest(url.ToString, True)
-                Return Me.GetResultFromXML(response.GetResponseStream)
+                Using response As WebResponse = ExecuteWebRequest(url.ToString, True)
+                    Return Me.GetResultFromXML(response.GetResponseStream)
+                End Using
             Catch ex As Exception
                 Return New SLSPInternetResult With {.OK = False, .Text = ex.Message}
             End Try
