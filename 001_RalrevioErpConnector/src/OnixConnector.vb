@@ -206,7 +206,8 @@ Public NotInheritable Class OnixConnector
     ''' <param name="params">Parametre</param>
     Private Function IOnixConnector_ConnectDB(ByVal params As ConnectDBParams) As ConnectionDBResult Implements IOnixConnector.ConnectDB
 
-        ' Closes any open connection first. If closing throws, the domain is unloaded.
+        ' Closes any open connection first. If closing throws, the domain is unloaded and the
+        ' error is thrown on.
         CheckCloseFirm()
         Dim result = paConnector.ConnectDB(params)
 
@@ -240,6 +241,7 @@ Public NotInheritable Class OnixConnector
                 paConnector.DisconnectDB()
             Catch ex As Exception
                 UnloadONIXAppDomain()
+                Throw
             End Try
         End If
     End Sub
