@@ -11,9 +11,9 @@ Public Class ExportTests
 
     Private Shared ReadOnly Pain03 As XNamespace = "urn:iso:std:iso:20022:tech:xsd:pain.001.001.03"
 
-    Private Shared Function ExportSepa(exportVariant As eEbankingExportVariant) As XDocument
+    Private Shared Function ExportSepa(exportVariant As eEbankingExportVariant, Optional order As PaymentOrder = Nothing) As XDocument
         Using stream As New MemoryStream
-            NewManager().ExportToStream(LoadOrder(), exportVariant, stream)
+            NewManager().ExportToStream(If(order, LoadOrder()), exportVariant, stream)
             stream.Position = 0
             Return XDocument.Load(stream)
         End Using
@@ -24,14 +24,25 @@ Public Class ExportTests
         Dim doc = ExportSepa(eEbankingExportVariant.TatraBanka_SEPA)
         Assert.Equal("3", doc.Descendants(Pain03 + "NbOfTxs").Single().Value)
         Assert.Equal("1419.40", doc.Descendants(Pain03 + "CtrlSum").Single().Value)
-        ' Offsets 0, 1, 0: a new batch whenever the offset changes.
-        Assert.Equal({"2026-12-21", "2026-12-22", "2026-12-21"}, doc.Descendants(Pain03 + "ReqdExctnDt").Select(Function(e) e.Value))
-        Assert.Equal({"/VS2026001/SS0/KS0308", "PO-2026-77", "/VS112233/SS77/KS0"}, doc.Descendants(Pain03 + "EndToEndId").Select(Function(e) e.Value))
-        Assert.Equal({"150.50", "1240.00", "28.90"}, doc.Descendants(Pain03 + "InstdAmt").Select(Function(e) e.Value))
+        ' Offsets 0, 1, 0: the items are taken in offset order, so each offset has one batch
+        ' and one batch id.
+        Assert.Equal({"2026-12-21", "2026-12-22"}, doc.Descendants(Pain03 + "ReqdExctnDt").Select(Function(e) e.Value))
+        Assert.Equal({"S00", "S01"}, doc.Descendants(Pain03 + "PmtInfId").Select(Function(e) e.Value.Substring(e.Value.Length - 3)))
+        Assert.Equal({"/VS2026001/SS0/KS0308", "/VS112233/SS77/KS0", "PO-2026-77"}, doc.Descendants(Pain03 + "EndToEndId").Select(Function(e) e.Value))
+        Assert.Equal({"150.50", "28.90", "1240.00"}, doc.Descendants(Pain03 + "InstdAmt").Select(Function(e) e.Value))
         ' Diacritics are removed from names and remittance texts.
         Assert.Equal("Lubomir Cierny", doc.Descendants(Pain03 + "Cdtr").First().Element(Pain03 + "Nm").Value)
-        Assert.Equal("Zaloha za ubytovanie", doc.Descendants(Pain03 + "Ustrd").Last().Value)
+        Assert.Equal("Zaloha za ubytovanie", doc.Descendants(Pain03 + "Ustrd").ElementAt(1).Value)
         Assert.StartsWith("HORSKA CHATA DUM/", doc.Descendants(Pain03 + "MsgId").Single().Value)
+        ' The control sum adds the amounts as written, each rounded down, and Ustrd is cut to 140.
+        Dim order = LoadOrder()
+        For Each item In order.Items
+            item.Amount += 0.009D
+        Next
+        order.Items(2).RemittanceInformation = New String("x"c, 150)
+        doc = ExportSepa(eEbankingExportVariant.TatraBanka_SEPA, order)
+        Assert.Equal("1419.40", doc.Descendants(Pain03 + "CtrlSum").Single().Value)
+        Assert.Equal(140, doc.Descendants(Pain03 + "Ustrd").ElementAt(1).Value.Length)
     End Sub
 
     <Fact>

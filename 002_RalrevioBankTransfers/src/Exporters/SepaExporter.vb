@@ -156,8 +156,8 @@ Namespace Exporters
             ' Counts every item of the order.
             xml.AppendChild("NbOfTxs", paymentOrder.Items.Count, GrpHdr, Nothing)
 
-            'normálne jednoduché sčítanie
-            OverallControlSum = paymentOrder.Items.Sum(Function(x) x.Amount).RoundEx(2, DecimalExtensions.eRoundType.RoundDown)
+            ' The sum of the item amounts as InstdAmt writes them, each rounded down.
+            OverallControlSum = paymentOrder.Items.Sum(Function(x) x.Amount.RoundEx(2, DecimalExtensions.eRoundType.RoundDown))
             ' Invariant culture keeps "." as the decimal separator whatever the machine's regional
             ' settings.
             xml.AppendChild("CtrlSum", OverallControlSum.ToString("0.00", CultureInfo.InvariantCulture).Left(21), GrpHdr, Nothing)
@@ -204,11 +204,11 @@ Namespace Exporters
             End If
             orderNumber = 1
 
-            For Each item As PaymentOrderItem In paymentOrder.Items
+            For Each item As PaymentOrderItem In paymentOrder.Items.OrderBy(Function(x) x.MaturityDateOffset)
 
                 ' ING and state treasury variants open one PmtInf per item. The others open a new
-                ' one only when the offset differs from the previous item's, so equal offsets are
-                ' grouped only when the items are adjacent.
+                ' one when the offset differs from the previous item's; the items are taken in
+                ' offset order, so each offset gets one PmtInf.
                 If maturityDateOffset <> item.MaturityDateOffset OrElse
                                                 ExportVariant = eEbankingExportVariant.INGBank_SEPA OrElse
                                                 ExportVariant = eEbankingExportVariant.StatnaPokladnica_SEPA Then
@@ -337,7 +337,8 @@ Namespace Exporters
                     ' transaction.
                     AddInstrForDbtrAgt(xml, CdtTrfTxInf)
 
-                    ' Line breaks become spaces so the unstructured remittance stays on one line.
+                    ' Line breaks become spaces so the unstructured remittance stays on one line. It is
+                    ' cut to the 140 characters that Ustrd allows.
                     Dim s As String = item.RemittanceInformation.Trim.RemoveNewLine(" "c)
 
                     ' TatraBanka_SEPA always gets RmtInf, with a single space when there is no
@@ -345,7 +346,7 @@ Namespace Exporters
                     If Not String.IsNullOrEmpty(s) OrElse ExportVariant = eEbankingExportVariant.TatraBanka_SEPA Then
                         Purp = xml.Document.CreateElement("RmtInf")
                         CdtTrfTxInf.AppendChild(Purp)
-                        xml.AppendChild("Ustrd", If(Not String.IsNullOrEmpty(s), s, " ").RemoveDiacritics, Purp, Nothing)
+                        xml.AppendChild("Ustrd", If(Not String.IsNullOrEmpty(s), s, " ").RemoveDiacritics.Left(140), Purp, Nothing)
                     End If
 
                 End If
@@ -649,7 +650,7 @@ Namespace Exporters
                 xml.AppendChild("PmtInfId", String.Format("N-{0}", orderNumber.ToString("0000")).Left(35), parent, Nothing)
             Else
                 ' The batch id carries the date offset as two digits, e.g. offset 2 gives
-                ' "...S02". Batches with the same offset therefore get the same id.
+                ' "...S02". Each offset has one batch, so the id is unique.
                 xml.AppendChild("PmtInfId", String.Format("{0}S{1}", identification, maturityDateOffset.ToString("00")).Left(35), parent, Nothing)
             End If
 
