@@ -67,6 +67,14 @@ Public Class ExportTests
         Assert.Contains(":59:/DE89370400440532013000" & Environment.NewLine & "BERGBAU WERKZEUGE GMBH", text)
         Assert.Contains(":71A:OUR", text)
         Assert.Equal(2, text.Split("$"c).Length - 1)
+        ' The header total adds the amounts as :32A: writes them, halves rounded up.
+        Dim order = LoadOrder()
+        For Each item In order.Items
+            item.Amount += 0.005D
+        Next
+        text = File.ReadAllText(NewManager().ExportToFile(order, eEbankingExportVariant.SLSP_SKA, NewOutputDir()))
+        Assert.Contains(":32A:261221EUR150,51", text)
+        Assert.Contains(":02:1419,43 ", text)
     End Sub
 
     <Fact>

@@ -94,9 +94,10 @@ Namespace Exporters
     Private Sub AddHeader(ByVal fs As StreamWriter, ByVal paymentOrder As PaymentOrder, ByVal fileName As String)
       fs.Write(paSeparator & ":01:")
 
-      ' Rounded down, not to nearest: 10.005 becomes 10.00. The sk-SK culture writes a decimal
-      ' comma, e.g. "1234,50".
-      Dim total = paymentOrder.Items.Sum(Function(x) x.Amount).RoundEx(2, DecimalExtensions.eRoundType.RoundDown)
+      ' The sum of the item amounts as :32A: writes them, each rounded to nearest with halves
+      ' away from zero: 10.005 becomes 10.01. The sk-SK culture writes a decimal comma, e.g.
+      ' "1234,50".
+      Dim total = paymentOrder.Items.Sum(Function(x) x.Amount.RoundEx(2, DecimalExtensions.eRoundType.Natural))
       fs.Write(paSeparator & ":02:" & total.ToString("0.00", CultureInfo.GetCultureInfo("sk-SK")).TrimToFixedLength(17))
 
       fs.Write(paSeparator & ":03:" & paymentOrder.Items.Count.ToString("00000"))
