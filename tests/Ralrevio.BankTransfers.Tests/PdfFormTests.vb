@@ -62,6 +62,13 @@ Public Class PdfFormTests
         Assert.Equal(4, reader.NumberOfPages)
         ' Each page totals its own items only, and the foreign form takes one item per page.
         Assert.Contains("1419,40", PageTexts(reader, 4))
+        ' The total adds the amounts as each is printed: Tatra banka cuts them, CSOB rounds them.
+        Dim order = LoadOrder()
+        For Each item In order.Items
+            item.Amount += 0.006D
+        Next
+        Assert.Contains("1419,40", PageTexts(ExportPdf(New List(Of PaymentOrder) From {order}, ePdfExportVariant.TatraBanka), 1))
+        Assert.Contains("1" & ChrW(160) & "419,43", PageTexts(ExportPdf(New List(Of PaymentOrder) From {order}, ePdfExportVariant.CSOB), 1))
         Assert.Equal(3, ExportPdf(New List(Of PaymentOrder) From {LoadOrder()}, ePdfExportVariant.ZahranicnyPP).NumberOfPages)
     End Sub
 

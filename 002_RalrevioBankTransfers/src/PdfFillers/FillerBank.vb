@@ -194,7 +194,7 @@ Namespace PdfFillers
             ' - MaturityDate
 
             'Suma vsetkych prikazov na prevod !!!
-            Dim sum As Decimal = paymentOrderItems.Sum(Function(x) x.Amount)
+            Dim sum As Decimal = paymentOrderItems.Sum(Function(x) x.Amount.RoundEx(2, DecimalExtensions.eRoundType.RoundDown))
 
             ' The total is always written, even when zero, unlike the row amounts.
             formFields.SetField("Payment[0].#subform[0].SumAmount[0]", FormatAmount(sum, 2))              'Suma  / EUR
@@ -291,7 +291,7 @@ Namespace PdfFillers
             End While
 
             'Suma vsetkych prikazov na prevod !!!
-            Dim Sum As Decimal = paymentOrderItems.Sum(Function(x) x.Amount)
+            Dim Sum As Decimal = paymentOrderItems.Sum(Function(x) x.Amount.RoundEx(2, DecimalExtensions.eRoundType.RoundDown))
 
             ' The total includes every item in the list, also items past row 18.
             formFields.SetField("topmostSubform[0].Page1[0].TotalAmount[0]", FormatAmount(Sum, 2))                     'Suma  / EUR

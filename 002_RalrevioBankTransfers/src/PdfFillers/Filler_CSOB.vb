@@ -25,7 +25,7 @@ Namespace PdfFillers
                 paymentOrderItems.Add(New PaymentOrderItem())
             End While
 
-            Dim total As Decimal = paymentOrderItems.Sum(Function(x) x.Amount)
+            Dim total As Decimal = paymentOrderItems.Sum(Function(x) x.Amount.RoundEx(2, DecimalExtensions.eRoundType.Natural))
             formFields.SetField("TotalAmount", total.FormatCurrency(2))
             formFields.SetField("PayersAccountNumber", paymentOrder.AccountNr.FormatAsIBAN())
             If Not paymentOrder.MaturityDate.IsEmpty() Then

@@ -46,7 +46,7 @@ Namespace PdfFillers
       End While
 
       ' Do prveho riadka sumar
-      Dim totalAmount As Decimal = paymentOrderItems.Sum(Function(x) x.Amount)
+      Dim totalAmount As Decimal = paymentOrderItems.Sum(Function(x) x.Amount.RoundEx(2, DecimalExtensions.eRoundType.RoundDown))
       formFields.SetField("topmostSubform[0].Page1[0].TotalAmount[0]", FormatAmount(totalAmount, 2))
 
       formFields.SetField("topmostSubform[0].Page1[0].PayersAccountNumber[0]", paymentOrder.AccountNr)

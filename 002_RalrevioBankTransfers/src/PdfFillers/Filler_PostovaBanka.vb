@@ -27,7 +27,7 @@ Namespace PdfFillers
       End While
 
       ' Do prveho riadka sumar
-      Dim totalAmount As Decimal = paymentOrderItems.Sum(Function(x) x.Amount)
+      Dim totalAmount As Decimal = paymentOrderItems.Sum(Function(x) x.Amount.RoundEx(2, DecimalExtensions.eRoundType.RoundDown))
       ' The integral part goes into the total field and the decimal part into the separate "cent"
       ' field.
       formFields.SetField("Celková suma  Total amount", totalAmount.GetIntegralPart.ToString)

@@ -37,7 +37,7 @@ Namespace PdfFillers
       End While
 
       'Do prveho riadka sumar
-      Dim totalAmount As Decimal = paymentOrderItems.Sum(Function(x) x.Amount)
+      Dim totalAmount As Decimal = paymentOrderItems.Sum(Function(x) x.Amount.RoundEx(2, DecimalExtensions.eRoundType.RoundDown))
       formFields.SetField("eur_total", FormatAmount(totalAmount, 2))
 
       formFields.SetField("accNumberPayers", paymentOrder.AccountNr)

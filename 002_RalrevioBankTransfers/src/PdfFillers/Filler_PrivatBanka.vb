@@ -36,7 +36,7 @@ Namespace PdfFillers
       End While
 
       'Do prveho riadka sumar
-      Dim totalAmount As Decimal = paymentOrderItems.Sum(Function(x) x.Amount)
+      Dim totalAmount As Decimal = paymentOrderItems.Sum(Function(x) x.Amount.RoundEx(2, DecimalExtensions.eRoundType.RoundDown))
       formFields.SetField("Suma_platitel", FormatAmount(totalAmount, 2))
 
       formFields.SetField("IBAN_platitel", paymentOrder.AccountNr)

@@ -38,7 +38,7 @@ Namespace PdfFillers
             End While
 
             'Nastavime celkovu sumu
-            Dim total As Decimal = paymentOrderItems.Sum(Function(x) x.Amount)
+            Dim total As Decimal = paymentOrderItems.Sum(Function(x) x.Amount.RoundEx(2, DecimalExtensions.eRoundType.RoundDown))
 
             ' Sums every item in the list, not only the four printed, so callers pass one page of
             ' items.

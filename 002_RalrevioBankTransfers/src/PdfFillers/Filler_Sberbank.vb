@@ -42,7 +42,7 @@ Namespace PdfFillers
             End While
 
             'Nastavime celkovu sumu
-            Dim total As Decimal = paymentOrderItems.Sum(Function(x) x.Amount)
+            Dim total As Decimal = paymentOrderItems.Sum(Function(x) x.Amount.RoundEx(2, DecimalExtensions.eRoundType.RoundDown))
             ' The total sums every item in the list, but only the first three are printed, so a
             ' list passed here should hold one page of items.
             formFields.SetField("topmostSubform[0].Page1[0].TotalAmount[0]", FormatAmount(total, 2))

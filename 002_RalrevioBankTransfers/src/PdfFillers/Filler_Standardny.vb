@@ -29,7 +29,7 @@ Namespace PdfFillers
             End While
 
             'Nastavime celkovu sumu
-            Dim total As Decimal = paymentOrderItems.Sum(Function(x) x.Amount)
+            Dim total As Decimal = paymentOrderItems.Sum(Function(x) x.Amount.RoundEx(2, DecimalExtensions.eRoundType.Natural))
             ' The total covers every item in the list, not only the 25 printed.
             formFields.SetField("CelkovaSuma", total.FormatCurrency(2))
 

@@ -61,7 +61,7 @@ Namespace PdfFillers
             End While
 
             'Nastavime celkovu sumu
-            Dim total As Decimal = paymentOrderItems.Sum(Function(x) x.Amount)
+            Dim total As Decimal = paymentOrderItems.Sum(Function(x) x.Amount.RoundEx(2, DecimalExtensions.eRoundType.RoundDown))
             ' The total sums every item in the list, not only the three printed.
             formFields.SetField("topmostSubform[0].Page1[0].TotalAmount[0]", FormatAmount(total, 2))
 
